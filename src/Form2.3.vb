@@ -16,6 +16,11 @@ Partial Public Class Form2
     ''' Text appended to the error message when choosing a picture fails.
     ''' </summary>
     Dim LianXi As String
+    ''' <summary>
+    ''' Prize ids (jiangxiang q0) as strings, parallel to ListBox1, with an empty entry at the end.
+    ''' </summary>
+    Dim JiangXiangArr() As String
+    Dim MingDanUrl As String
 
     Private Sub TJ12_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TJ12.CheckedChanged
         Dim sqlstr As String

@@ -452,7 +452,7 @@ Partial Public Class Form2
         TestCn = Nothing
     End Sub
     Private Sub Button6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button6.Click
-        ' Form7 serves as the help window. Its title is set before Show so it names this screen.
+        ' Form7 sets the password that Form4 asks. Its title is set before Show so it names this screen.
         Form7.LTit.Text = "Draw set"
         Form7.Show()
 

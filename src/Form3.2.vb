@@ -22,6 +22,21 @@ Partial Public Class Form3
     Dim BaoHuShiJianInt As Integer
     Dim BaoHuShiJianBool As Boolean
     Dim ChouJiangBaoHuBool As Boolean
+    Dim ChouJiangHuoDongZhuangTai As String
+    Dim ZhongJiangTiShiC As Boolean = False
+    Dim QiDongShu, T4i, T4is, sTime As Integer
+    Dim LianXi As String
+    Dim wangcheng1, xiangmu1, kaifa2 As String
+    Dim KaiShiTu As String = "", TingZhiTu As String = "", TuPianLuJingQ3Str As String = ""
+    Dim PaoMaDengFangXiang As Boolean = True
+    Dim PaoMaDengKaiShiZhi As String = ""
+    Dim MusicGunDong As String = "", MusicZhong As String = "", MusicKaiQi As String = ""
+    Dim SoundPlayer As New System.Media.SoundPlayer
+    Dim Q93Bool, Q94Bool, Q8BooleanLX, JiangXiangAdd As Boolean
+    Dim Q8IntLX As Integer
+    Dim MovBoll_L20, MovBoll_L25, MovBoll_LZhuangTai, MovBoll_PanelButton, MovBoll_Panel2, MovBoll_LJXName, MovBoll_LJPName, MovBoll_LJPImg, MovBoll_PLogo As Boolean
+    Dim NeiDingMingDanArr(), NeiDingBuZhongArr(), NeiDingBuZhongZongArr(), NeiDingDangZhongArr(), NeiDingZhongAllArr(), NeiDingZhongArr() As Object
+    Dim NeiDingDangQianBuZhongStr As String = "", NeiDingYiChouZhongStr As String = "", NeiDingZhongAllStr As String = ""
 #End Region
 
 
