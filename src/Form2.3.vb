@@ -529,4 +529,108 @@ Partial Public Class Form2
             MsgBox(ex.Message + vbCrLf + "Please close the draw interface and try again." + vbCrLf + vbCrLf + LianXi)
         End Try
     End Sub
+    Private Sub TJ38_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TJ38.TextChanged
+        Dim CurrentConn As New OleDbConnection
+        CurrentConn.ConnectionString = DB_CnStr()
+        CurrentConn.Open()
+        Dim TempV As String
+        TempV = TJ38.Text
+        If IsDBNull(TempV) Then
+            TempV = ""
+        Else
+            If IsNumeric(TempV) = False Then
+                TempV = ""
+            Else
+                TempV = CInt(TempV)
+            End If
+        End If
+        TJ38.Text = TempV
+        Dim lettercmd As New OleDbCommand
+        Dim sqlstr As String
+        sqlstr = "update jiangxiang set [q38]='" & TJ38.Text & "' where [q0]=" & JiangXiangID & ""
+        lettercmd = New OleDbCommand(sqlstr, CurrentConn)
+        lettercmd.ExecuteNonQuery()
+        CurrentConn.Close()
+        CurrentConn = Nothing
+    End Sub
+    Private Sub TJ39_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TJ39.TextChanged
+        Dim CurrentConn As New OleDbConnection
+        CurrentConn.ConnectionString = DB_CnStr()
+        CurrentConn.Open()
+        Dim TempV As String
+        TempV = TJ39.Text
+        If IsDBNull(TempV) Then
+            TempV = ""
+        Else
+            If IsNumeric(TempV) = False Then
+                TempV = ""
+            Else
+                TempV = CInt(TempV)
+            End If
+        End If
+        TJ39.Text = TempV
+        Dim lettercmd As New OleDbCommand
+        Dim sqlstr As String
+        sqlstr = "update jiangxiang set [q39]='" & TJ39.Text & "' where [q0]=" & JiangXiangID & ""
+        lettercmd = New OleDbCommand(sqlstr, CurrentConn)
+        lettercmd.ExecuteNonQuery()
+        CurrentConn.Close()
+        CurrentConn = Nothing
+    End Sub
+    Private Sub TJ40_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TJ40.TextChanged
+        Dim CurrentConn As New OleDbConnection
+        CurrentConn.ConnectionString = DB_CnStr()
+        CurrentConn.Open()
+        Dim TempV As String
+        TempV = TJ40.Text
+        If IsDBNull(TempV) Then
+            TempV = ""
+        Else
+            If IsNumeric(TempV) = False Then
+                TempV = ""
+            Else
+                TempV = CInt(TempV)
+            End If
+        End If
+        TJ40.Text = TempV
+        Dim lettercmd As New OleDbCommand
+        Dim sqlstr As String
+        sqlstr = "update jiangxiang set [q40]='" & TJ40.Text & "' where [q0]=" & JiangXiangID & ""
+        lettercmd = New OleDbCommand(sqlstr, CurrentConn)
+        lettercmd.ExecuteNonQuery()
+        CurrentConn.Close()
+        CurrentConn = Nothing
+    End Sub
+    Private Sub TJ41_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TJ41.TextChanged
+        Dim CurrentConn As New OleDbConnection
+        CurrentConn.ConnectionString = DB_CnStr()
+        CurrentConn.Open()
+        Dim TempV As String
+        TempV = TJ41.Text
+        If IsDBNull(TempV) Then
+            TempV = ""
+        Else
+            ' As in TJ28, "r" (right) is kept and other text that is not a number becomes "r".
+            If TempV = "" Then
+                TempV = ""
+            ElseIf TempV = "r" Then
+                TempV = "r"
+            Else
+                If IsNumeric(TempV) = False Then
+                    TempV = "r"
+                Else
+                    TempV = CInt(TempV)
+                End If
+            End If
+
+        End If
+        TJ41.Text = TempV
+        Dim lettercmd As New OleDbCommand
+        Dim sqlstr As String
+        sqlstr = "update jiangxiang set [q41]='" & TJ41.Text & "' where [q0]=" & JiangXiangID & ""
+        lettercmd = New OleDbCommand(sqlstr, CurrentConn)
+        lettercmd.ExecuteNonQuery()
+        CurrentConn.Close()
+        CurrentConn = Nothing
+    End Sub
 End Class

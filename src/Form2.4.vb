@@ -697,4 +697,158 @@ Partial Public Class Form2
         Myconn = Nothing
     End Sub
 
+    Private Sub T17_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles T17.TextChanged
+
+        Dim Myconn As New OleDbConnection '定义一个
+        Myconn.ConnectionString = DB_CnStr()
+        Myconn.Open() '打开连接
+
+        Dim myCmd As New OleDbCommand
+        Dim SqlStr As String
+        SqlStr = "update qnbase set [q17]=? where [q0]=1"
+        myCmd = New OleDbCommand(SqlStr, Myconn)
+        myCmd.Parameters.AddWithValue("?", T17.Text)
+        myCmd.ExecuteNonQuery()
+
+        Myconn.Close()
+        Myconn = Nothing
+
+    End Sub
+
+    Private Sub B4_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles B4.Click
+        OpenFileDialog1.FileName = ""
+        OpenFileDialog1.Filter = "Wav　File(*.wav)|*.wav"
+        OpenFileDialog1.ShowDialog()
+
+
+        Dim tStartPath As String = Application.StartupPath
+        Dim tPath As String = OpenFileDialog1.FileName
+        If tPath <> "" Then
+            If Microsoft.VisualBasic.Left(tPath, Len(tStartPath)) = tStartPath Then
+                tPath = Microsoft.VisualBasic.Right(Replace(tPath, tStartPath, ""), (Len(Replace(tPath, tStartPath, "")) - 1))
+            Else
+                File.Copy(tPath, Application.StartupPath & "/Music/" & Path.GetFileName(OpenFileDialog1.FileName), True)
+                tPath = "Music/" & Path.GetFileName(OpenFileDialog1.FileName)
+            End If
+            ' T17_TextChanged saves the path to q17.
+            T17.Text = tPath
+            PlayFile(tPath)
+        End If
+
+    End Sub
+
+    Private Sub T13_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles T13.CheckedChanged
+
+        Dim m As String
+        ' Full screen: checked saves "0" and disables the width and height boxes T42 and T43.
+        If T13.Checked Then
+            m = "0"
+            T42.Enabled = False
+            T43.Enabled = False
+        Else
+            m = "1"
+            T42.Enabled = True
+            T43.Enabled = True
+
+        End If
+
+
+        Dim Myconn As New OleDbConnection '定义一个
+        Myconn.ConnectionString = DB_CnStr()
+        Myconn.Open() '打开连接
+
+        Dim myCmd As New OleDbCommand
+        Dim SqlStr As String
+        SqlStr = "update qnbase set [q13]='" & m & "' where [q0]=1"
+        myCmd = New OleDbCommand(SqlStr, Myconn)
+        myCmd.ExecuteNonQuery()
+
+        Myconn.Close()
+        Myconn = Nothing
+    End Sub
+
+    Private Sub T42_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles T42.TextChanged
+        Dim Myconn As New OleDbConnection '定义一个
+        Myconn.ConnectionString = DB_CnStr()
+        Myconn.Open() '打开连接
+
+        Dim tmp As String = T42.Text
+        If IsDBNull(tmp) Then
+            tmp = ""
+        Else
+            ' Same normalisation as T59_TextChanged.
+            If Not IsNumeric(tmp) Then tmp = "" Else tmp = CInt(tmp)
+        End If
+        T42.Text = tmp
+
+        Dim myCmd As New OleDbCommand
+        Dim SqlStr As String
+        SqlStr = "update qnbase set [q42]='" & T42.Text & "' where [q0]=1"
+        myCmd = New OleDbCommand(SqlStr, Myconn)
+        myCmd.ExecuteNonQuery()
+
+        Myconn.Close()
+        Myconn = Nothing
+    End Sub
+
+    Private Sub T15_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles T15.ValueChanged
+        ' The scroll speed becomes the draw's timer interval, so zero or less is raised to 1 as in
+        ' T102_ValueChanged.
+        If T15.Value <= 0 Then T15.Value = 1
+        Dim Myconn As New OleDbConnection '定义一个
+        Myconn.ConnectionString = DB_CnStr()
+        Myconn.Open() '打开连接
+
+        Dim myCmd As New OleDbCommand
+        Dim SqlStr As String
+        SqlStr = "update qnbase set [q15]='" & T15.Value & "' where [q0]=1"
+        myCmd = New OleDbCommand(SqlStr, Myconn)
+        myCmd.ExecuteNonQuery()
+
+        Myconn.Close()
+        Myconn = Nothing
+    End Sub
+
+    Private Sub T22_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles T22.CheckedChanged
+
+        Dim m As String
+        ' Same inverted encoding: checked saves "0".
+        If T22.Checked Then m = "0" Else m = "1"
+
+
+        Dim Myconn As New OleDbConnection '定义一个
+        Myconn.ConnectionString = DB_CnStr()
+        Myconn.Open() '打开连接
+
+        Dim myCmd As New OleDbCommand
+        Dim SqlStr As String
+        SqlStr = "update qnbase set [q22]='" & m & "' where [q0]=1"
+        myCmd = New OleDbCommand(SqlStr, Myconn)
+        myCmd.ExecuteNonQuery()
+
+        Myconn.Close()
+        Myconn = Nothing
+    End Sub
+
+    Private Sub T5_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles T5.CheckedChanged
+
+        Dim m As String
+        ' Same inverted encoding: checked saves "0".
+        If T5.Checked Then m = "0" Else m = "1"
+
+
+        Dim Myconn As New OleDbConnection '定义一个
+        Myconn.ConnectionString = DB_CnStr()
+        Myconn.Open() '打开连接
+
+        Dim myCmd As New OleDbCommand
+        Dim SqlStr As String
+        SqlStr = "update qnbase set [q5]='" & m & "' where [q0]=1"
+        myCmd = New OleDbCommand(SqlStr, Myconn)
+        myCmd.ExecuteNonQuery()
+
+        Myconn.Close()
+        Myconn = Nothing
+    End Sub
+
 End Class

@@ -630,4 +630,369 @@ Partial Public Class Form2
         cnstr.Close()
         cnstr = Nothing
     End Sub
+    ''' <summary>
+    ''' Uses the same rounding and clearing rule as T48_TextChanged, stored in q43.
+    ''' </summary>
+    Private Sub T43_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles T43.TextChanged
+        Dim cnstr As New OleDb.OleDbConnection
+        cnstr.ConnectionString = DB_CnStr()
+        cnstr.Open()
+        Dim X As String
+        X = Me.T43.Text
+        If IsDBNull(X) Then
+            X = ""
+        ElseIf Not IsNumeric(X) Then
+            X = ""
+        Else
+            X = CInt(X)
+        End If
+        Me.T43.Text = X
+        Dim cm As New OleDb.OleDbCommand
+        cm = New OleDb.OleDbCommand("update qnbase set [q43]='" & Me.T43.Text & "' where [q0]=1", cnstr)
+        cm.ExecuteNonQuery()
+        cnstr.Close()
+        cnstr = Nothing
+    End Sub
+
+    Private Sub TextBox1_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TextBox1.TextChanged
+        Dim cnstr As New OleDb.OleDbConnection
+        cnstr.ConnectionString = DB_CnStr()
+        cnstr.Open()
+        Dim cm As New OleDb.OleDbCommand
+        cm = New OleDb.OleDbCommand("update qnbase set [q1]=? where [q0]=1", cnstr)
+        cm.Parameters.AddWithValue("@q1", Me.TextBox1.Text)
+        cm.ExecuteNonQuery()
+        cnstr.Close()
+        cnstr = Nothing
+    End Sub
+
+    ''' <summary>
+    ''' Picks the background picture of the draw page, as Button2_Click does for the result page.
+    ''' </summary>
+    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
+        Try
+            Me.OpenFileDialog1.FileName = ""
+            Me.OpenFileDialog1.Filter = "All Image Files|*.bmp;*.gif;*.jpeg;*.jpg;*.png"
+            Me.OpenFileDialog1.ShowDialog()
+            If Me.OpenFileDialog1.FileName <> "" Then
+                If Mid(Replace(Me.OpenFileDialog1.FileName, Application.StartupPath, ""), 2, 6) = "images" Then
+                    Me.TextBox1.Text = Strings.Right(Replace(Me.OpenFileDialog1.FileName, Application.StartupPath, ""), Len(Replace(Me.OpenFileDialog1.FileName, Application.StartupPath, "")) - 1)
+                Else
+                    Dim SaveImagesPath As String
+                    SaveImagesPath = Application.StartupPath & "/images/"
+                    Dim x1 As System.Drawing.Image
+                    x1 = GetMinPic(System.Drawing.Image.FromFile(Me.OpenFileDialog1.FileName))
+                    x1.Save(SaveImagesPath & System.IO.Path.GetFileName(Me.OpenFileDialog1.FileName))
+                    x1 = Nothing
+                    ' TextBox1_TextChanged saves the path to q1.
+                    Me.TextBox1.Text = "images/" & System.IO.Path.GetFileName(Me.OpenFileDialog1.FileName)
+                End If
+            End If
+        Catch ex As Exception
+            MsgBox(ex.Message & vbCrLf & "Please close the draw interface and try again." & vbCrLf & vbCrLf & LianXi)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Background layout of the draw page, stored as its text like T98.
+    ''' </summary>
+    Private Sub T2_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles T2.SelectedIndexChanged
+        Dim cnstr As New OleDb.OleDbConnection
+        cnstr.ConnectionString = DB_CnStr()
+        cnstr.Open()
+        Dim cm As New OleDb.OleDbCommand
+        cm = New OleDb.OleDbCommand("update qnbase set [q2]=? where [q0]=1", cnstr)
+        cm.Parameters.AddWithValue("@q2", Me.T2.Text)
+        cm.ExecuteNonQuery()
+        cnstr.Close()
+        cnstr = Nothing
+    End Sub
+
+    ''' <summary>
+    ''' Repeat rule, stored as its text; the draw compares it with "Repeated winning".
+    ''' </summary>
+    Private Sub T16_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles T16.SelectedIndexChanged
+        Dim cnstr As New OleDb.OleDbConnection
+        cnstr.ConnectionString = DB_CnStr()
+        cnstr.Open()
+        Dim cm As New OleDb.OleDbCommand
+        cm = New OleDb.OleDbCommand("update qnbase set [q16]=? where [q0]=1", cnstr)
+        cm.Parameters.AddWithValue("@q16", Me.T16.Text)
+        cm.ExecuteNonQuery()
+        cnstr.Close()
+        cnstr = Nothing
+    End Sub
+
+    ''' <summary>
+    ''' Uses the same quote doubling as T45_TextChanged, stored in q20.
+    ''' </summary>
+    Private Sub T20_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles T20.TextChanged
+        Dim cnstr As New OleDb.OleDbConnection
+        cnstr.ConnectionString = DB_CnStr()
+        cnstr.Open()
+        Dim cm As New OleDb.OleDbCommand
+        cm = New OleDb.OleDbCommand("update qnbase set [q20]='" & Replace(Me.T20.Text, "'", "''") & "' where [q0]=1", cnstr)
+        cm.ExecuteNonQuery()
+        cnstr.Close()
+        cnstr = Nothing
+    End Sub
+
+    ''' <summary>
+    ''' Uses the same font and colour string format as T32_Click, stored in q21.
+    ''' </summary>
+    Private Sub B21_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles B21.Click
+        Me.FontDialog1.Font = Me.B21.Font
+        Me.FontDialog1.Color = Me.B21.ForeColor
+        Me.FontDialog1.ShowDialog()
+        Dim a(), b()
+        Dim cm As OleDb.OleDbCommand
+        Dim cnstr As New OleDb.OleDbConnection
+        cnstr.ConnectionString = DB_CnStr()
+        cnstr.Open()
+        Me.B21.Font = Me.FontDialog1.Font
+        Me.B21.ForeColor = Me.FontDialog1.Color
+        Dim bilibili As String
+        Dim g
+        bilibili = Replace(Replace(Me.FontDialog1.Color.ToString, "Color [", ""), "]", "")
+        a = Split(Mid(Me.FontDialog1.Font.ToString, 2, Len(Me.FontDialog1.Font.ToString) - 2), ",")
+        For g = LBound(a) To UBound(a)
+            b = Split(a(g), "=")
+            bilibili = bilibili & "," & Replace(Replace(b(1), "True", "1"), "False", "0")
+        Next
+        If Me.FontDialog1.Font.Bold = True Then
+            bilibili = bilibili & ",1"
+        Else
+            bilibili = bilibili & ",0"
+        End If
+        If Me.FontDialog1.Font.Italic = True Then
+            bilibili = bilibili & ",1"
+        Else
+            bilibili = bilibili & ",0"
+        End If
+
+        If Me.FontDialog1.Font.Underline = True Then
+            bilibili = bilibili & ",1"
+        Else
+            bilibili = bilibili & ",0"
+        End If
+        If Me.FontDialog1.Font.Strikeout = True Then
+            bilibili = bilibili & ",1"
+        Else
+            bilibili = bilibili & ",0"
+        End If
+        cm = New OleDb.OleDbCommand
+        cm = New OleDb.OleDbCommand("update qnbase set [q21]='" & bilibili & "' where [q0]=1", cnstr)
+        cm.ExecuteNonQuery()
+        cnstr.Close()
+        cnstr = Nothing
+    End Sub
+
+    ''' <summary>
+    ''' Uses the same rounding and clearing rule as T48_TextChanged, stored in q23.
+    ''' </summary>
+    Private Sub T23_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles T23.TextChanged
+        Dim cnstr As New OleDb.OleDbConnection
+        cnstr.ConnectionString = DB_CnStr()
+        cnstr.Open()
+        Dim X As String
+        X = Me.T23.Text
+        If IsDBNull(X) Then
+            X = ""
+        ElseIf Not IsNumeric(X) Then
+            X = ""
+        Else
+            X = CInt(X)
+        End If
+        Me.T23.Text = X
+        Dim cm As New OleDb.OleDbCommand
+        cm = New OleDb.OleDbCommand("update qnbase set [q23]='" & Me.T23.Text & "' where [q0]=1", cnstr)
+        cm.ExecuteNonQuery()
+        cnstr.Close()
+        cnstr = Nothing
+    End Sub
+
+    ''' <summary>
+    ''' Uses the same rounding and clearing rule as T48_TextChanged, stored in q24.
+    ''' </summary>
+    Private Sub T24_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles T24.TextChanged
+        Dim cnstr As New OleDb.OleDbConnection
+        cnstr.ConnectionString = DB_CnStr()
+        cnstr.Open()
+        Dim X As String
+        X = Me.T24.Text
+        If IsDBNull(X) Then
+            X = ""
+        ElseIf Not IsNumeric(X) Then
+            X = ""
+        Else
+            X = CInt(X)
+        End If
+        Me.T24.Text = X
+        Dim cm As New OleDb.OleDbCommand
+        cm = New OleDb.OleDbCommand("update qnbase set [q24]='" & Me.T24.Text & "' where [q0]=1", cnstr)
+        cm.ExecuteNonQuery()
+        cnstr.Close()
+        cnstr = Nothing
+    End Sub
+
+    ''' <summary>
+    ''' Uses the same quote doubling as T45_TextChanged, stored in q25.
+    ''' </summary>
+    Private Sub T25_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles T25.TextChanged
+        Dim cnstr As New OleDb.OleDbConnection
+        cnstr.ConnectionString = DB_CnStr()
+        cnstr.Open()
+        Dim cm As New OleDb.OleDbCommand
+        cm = New OleDb.OleDbCommand("update qnbase set [q25]='" & Replace(Me.T25.Text, "'", "''") & "' where [q0]=1", cnstr)
+        cm.ExecuteNonQuery()
+        cnstr.Close()
+        cnstr = Nothing
+    End Sub
+
+    ''' <summary>
+    ''' Uses the same font and colour string format as T32_Click, stored in q26.
+    ''' </summary>
+    Private Sub B26_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles B26.Click
+        Me.FontDialog1.Font = Me.B26.Font
+        Me.FontDialog1.Color = Me.B26.ForeColor
+        Me.FontDialog1.ShowDialog()
+        Dim a(), b()
+        Dim cm As OleDb.OleDbCommand
+        Dim cnstr As New OleDb.OleDbConnection
+        cnstr.ConnectionString = DB_CnStr()
+        cnstr.Open()
+        Me.B26.Font = Me.FontDialog1.Font
+        Me.B26.ForeColor = Me.FontDialog1.Color
+        Dim bilibili As String
+        Dim g
+        bilibili = Replace(Replace(Me.FontDialog1.Color.ToString, "Color [", ""), "]", "")
+        a = Split(Mid(Me.FontDialog1.Font.ToString, 2, Len(Me.FontDialog1.Font.ToString) - 2), ",")
+        For g = LBound(a) To UBound(a)
+            b = Split(a(g), "=")
+            bilibili = bilibili & "," & Replace(Replace(b(1), "True", "1"), "False", "0")
+        Next
+        If Me.FontDialog1.Font.Bold = True Then
+            bilibili = bilibili & ",1"
+        Else
+            bilibili = bilibili & ",0"
+        End If
+        If Me.FontDialog1.Font.Italic = True Then
+            bilibili = bilibili & ",1"
+        Else
+            bilibili = bilibili & ",0"
+        End If
+
+        If Me.FontDialog1.Font.Underline = True Then
+            bilibili = bilibili & ",1"
+        Else
+            bilibili = bilibili & ",0"
+        End If
+        If Me.FontDialog1.Font.Strikeout = True Then
+            bilibili = bilibili & ",1"
+        Else
+            bilibili = bilibili & ",0"
+        End If
+        cm = New OleDb.OleDbCommand
+        cm = New OleDb.OleDbCommand("update qnbase set [q26]='" & bilibili & "' where [q0]=1", cnstr)
+        cm.ExecuteNonQuery()
+        cnstr.Close()
+        cnstr = Nothing
+    End Sub
+
+    ''' <summary>
+    ''' Uses the same rounding and clearing rule as T48_TextChanged, stored in q28.
+    ''' </summary>
+    Private Sub T28_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles T28.TextChanged
+        Dim cnstr As New OleDb.OleDbConnection
+        cnstr.ConnectionString = DB_CnStr()
+        cnstr.Open()
+        Dim X As String
+        X = Me.T28.Text
+        If IsDBNull(X) Then
+            X = ""
+        ElseIf Not IsNumeric(X) Then
+            X = ""
+        Else
+            X = CInt(X)
+        End If
+        Me.T28.Text = X
+        Dim cm As New OleDb.OleDbCommand
+        cm = New OleDb.OleDbCommand("update qnbase set [q28]='" & Me.T28.Text & "' where [q0]=1", cnstr)
+        cm.ExecuteNonQuery()
+        cnstr.Close()
+        cnstr = Nothing
+    End Sub
+
+    ''' <summary>
+    ''' Uses the same rounding and clearing rule as T48_TextChanged, stored in q29.
+    ''' </summary>
+    Private Sub T29_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles T29.TextChanged
+        Dim cnstr As New OleDb.OleDbConnection
+        cnstr.ConnectionString = DB_CnStr()
+        cnstr.Open()
+        Dim X As String
+        X = Me.T29.Text
+        If IsDBNull(X) Then
+            X = ""
+        ElseIf Not IsNumeric(X) Then
+            X = ""
+        Else
+            X = CInt(X)
+        End If
+        Me.T29.Text = X
+        Dim cm As New OleDb.OleDbCommand
+        cm = New OleDb.OleDbCommand("update qnbase set [q29]='" & Me.T29.Text & "' where [q0]=1", cnstr)
+        cm.ExecuteNonQuery()
+        cnstr.Close()
+        cnstr = Nothing
+    End Sub
+
+    ''' <summary>
+    ''' The draw list: the list file in text mode, the photo folder in picture mode. T119a_CheckedChanged and B2_Click set it.
+    ''' </summary>
+    Private Sub T3_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles T3.TextChanged
+        Dim cnstr As New OleDb.OleDbConnection
+        cnstr.ConnectionString = DB_CnStr()
+        cnstr.Open()
+        Dim cm As New OleDb.OleDbCommand
+        cm = New OleDb.OleDbCommand("update qnbase set [q3]=? where [q0]=1", cnstr)
+        cm.Parameters.AddWithValue("@q3", Me.T3.Text)
+        cm.ExecuteNonQuery()
+        cnstr.Close()
+        cnstr = Nothing
+    End Sub
+
+    ''' <summary>
+    ''' Picks the draw list for T3. In text mode it is a .txt list, stored relative to the program
+    ''' folder; a list from elsewhere is copied into shuju first, as the music buttons copy into
+    ''' Music. In picture mode it is a folder of photos, stored as "/shuju/tu/" is; a folder from
+    ''' elsewhere is copied into shuju/tu first.
+    ''' </summary>
+    Private Sub B2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles B2.Click
+        Dim tPath As String
+        If Me.T119a.Checked Then
+            Me.OpenFileDialog1.FileName = ""
+            Me.OpenFileDialog1.Filter = "Text File(*.txt)|*.txt"
+            Me.OpenFileDialog1.ShowDialog()
+            tPath = Me.OpenFileDialog1.FileName
+            If tPath = "" Then Exit Sub
+            If Strings.Left(tPath, Len(Application.StartupPath)) = Application.StartupPath Then
+                tPath = Strings.Right(Replace(tPath, Application.StartupPath, ""), Len(Replace(tPath, Application.StartupPath, "")) - 1)
+            Else
+                File.Copy(tPath, Application.StartupPath & "/shuju/" & Path.GetFileName(tPath), True)
+                tPath = "shuju/" & Path.GetFileName(tPath)
+            End If
+            Me.T3.Text = tPath
+        Else
+            Dim FolderDialog As New FolderBrowserDialog
+            If FolderDialog.ShowDialog() <> DialogResult.OK Then Exit Sub
+            tPath = FolderDialog.SelectedPath
+            If Strings.Left(tPath, Len(Application.StartupPath)) <> Application.StartupPath Then
+                My.Computer.FileSystem.CopyDirectory(tPath, Application.StartupPath & "/shuju/tu/" & Path.GetFileName(tPath), True)
+                tPath = Application.StartupPath & "/shuju/tu/" & Path.GetFileName(tPath)
+            End If
+            ' The draw joins this to the program folder, so it keeps its leading separator.
+            Me.T3.Text = Replace(tPath, Application.StartupPath, "") & "/"
+        End If
+    End Sub
 End Class

@@ -3,7 +3,7 @@ Partial Public Class Form2
     Inherits System.Windows.Forms.Form
 
     Dim JXEdit As Boolean '记录是否改变奖项
-    Dim SoundPlayer As System.Media.SoundPlayer
+    Dim SoundPlayer As New System.Media.SoundPlayer
 
     Private Sub T65_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles T65.TextChanged
         Dim TestCmd As System.Data.OleDb.OleDbCommand

@@ -343,4 +343,39 @@ Partial Public Class Form2
         AdoConn.Close()
         AdoConn = Nothing
     End Sub
+    ''' <summary>
+    ''' Hide-number start; stored like T145, 0 is valid.
+    ''' </summary>
+    Private Sub T6_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles T6.ValueChanged
+        Dim AdoConn As System.Data.OleDb.OleDbConnection
+        Dim AdoCmd As System.Data.OleDb.OleDbCommand
+        Dim strSQL As String
+        AdoConn = New System.Data.OleDb.OleDbConnection
+        AdoConn.ConnectionString = DB_CnStr()
+        AdoConn.Open()
+        AdoCmd = New System.Data.OleDb.OleDbCommand
+        strSQL = "update qnbase set [q6]='" & T6.Value & "' where [q0]=1"
+        AdoCmd = New System.Data.OleDb.OleDbCommand(strSQL, AdoConn)
+        AdoCmd.ExecuteNonQuery()
+        AdoConn.Close()
+        AdoConn = Nothing
+    End Sub
+
+    ''' <summary>
+    ''' Hide-number end; stored like T145, 0 is valid.
+    ''' </summary>
+    Private Sub T7_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles T7.ValueChanged
+        Dim AdoConn As System.Data.OleDb.OleDbConnection
+        Dim AdoCmd As System.Data.OleDb.OleDbCommand
+        Dim strSQL As String
+        AdoConn = New System.Data.OleDb.OleDbConnection
+        AdoConn.ConnectionString = DB_CnStr()
+        AdoConn.Open()
+        AdoCmd = New System.Data.OleDb.OleDbCommand
+        strSQL = "update qnbase set [q7]='" & T7.Value & "' where [q0]=1"
+        AdoCmd = New System.Data.OleDb.OleDbCommand(strSQL, AdoConn)
+        AdoCmd.ExecuteNonQuery()
+        AdoConn.Close()
+        AdoConn = Nothing
+    End Sub
 End Class

@@ -16,7 +16,7 @@ Partial Public Class Form2
     ''' Try. A bad value in any other column, such as a non-numeric counter or an out-of-range
     ''' index, throws out of the handler, and the controls after it keep their designer values.
     ''' </summary>
-    Private Sub Form2_Load(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub Form2_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         ' Default contact text set before the record is read. It is kept unless Q120 holds a
         ' non-empty value.
