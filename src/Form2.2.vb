@@ -23,6 +23,7 @@ Partial Public Class Form2
                 Me.ListBox1.Items.RemoveAt(index)
                 Me.ListBox1.Items.Insert(index - 1, obj)
                 Me.ListBox1.SelectedIndex = index - 1
+                JiangXiangListID = index - 1
                 ' JiangXiangArr holds ids as strings, so the id goes through Integer and back via
                 ' CStr. index - 1 is at least 0 and index is a real list position, so the empty
                 ' entry after the last id is never read here.
@@ -51,6 +52,7 @@ Partial Public Class Form2
                 Me.ListBox1.Items.RemoveAt(index)
                 Me.ListBox1.Items.Insert(index + 1, obj)
                 Me.ListBox1.SelectedIndex = index + 1
+                JiangXiangListID = index + 1
 
                 temp = Me.JiangXiangArr(index)
                 Me.JiangXiangArr(index) = Me.JiangXiangArr(index + 1)
