@@ -116,8 +116,7 @@ Partial Public Class Form2
 
             '添加幸运数字[1]
             If (IsDBNull(rd5("Q13"))) Then
-                ' NULL checks T13 but leaves T42 and T43 with their designer Enabled state. Only a
-                ' stored value sets their Enabled state.
+                ' NULL checks T13; T13_CheckedChanged then disables T42 and T43 and saves "0".
                 Me.T13.Checked = True
             Else
                 If (rd5("Q13") = "0") Then
