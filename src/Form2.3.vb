@@ -547,8 +547,10 @@ Partial Public Class Form2
         TJ38.Text = TempV
         Dim lettercmd As New OleDbCommand
         Dim sqlstr As String
-        sqlstr = "update jiangxiang set [q38]='" & TJ38.Text & "' where [q0]=" & JiangXiangID & ""
+        sqlstr = "update jiangxiang set [q38]=? where [q0]=?"
         lettercmd = New OleDbCommand(sqlstr, CurrentConn)
+        lettercmd.Parameters.AddWithValue("?", TJ38.Text)
+        lettercmd.Parameters.AddWithValue("?", JiangXiangID)
         lettercmd.ExecuteNonQuery()
         CurrentConn.Close()
         CurrentConn = Nothing
@@ -571,8 +573,10 @@ Partial Public Class Form2
         TJ39.Text = TempV
         Dim lettercmd As New OleDbCommand
         Dim sqlstr As String
-        sqlstr = "update jiangxiang set [q39]='" & TJ39.Text & "' where [q0]=" & JiangXiangID & ""
+        sqlstr = "update jiangxiang set [q39]=? where [q0]=?"
         lettercmd = New OleDbCommand(sqlstr, CurrentConn)
+        lettercmd.Parameters.AddWithValue("?", TJ39.Text)
+        lettercmd.Parameters.AddWithValue("?", JiangXiangID)
         lettercmd.ExecuteNonQuery()
         CurrentConn.Close()
         CurrentConn = Nothing
@@ -595,8 +599,10 @@ Partial Public Class Form2
         TJ40.Text = TempV
         Dim lettercmd As New OleDbCommand
         Dim sqlstr As String
-        sqlstr = "update jiangxiang set [q40]='" & TJ40.Text & "' where [q0]=" & JiangXiangID & ""
+        sqlstr = "update jiangxiang set [q40]=? where [q0]=?"
         lettercmd = New OleDbCommand(sqlstr, CurrentConn)
+        lettercmd.Parameters.AddWithValue("?", TJ40.Text)
+        lettercmd.Parameters.AddWithValue("?", JiangXiangID)
         lettercmd.ExecuteNonQuery()
         CurrentConn.Close()
         CurrentConn = Nothing
@@ -627,8 +633,10 @@ Partial Public Class Form2
         TJ41.Text = TempV
         Dim lettercmd As New OleDbCommand
         Dim sqlstr As String
-        sqlstr = "update jiangxiang set [q41]='" & TJ41.Text & "' where [q0]=" & JiangXiangID & ""
+        sqlstr = "update jiangxiang set [q41]=? where [q0]=?"
         lettercmd = New OleDbCommand(sqlstr, CurrentConn)
+        lettercmd.Parameters.AddWithValue("?", TJ41.Text)
+        lettercmd.Parameters.AddWithValue("?", JiangXiangID)
         lettercmd.ExecuteNonQuery()
         CurrentConn.Close()
         CurrentConn = Nothing

@@ -759,8 +759,9 @@ Partial Public Class Form2
 
         Dim myCmd As New OleDbCommand
         Dim SqlStr As String
-        SqlStr = "update qnbase set [q13]='" & m & "' where [q0]=1"
+        SqlStr = "update qnbase set [q13]=? where [q0]=1"
         myCmd = New OleDbCommand(SqlStr, Myconn)
+        myCmd.Parameters.AddWithValue("?", m)
         myCmd.ExecuteNonQuery()
 
         Myconn.Close()
@@ -783,8 +784,9 @@ Partial Public Class Form2
 
         Dim myCmd As New OleDbCommand
         Dim SqlStr As String
-        SqlStr = "update qnbase set [q42]='" & T42.Text & "' where [q0]=1"
+        SqlStr = "update qnbase set [q42]=? where [q0]=1"
         myCmd = New OleDbCommand(SqlStr, Myconn)
+        myCmd.Parameters.AddWithValue("?", T42.Text)
         myCmd.ExecuteNonQuery()
 
         Myconn.Close()
@@ -801,8 +803,9 @@ Partial Public Class Form2
 
         Dim myCmd As New OleDbCommand
         Dim SqlStr As String
-        SqlStr = "update qnbase set [q15]='" & T15.Value & "' where [q0]=1"
+        SqlStr = "update qnbase set [q15]=? where [q0]=1"
         myCmd = New OleDbCommand(SqlStr, Myconn)
+        myCmd.Parameters.AddWithValue("?", CStr(T15.Value))
         myCmd.ExecuteNonQuery()
 
         Myconn.Close()
@@ -822,8 +825,9 @@ Partial Public Class Form2
 
         Dim myCmd As New OleDbCommand
         Dim SqlStr As String
-        SqlStr = "update qnbase set [q22]='" & m & "' where [q0]=1"
+        SqlStr = "update qnbase set [q22]=? where [q0]=1"
         myCmd = New OleDbCommand(SqlStr, Myconn)
+        myCmd.Parameters.AddWithValue("?", m)
         myCmd.ExecuteNonQuery()
 
         Myconn.Close()
@@ -843,8 +847,9 @@ Partial Public Class Form2
 
         Dim myCmd As New OleDbCommand
         Dim SqlStr As String
-        SqlStr = "update qnbase set [q5]='" & m & "' where [q0]=1"
+        SqlStr = "update qnbase set [q5]=? where [q0]=1"
         myCmd = New OleDbCommand(SqlStr, Myconn)
+        myCmd.Parameters.AddWithValue("?", m)
         myCmd.ExecuteNonQuery()
 
         Myconn.Close()

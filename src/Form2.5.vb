@@ -630,6 +630,7 @@ Partial Public Class Form2
         cnstr.Close()
         cnstr = Nothing
     End Sub
+
     ''' <summary>
     ''' Uses the same rounding and clearing rule as T48_TextChanged, stored in q43.
     ''' </summary>
@@ -648,7 +649,8 @@ Partial Public Class Form2
         End If
         Me.T43.Text = X
         Dim cm As New OleDb.OleDbCommand
-        cm = New OleDb.OleDbCommand("update qnbase set [q43]='" & Me.T43.Text & "' where [q0]=1", cnstr)
+        cm = New OleDb.OleDbCommand("update qnbase set [q43]=? where [q0]=1", cnstr)
+        cm.Parameters.AddWithValue("@q43", Me.T43.Text)
         cm.ExecuteNonQuery()
         cnstr.Close()
         cnstr = Nothing
@@ -724,14 +726,15 @@ Partial Public Class Form2
     End Sub
 
     ''' <summary>
-    ''' Uses the same quote doubling as T45_TextChanged, stored in q20.
+    ''' Free text like T45_TextChanged, stored in q20.
     ''' </summary>
     Private Sub T20_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles T20.TextChanged
         Dim cnstr As New OleDb.OleDbConnection
         cnstr.ConnectionString = DB_CnStr()
         cnstr.Open()
         Dim cm As New OleDb.OleDbCommand
-        cm = New OleDb.OleDbCommand("update qnbase set [q20]='" & Replace(Me.T20.Text, "'", "''") & "' where [q0]=1", cnstr)
+        cm = New OleDb.OleDbCommand("update qnbase set [q20]=? where [q0]=1", cnstr)
+        cm.Parameters.AddWithValue("@q20", Me.T20.Text)
         cm.ExecuteNonQuery()
         cnstr.Close()
         cnstr = Nothing
@@ -781,7 +784,8 @@ Partial Public Class Form2
             bilibili = bilibili & ",0"
         End If
         cm = New OleDb.OleDbCommand
-        cm = New OleDb.OleDbCommand("update qnbase set [q21]='" & bilibili & "' where [q0]=1", cnstr)
+        cm = New OleDb.OleDbCommand("update qnbase set [q21]=? where [q0]=1", cnstr)
+        cm.Parameters.AddWithValue("@q21", bilibili)
         cm.ExecuteNonQuery()
         cnstr.Close()
         cnstr = Nothing
@@ -805,7 +809,8 @@ Partial Public Class Form2
         End If
         Me.T23.Text = X
         Dim cm As New OleDb.OleDbCommand
-        cm = New OleDb.OleDbCommand("update qnbase set [q23]='" & Me.T23.Text & "' where [q0]=1", cnstr)
+        cm = New OleDb.OleDbCommand("update qnbase set [q23]=? where [q0]=1", cnstr)
+        cm.Parameters.AddWithValue("@q23", Me.T23.Text)
         cm.ExecuteNonQuery()
         cnstr.Close()
         cnstr = Nothing
@@ -829,21 +834,23 @@ Partial Public Class Form2
         End If
         Me.T24.Text = X
         Dim cm As New OleDb.OleDbCommand
-        cm = New OleDb.OleDbCommand("update qnbase set [q24]='" & Me.T24.Text & "' where [q0]=1", cnstr)
+        cm = New OleDb.OleDbCommand("update qnbase set [q24]=? where [q0]=1", cnstr)
+        cm.Parameters.AddWithValue("@q24", Me.T24.Text)
         cm.ExecuteNonQuery()
         cnstr.Close()
         cnstr = Nothing
     End Sub
 
     ''' <summary>
-    ''' Uses the same quote doubling as T45_TextChanged, stored in q25.
+    ''' Free text like T45_TextChanged, stored in q25.
     ''' </summary>
     Private Sub T25_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles T25.TextChanged
         Dim cnstr As New OleDb.OleDbConnection
         cnstr.ConnectionString = DB_CnStr()
         cnstr.Open()
         Dim cm As New OleDb.OleDbCommand
-        cm = New OleDb.OleDbCommand("update qnbase set [q25]='" & Replace(Me.T25.Text, "'", "''") & "' where [q0]=1", cnstr)
+        cm = New OleDb.OleDbCommand("update qnbase set [q25]=? where [q0]=1", cnstr)
+        cm.Parameters.AddWithValue("@q25", Me.T25.Text)
         cm.ExecuteNonQuery()
         cnstr.Close()
         cnstr = Nothing
@@ -893,7 +900,8 @@ Partial Public Class Form2
             bilibili = bilibili & ",0"
         End If
         cm = New OleDb.OleDbCommand
-        cm = New OleDb.OleDbCommand("update qnbase set [q26]='" & bilibili & "' where [q0]=1", cnstr)
+        cm = New OleDb.OleDbCommand("update qnbase set [q26]=? where [q0]=1", cnstr)
+        cm.Parameters.AddWithValue("@q26", bilibili)
         cm.ExecuteNonQuery()
         cnstr.Close()
         cnstr = Nothing
@@ -917,7 +925,8 @@ Partial Public Class Form2
         End If
         Me.T28.Text = X
         Dim cm As New OleDb.OleDbCommand
-        cm = New OleDb.OleDbCommand("update qnbase set [q28]='" & Me.T28.Text & "' where [q0]=1", cnstr)
+        cm = New OleDb.OleDbCommand("update qnbase set [q28]=? where [q0]=1", cnstr)
+        cm.Parameters.AddWithValue("@q28", Me.T28.Text)
         cm.ExecuteNonQuery()
         cnstr.Close()
         cnstr = Nothing
@@ -941,14 +950,16 @@ Partial Public Class Form2
         End If
         Me.T29.Text = X
         Dim cm As New OleDb.OleDbCommand
-        cm = New OleDb.OleDbCommand("update qnbase set [q29]='" & Me.T29.Text & "' where [q0]=1", cnstr)
+        cm = New OleDb.OleDbCommand("update qnbase set [q29]=? where [q0]=1", cnstr)
+        cm.Parameters.AddWithValue("@q29", Me.T29.Text)
         cm.ExecuteNonQuery()
         cnstr.Close()
         cnstr = Nothing
     End Sub
 
     ''' <summary>
-    ''' The draw list: the list file in text mode, the photo folder in picture mode. T119a_CheckedChanged and B2_Click set it.
+    ''' The draw list: the list file in text mode, the photo folder in picture mode.
+    ''' T119a_CheckedChanged and B2_Click set it.
     ''' </summary>
     Private Sub T3_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles T3.TextChanged
         Dim cnstr As New OleDb.OleDbConnection

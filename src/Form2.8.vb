@@ -343,6 +343,7 @@ Partial Public Class Form2
         AdoConn.Close()
         AdoConn = Nothing
     End Sub
+
     ''' <summary>
     ''' Hide-number start; stored like T145, 0 is valid.
     ''' </summary>
@@ -354,8 +355,9 @@ Partial Public Class Form2
         AdoConn.ConnectionString = DB_CnStr()
         AdoConn.Open()
         AdoCmd = New System.Data.OleDb.OleDbCommand
-        strSQL = "update qnbase set [q6]='" & T6.Value & "' where [q0]=1"
+        strSQL = "update qnbase set [q6]=? where [q0]=1"
         AdoCmd = New System.Data.OleDb.OleDbCommand(strSQL, AdoConn)
+        AdoCmd.Parameters.AddWithValue("?", CStr(T6.Value))
         AdoCmd.ExecuteNonQuery()
         AdoConn.Close()
         AdoConn = Nothing
@@ -372,8 +374,9 @@ Partial Public Class Form2
         AdoConn.ConnectionString = DB_CnStr()
         AdoConn.Open()
         AdoCmd = New System.Data.OleDb.OleDbCommand
-        strSQL = "update qnbase set [q7]='" & T7.Value & "' where [q0]=1"
+        strSQL = "update qnbase set [q7]=? where [q0]=1"
         AdoCmd = New System.Data.OleDb.OleDbCommand(strSQL, AdoConn)
+        AdoCmd.Parameters.AddWithValue("?", CStr(T7.Value))
         AdoCmd.ExecuteNonQuery()
         AdoConn.Close()
         AdoConn = Nothing
