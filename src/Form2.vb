@@ -16,7 +16,7 @@ Partial Public Class Form2
     ''' Try. A bad value in any other column, such as a non-numeric counter or an out-of-range
     ''' index, throws out of the handler, and the controls after it keep their designer values.
     ''' </summary>
-    Private Sub Form2_Load(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub Form2_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         ' Default contact text set before the record is read. It is kept unless Q120 holds a
         ' non-empty value.
@@ -116,8 +116,7 @@ Partial Public Class Form2
 
             '添加幸运数字[1]
             If (IsDBNull(rd5("Q13"))) Then
-                ' NULL checks T13 but leaves T42 and T43 with their designer Enabled state. Only a
-                ' stored value sets their Enabled state.
+                ' NULL checks T13; T13_CheckedChanged then disables T42 and T43 and saves "0".
                 Me.T13.Checked = True
             Else
                 If (rd5("Q13") = "0") Then
