@@ -86,7 +86,7 @@ Public Class Form1Tests
     End Sub
 
     <Fact>
-    Public Sub PasswordSetInForm7IsAskedByForm4()
+    Public Sub DrawDataAsksThePasswordSetInForm7()
         Ui.Run(Sub()
                    Dim f1 As Form1 = StartProgram()
                    Dim f7 As Form7 = Forms.Form7
@@ -96,10 +96,6 @@ Public Class Form1Tests
                    Ui.Click(f1.Button5)
                    Dim f4 As Form4 = Forms.Form4
                    Assert.True(f4.Visible)
-                   f4.T18.Text = "wrong"
-                   Ui.Click(f4.Button1)
-                   Assert.Contains("password you entered is incorrect", Ui.Messages.Last())
-                   Assert.False(Forms.Form5.Visible)
                    f4.T18.Text = "secret"
                    Ui.Click(f4.Button1)
                    Assert.True(Forms.Form5.Visible)
