@@ -213,7 +213,6 @@ Public Class Form8
             Else
                 PlayFile(qnWavPath)
             End If
-            PlayFileLoop(qnWavPath)
 
 
             '-------------------------------------------------

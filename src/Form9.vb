@@ -429,6 +429,8 @@ Public Class Form9
                     L113.Left = myOleDbDataReader("Q116")
                 End If
             End If
+            ' Q149 shows L113 as Q148 shows L109: only "0" shows it.
+            L113.Visible = Not IsDBNull(myOleDbDataReader("Q149")) AndAlso myOleDbDataReader("Q149") = "0"
 
         End If
 
