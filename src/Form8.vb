@@ -885,7 +885,7 @@ Public Class Form8
             ' Panel2 coordinates, so the list starts Panel2.Top px below the panel's top edge
             ' until the first tick moves it.
             Panel1.Top = Panel2.Top
-            Panel1.Left = Panel2.Left
+            Panel1.Left = 0
             'color-------------------
 
             Try
