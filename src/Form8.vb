@@ -1652,6 +1652,8 @@ Public Class Form8
         ' Records the grab point in the control's own coordinates.
         MousX = e.X
         MousY = e.Y
+        CurrX = L45.Left
+        CurrY = L45.Top
         MovBoll_L45 = True
     End Sub
     Private Sub L45_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles L45.MouseMove
@@ -1664,8 +1666,8 @@ Public Class Form8
         End If
     End Sub
     ''' <summary>
-    ''' CurrX/CurrY are shared by all drag handlers. The value saved is the last position computed
-    ''' by any MouseMove.
+    ''' CurrX/CurrY are shared by all drag handlers. MouseDown sets them to the control's place, so
+    ''' a click without a move saves the place unchanged.
     ''' </summary>
     Private Sub L45_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles L45.MouseUp
         MovBoll_L45 = False
@@ -1703,6 +1705,8 @@ Public Class Form8
     Private Sub L50_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles L50.MouseDown
         MousX = e.X
         MousY = e.Y
+        CurrX = L50.Left
+        CurrY = L50.Top
         MovBoll_L50 = True
     End Sub
     Private Sub L50_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles L50.MouseMove
@@ -1720,6 +1724,8 @@ Public Class Form8
     Private Sub L67_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles L67.MouseDown
         MousX = e.X
         MousY = e.Y
+        CurrX = L67.Left
+        CurrY = L67.Top
         MovBoll_L67 = True
     End Sub
     Private Sub L67_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles L67.MouseMove
@@ -1737,6 +1743,8 @@ Public Class Form8
     Private Sub L9_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles L9.MouseDown
         MousX = e.X
         MousY = e.Y
+        CurrX = L9.Left
+        CurrY = L9.Top
         MovBoll_L9 = True
     End Sub
     Private Sub L9_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles L9.MouseMove
@@ -1754,6 +1762,8 @@ Public Class Form8
     Private Sub LDate_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles LDate.MouseDown
         MousX = e.X
         MousY = e.Y
+        CurrX = LDate.Left
+        CurrY = LDate.Top
         MovBoll_LDate = True
     End Sub
     Private Sub LDate_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles LDate.MouseMove
@@ -1771,6 +1781,8 @@ Public Class Form8
     Private Sub Panel2_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Panel2.MouseDown
         MousX = e.X
         MousY = e.Y
+        CurrX = Panel2.Left
+        CurrY = Panel2.Top
         MovBoll_Panel2 = True
     End Sub
     Private Sub Panel2_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Panel2.MouseMove
@@ -2094,6 +2106,8 @@ Public Class Form8
     Private Sub PLogo_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles PLogo.MouseDown
         MousX = e.X
         MousY = e.Y
+        CurrX = PLogo.Left
+        CurrY = PLogo.Top
         MovBoll_PLogo = True
     End Sub
     Private Sub PLogo_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles PLogo.MouseMove

@@ -531,6 +531,8 @@ Public Class Form9
     Private Sub PLogo_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles PLogo.MouseDown
         MousX = e.X
         MousY = e.Y
+        CurrX = PLogo.Left
+        CurrY = PLogo.Top
         MovBoll_PLogo = True
     End Sub
 
@@ -544,7 +546,7 @@ Public Class Form9
     End Sub
 
     ''' <summary>
-    ''' Saves the position last computed by MouseMove, top first, then left.
+    ''' Saves the position that MouseDown took and MouseMove moved, top first, then left.
     ''' </summary>
     Private Sub PLogo_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles PLogo.MouseUp
         MovBoll_PLogo = False
@@ -577,6 +579,8 @@ Public Class Form9
     Private Sub L109_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles L109.MouseDown
         MousX = e.X
         MousY = e.Y
+        CurrX = L109.Left
+        CurrY = L109.Top
         MovBoll_L109 = True
     End Sub
 
@@ -595,6 +599,8 @@ Public Class Form9
     Private Sub L113_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles L113.MouseDown
         MousX = e.X
         MousY = e.Y
+        CurrX = L113.Left
+        CurrY = L113.Top
         MovBoll_L113 = True
     End Sub
 
