@@ -18,19 +18,25 @@ Public Class Ui
     Shared Sub New()
         Dim ready As New ManualResetEvent(False)
         Dim made As Control = Nothing
+        Dim failure As Exception = Nothing
         Dim t As New Thread(Sub()
-                                made = New Control()
-                                Dim handle As IntPtr = made.Handle
-                                Dim answerer As New System.Windows.Forms.Timer With {.Interval = 50}
-                                AddHandler answerer.Tick, AddressOf AnswerMessageBoxes
-                                answerer.Start()
+                                Try
+                                    made = New Control()
+                                    Dim handle As IntPtr = made.Handle
+                                    Dim answerer As New System.Windows.Forms.Timer With {.Interval = 50}
+                                    AddHandler answerer.Tick, AddressOf AnswerMessageBoxes
+                                    answerer.Start()
+                                Catch ex As Exception
+                                    failure = ex
+                                End Try
                                 ready.Set()
-                                Application.Run()
+                                If failure Is Nothing Then Application.Run()
                             End Sub)
         t.IsBackground = True
         t.SetApartmentState(ApartmentState.STA)
         t.Start()
         ready.WaitOne()
+        If failure IsNot Nothing Then Throw New InvalidOperationException("No window can be made (is there a display?)", failure)
         host = made
         AddHandler AppDomain.CurrentDomain.ProcessExit, Sub()
                                                             host.Invoke(New MethodInvoker(AddressOf Application.ExitThread))
