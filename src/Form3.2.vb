@@ -74,7 +74,7 @@ Partial Public Class Form3
 
 
 #Region "键盘事件，抽奖，显示获奖者信息"
-    Private Sub Form3_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub Form3_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyUp
 
         ' The draw keys are checked before the ChouJiangKaiGuan test, so they work whether or not
         ' the switch is on.

@@ -5,7 +5,7 @@ Partial Public Class Form3
     Inherits System.Windows.Forms.Form
 
     '窗体加载过程
-    Private Sub Form3_Load(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Form3_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' Key events reach the form before its child controls.
         Me.KeyPreview = True
         Me.Focus()
@@ -19,6 +19,8 @@ Partial Public Class Form3
         LieShu = 4 '抽奖列数
         ChouJiangKaiGuan = True '随机创建抽奖号码
         ChaRuBool = False '抽奖基本设置是否发生了改变
+        ChouJiangBaoHuBool = True
+        BaoHuShiJianBool = True
         QiDongShu = 0
 
         Randomize()                     'Makes Rnd() real random
@@ -36,6 +38,7 @@ Partial Public Class Form3
         CDKey()
         '故障计时
         Timer4.Enabled = True
+        Timer2.Enabled = True
         Panel3.Visible = False
         Panel7.Visible = False '开始按钮隐藏
         Panel10.Visible = False '背景图片
@@ -72,7 +75,7 @@ Partial Public Class Form3
 
             Try
                 ' An empty choice or "Current screen" leaves the form where Windows placed it. Any
-                ' other text is parsed for a screen index at its second character.
+                ' other text is parsed for a screen index at its first character.
                 If Form1.ComboBox1.Text = "Current screen" Or Form1.ComboBox1.Text = "" Then
                 ElseIf Form1.ComboBox1.Text = "Main screen" Then
                     Me.Left = (Screen.AllScreens(0).Bounds.Width - Me.Width) / 2 '20 
@@ -81,7 +84,7 @@ Partial Public Class Form3
                     Dim DYiXianShi As Integer
                     ' Only one digit is read, so screen indexes above 9 cannot be chosen. A
                     ' non-digit or an index beyond AllScreens is swallowed by the Catch below.
-                    DYiXianShi = CInt(Mid(Form1.ComboBox1.Text, 2, 1))
+                    DYiXianShi = CInt(Mid(Form1.ComboBox1.Text, 1, 1))
                     Me.StartPosition = FormStartPosition.Manual
                     Me.Left = Screen.AllScreens(DYiXianShi).Bounds.Left + (Screen.AllScreens(DYiXianShi).Bounds.Width - Me.Width) / 2 '20
                     Me.Top = (Screen.AllScreens(DYiXianShi).Bounds.Height - Me.Height) / 2
@@ -683,6 +686,7 @@ Partial Public Class Form3
                     ' ReDim Preserve on either variable gives it its own array. The shengyu.txt
                     ' load below does this.
                     ChouJiangMingDanShengYuArr = ChouJiangMingDanArr
+                    ReDim ChouJiangMingDanZhongArr(-1)
                     '获取文字图片抽奖名单已保存备用
                     If WenOrImg = False Then
                         ChouJiangMingDanShengYuIMGArr = ChouJiangMingDanIMGArr

@@ -468,7 +468,7 @@ BuildList:
         Timer5.Enabled = False
 
     End Sub
-    Private Sub Form3_MouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub Form3_MouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseClick
 
         If e.Button = Windows.Forms.MouseButtons.Right Then
             MRight.Visible = True

@@ -81,7 +81,7 @@ Partial Public Class Form3
     ''' Closing is refused only when ChouJiangKaiGuan is False and Panel10 is hidden. In every other
     ''' case the pictures are released and closing goes ahead.
     ''' </summary>
-    Private Sub Form3_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs)
+    Private Sub Form3_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         If ChouJiangKaiGuan = False Then
             If Panel10.Visible = False Then
                 MsgBox("The draw is going on, please stop after the closure.")
