@@ -7,6 +7,7 @@ Partial Public Class Form3
     ''' The grab offset inside the control is kept so the control does not jump to the pointer.
     ''' </summary>
     Private Sub LZhuangTai_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles LZhuangTai.MouseDown
+        CurrX = LZhuangTai.Left : CurrY = LZhuangTai.Top
         MousX = e.X
         MousY = e.Y
         MovBoll_LZhuangTai = True
@@ -25,12 +26,13 @@ Partial Public Class Form3
 
     Private Sub LZhuangTai_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles LZhuangTai.MouseUp
         MovBoll_LZhuangTai = False
-        ' CurrX and CurrY are shared by every drag handler, so the values saved are the ones set
-        ' by the last MouseMove on any control.
+        ' CurrX and CurrY start at the label's place on MouseDown, so a click without a move saves
+        ' the place it already has.
         WeiZhiTopLeft("q86", "q87", CurrY, CurrX)
     End Sub
 
     Private Sub PanelButton_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles PanelButton.MouseDown
+        CurrX = PanelButton.Left : CurrY = PanelButton.Top
         MousX = e.X
         MousY = e.Y
         MovBoll_PanelButton = True
@@ -63,6 +65,7 @@ Partial Public Class Form3
     End Sub
 
     Private Sub Panel2_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Panel2.MouseDown
+        CurrX = Panel2.Left : CurrY = Panel2.Top
         MousX = e.X
         MousY = e.Y
         MovBoll_Panel2 = True
@@ -82,6 +85,7 @@ Partial Public Class Form3
     End Sub
 
     Private Sub LJXName_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles LJXName.MouseDown
+        CurrX = LJXName.Left : CurrY = LJXName.Top
         MousX = e.X
         MousY = e.Y
         MovBoll_LJXName = True
@@ -105,6 +109,7 @@ Partial Public Class Form3
     End Sub
 
     Private Sub LJPName_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles LJPName.MouseDown
+        CurrX = LJPName.Left : CurrY = LJPName.Top
         MousX = e.X
         MousY = e.Y
         MovBoll_LJPName = True
@@ -126,6 +131,7 @@ Partial Public Class Form3
     End Sub
 
     Private Sub LJPImg_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles LJPImg.MouseDown
+        CurrX = LJPImg.Left : CurrY = LJPImg.Top
         MousX = e.X
         MousY = e.Y
         MovBoll_LJPImg = True
@@ -147,6 +153,7 @@ Partial Public Class Form3
     End Sub
 
     Private Sub PLogo_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles PLogo.MouseDown
+        CurrX = PLogo.Left : CurrY = PLogo.Top
         MousX = e.X
         MousY = e.Y
         MovBoll_PLogo = True
