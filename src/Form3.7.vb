@@ -125,7 +125,7 @@ Partial Public Class Form3
 
             Else
                 Do
-                    j = Int(Rnd() * UBound(ChouJiangMingDanShengYuArr) + 1)
+                    j = Int(Rnd() * (UBound(ChouJiangMingDanShengYuArr) + 1))
                 Loop While InStr(ZhongShengYuStr, "^" & j & "^") <> 0
                 ZhongShengYuStr = ZhongShengYuStr & j & "^"
                 ZhongArr(i) = ChouJiangMingDanShengYuArr(j)
