@@ -530,9 +530,11 @@ Partial Public Class Form3
             If IsDBNull(myReader.Item("Q3")) Then '4
                 MsgBox("Current draw list is empty!" & vbCrLf & "Please set the drawing list!" & vbCrLf & "mutator:[Draw set]-[Basic setting]-[Draw list]" & vbCrLf & vbCrLf & LianXi)
                 Me.Close()
+                Exit Sub
             ElseIf myReader.Item("Q3") = "" Then
                 MsgBox("Current draw list is empty!" & vbCrLf & "Please set the drawing list!" & vbCrLf & "mutator:[Draw set]-[Basic setting]-[Draw list]" & vbCrLf & vbCrLf & LianXi)
                 Me.Close()
+                Exit Sub
             Else
                 ' In picture mode the Q3 value is joined to the startup path. In text mode it is
                 ' used as given. Either way it is read relative to the startup folder below.
@@ -696,6 +698,7 @@ Partial Public Class Form3
                 Catch ex As Exception
                     MsgBox(ex.Message & vbCrLf & "Draw list is incorrect, please set the correct" & vbCrLf & vbCrLf & LianXi)
                     Me.Close()
+                    Exit Sub
                 End Try
             End If
 
