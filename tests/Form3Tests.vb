@@ -198,6 +198,7 @@ Public Class Form3Tests
                    Assert.Equal(3, all.Distinct().Count())
                    Assert.Equal(1L, Ui.Scalar("select count(*) from shuju where Q7='2'"))
                    f3.Close()
+                   Ui.Wait(1000) ' the draw key counts whole seconds
                    Ui.Answers.Enqueue(DialogResult.Yes)
                    Ui.Click(f1.Button4)
                    f3 = Forms.Form3

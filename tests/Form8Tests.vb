@@ -16,19 +16,20 @@ Public Class Form8Tests
     End Property
 
     ''' <summary>
-    ''' Does what the draw screen's key does: F7 (the prize drawn last) and F8 (all prizes) write
-    ''' Config.txt as Form3 does and show Form8; F1 shows Form9. For now the forms are opened directly.
+    ''' A key of the draw screen, from the program's start: Form1's Start draw opens Form3 on the
+    ''' finished draw of DrawKey in the given mode; F7 shows the prize of the last round (which the
+    ''' round leaves in YiChouWanJiang), F8 all prizes, F1 the cover page.
     ''' </summary>
     Private Shared Function Press(ByVal key As Keys, Optional ByVal mode As String = "TextDraw", Optional ByVal lastPrize As Integer = 1) As Form
-        If key = Keys.F1 Then
-            Forms.Form9.Show()
-            Return Forms.Form9
-        End If
-        Using w As New StreamWriter(Path.Combine(Application.StartupPath, "shuju/Config.txt"), False, System.Text.Encoding.UTF8)
-            w.Write(DrawKey & vbNewLine & mode & vbNewLine & If(key = Keys.F7, lastPrize, 0))
-        End Using
-        Forms.Form8.Show()
-        Return Forms.Form8
+        Dim picture As Boolean = mode = "PictureDraw"
+        Sql("update qnbase set q90='" & DrawKey & "',q91='-2',q119='" & If(picture, "1", "0") & "',q3='" & If(picture, "/shuju/tu/", "shuju/hao.txt") & "'")
+        Dim f1 As Form1 = Forms.Form1
+        f1.Show()
+        Ui.Click(f1.Button2)
+        Dim f3 As Form3 = Forms.Form3
+        GetType(Form3).GetField("YiChouWanJiang", BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(f3, lastPrize)
+        Raise(f3, "KeyUp", New KeyEventArgs(key))
+        Return If(key = Keys.F1, CType(Forms.Form9, Form), Forms.Form8)
     End Function
 
     ''' <summary>Runs SQL on the program's database, made from db.sql first as the program makes it.</summary>
@@ -99,6 +100,24 @@ Public Class Form8Tests
                    f.Close()
                    f = Press(Keys.F8)
                    Assert.Equal({"Li Na", "Wang Fang", "Zhang Wei"}, Shown(f).Where(Function(t) Not t.Contains("（")))
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub EndOfTheDrawOffersTheResultsAsQ93AndQ94Say()
+        Ui.Run(Sub()
+                   Sql("update qnbase set q93='0',q94='0'")
+                   Dim f1 As Form1 = Forms.Form1
+                   f1.Show()
+                   Ui.Click(f1.Button2)
+                   Dim f3 As Form3 = Forms.Form3
+                   Raise(f3, "KeyUp", New KeyEventArgs(Keys.Space))
+                   Raise(f3, "KeyUp", New KeyEventArgs(Keys.Space))
+                   Ui.Wait(350)
+                   Ui.Answers.Enqueue(DialogResult.Yes)
+                   Raise(f3, "KeyUp", New KeyEventArgs(Keys.Space))
+                   Assert.Contains("view the results", Ui.Messages.Last())
+                   Assert.Equal({CStr(Ui.Scalar("select Q4 from shuju"))}, Shown(Forms.Form8).Skip(1))
                End Sub)
     End Sub
 
