@@ -139,7 +139,9 @@ Partial Public Class Form3
     End Sub
     Private Sub JX_MouseDown(sender As Object, e As MouseEventArgs)
         ' A move of 0 records where cell 0 is, so a click without a move saves the grid where it is.
-        CurrX = 0 : CurrY = 0 : IsJXTopLeft(Panel1.Controls)
+        CurrX = 0
+        CurrY = 0
+        IsJXTopLeft(Panel1.Controls)
         MousX = e.X
         MousY = e.Y
         MovBoll_Jiang = True

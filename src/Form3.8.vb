@@ -557,7 +557,8 @@ BuildList:
     End Sub
 
     Private Sub L20_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles L20.MouseDown
-        CurrX = L20.Left : CurrY = L20.Top
+        CurrX = L20.Left
+        CurrY = L20.Top
         MousX = e.X
         MousY = e.Y
         MovBoll_L20 = True
@@ -599,7 +600,8 @@ BuildList:
 
     Private Sub L25_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles L25.MouseDown
         ' Shares MousX and MousY with the L20 drag.
-        CurrX = L25.Left : CurrY = L25.Top
+        CurrX = L25.Left
+        CurrY = L25.Top
         MousX = e.X
         MousY = e.Y
         MovBoll_L25 = True

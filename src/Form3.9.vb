@@ -7,7 +7,8 @@ Partial Public Class Form3
     ''' The grab offset inside the control is kept so the control does not jump to the pointer.
     ''' </summary>
     Private Sub LZhuangTai_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles LZhuangTai.MouseDown
-        CurrX = LZhuangTai.Left : CurrY = LZhuangTai.Top
+        CurrX = LZhuangTai.Left
+        CurrY = LZhuangTai.Top
         MousX = e.X
         MousY = e.Y
         MovBoll_LZhuangTai = True
@@ -32,7 +33,8 @@ Partial Public Class Form3
     End Sub
 
     Private Sub PanelButton_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles PanelButton.MouseDown
-        CurrX = PanelButton.Left : CurrY = PanelButton.Top
+        CurrX = PanelButton.Left
+        CurrY = PanelButton.Top
         MousX = e.X
         MousY = e.Y
         MovBoll_PanelButton = True
@@ -65,7 +67,8 @@ Partial Public Class Form3
     End Sub
 
     Private Sub Panel2_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Panel2.MouseDown
-        CurrX = Panel2.Left : CurrY = Panel2.Top
+        CurrX = Panel2.Left
+        CurrY = Panel2.Top
         MousX = e.X
         MousY = e.Y
         MovBoll_Panel2 = True
@@ -85,7 +88,8 @@ Partial Public Class Form3
     End Sub
 
     Private Sub LJXName_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles LJXName.MouseDown
-        CurrX = LJXName.Left : CurrY = LJXName.Top
+        CurrX = LJXName.Left
+        CurrY = LJXName.Top
         MousX = e.X
         MousY = e.Y
         MovBoll_LJXName = True
@@ -109,7 +113,8 @@ Partial Public Class Form3
     End Sub
 
     Private Sub LJPName_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles LJPName.MouseDown
-        CurrX = LJPName.Left : CurrY = LJPName.Top
+        CurrX = LJPName.Left
+        CurrY = LJPName.Top
         MousX = e.X
         MousY = e.Y
         MovBoll_LJPName = True
@@ -131,7 +136,8 @@ Partial Public Class Form3
     End Sub
 
     Private Sub LJPImg_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles LJPImg.MouseDown
-        CurrX = LJPImg.Left : CurrY = LJPImg.Top
+        CurrX = LJPImg.Left
+        CurrY = LJPImg.Top
         MousX = e.X
         MousY = e.Y
         MovBoll_LJPImg = True
@@ -153,7 +159,8 @@ Partial Public Class Form3
     End Sub
 
     Private Sub PLogo_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles PLogo.MouseDown
-        CurrX = PLogo.Left : CurrY = PLogo.Top
+        CurrX = PLogo.Left
+        CurrY = PLogo.Top
         MousX = e.X
         MousY = e.Y
         MovBoll_PLogo = True
