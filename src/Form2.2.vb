@@ -427,6 +427,14 @@ Partial Public Class Form2
         DB_CnStr = "Provider=Microsoft.Jet.OLEDB.4.0" & ";Data Source=" & Application.StartupPath & "./db.mdb" & ";Jet OLEDB:Database Password=YOUR_DB_PASSWORD"
     End Function
 
+    ''' <summary>
+    ''' True where CInt can take the text: IsNumeric accepts it and it rounds, as CInt does, into the
+    ''' Integer range. The numeric boxes treat any other text, such as an over-long number, as not a number.
+    ''' </summary>
+    Private Function FitsInteger(ByVal v As String) As Boolean
+        Return IsNumeric(v) AndAlso Math.Round(CDbl(v)) >= Integer.MinValue AndAlso Math.Round(CDbl(v)) <= Integer.MaxValue
+    End Function
+
     Private Sub btnMove_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnMove.Click
         ' At least one prize must remain, so deleting is refused while the list has one item or
         ' fewer.

@@ -107,14 +107,13 @@ Partial Public Class Form2
         If IsDBNull(TempV) Then
             TempV = ""
         Else
-            ' Any non-numeric entry, including an empty box, is cleared and saved as an empty
-            ' string.
-            If IsNumeric(TempV) = False Then
+            ' Any non-numeric entry, including an empty box or a number outside the Integer range,
+            ' is cleared and saved as an empty string.
+            If FitsInteger(TempV) = False Then
                 TempV = ""
             Else
                 ' CInt rounds to the nearest integer with ties to even, so "2.5" is stored as 2
-                ' and "3.5" as 4. A number outside the Integer range throws OverflowException,
-                ' which nothing here catches.
+                ' and "3.5" as 4.
                 TempV = CInt(TempV)
             End If
         End If
@@ -139,7 +138,7 @@ Partial Public Class Form2
         If IsDBNull(TempV) Then
             TempV = ""
         Else
-            If IsNumeric(TempV) = False Then
+            If FitsInteger(TempV) = False Then
                 TempV = ""
             Else
                 ' Same normalization as TJ14: non-numeric becomes empty, numbers are rounded by
@@ -165,7 +164,7 @@ Partial Public Class Form2
         If IsDBNull(TempV) Then
             TempV = ""
         Else
-            If IsNumeric(TempV) = False Then
+            If FitsInteger(TempV) = False Then
                 TempV = ""
             Else
                 ' Same normalization as TJ14, saved to q16.
@@ -190,7 +189,7 @@ Partial Public Class Form2
         If IsDBNull(TempV) Then
             TempV = ""
         Else
-            If IsNumeric(TempV) = False Then
+            If FitsInteger(TempV) = False Then
                 TempV = ""
             Else
                 ' Same normalization as TJ14, saved to q17.
@@ -305,7 +304,7 @@ Partial Public Class Form2
         If IsDBNull(TempV) Then
             TempV = ""
         Else
-            If IsNumeric(TempV) = False Then
+            If FitsInteger(TempV) = False Then
                 TempV = ""
             Else
                 ' Same normalization as TJ14, saved to q22.
@@ -330,7 +329,7 @@ Partial Public Class Form2
         If IsDBNull(TempV) Then
             TempV = ""
         Else
-            If IsNumeric(TempV) = False Then
+            If FitsInteger(TempV) = False Then
                 TempV = ""
             Else
                 ' Same normalization as TJ14, saved to q23.
@@ -415,7 +414,7 @@ Partial Public Class Form2
         If IsDBNull(TempV) Then
             TempV = ""
         Else
-            If IsNumeric(TempV) = False Then
+            If FitsInteger(TempV) = False Then
                 TempV = ""
             Else
                 ' Same normalization as TJ14, saved to q27.
@@ -445,7 +444,7 @@ Partial Public Class Form2
             ElseIf TempV = "r" Then
                 TempV = "r"
             Else
-                If IsNumeric(TempV) = False Then
+                If FitsInteger(TempV) = False Then
                     TempV = "r"
                 Else
                     ' Numeric entries are rounded by CInt as in TJ14.
@@ -538,7 +537,7 @@ Partial Public Class Form2
         If IsDBNull(TempV) Then
             TempV = ""
         Else
-            If IsNumeric(TempV) = False Then
+            If FitsInteger(TempV) = False Then
                 TempV = ""
             Else
                 TempV = CInt(TempV)
@@ -564,7 +563,7 @@ Partial Public Class Form2
         If IsDBNull(TempV) Then
             TempV = ""
         Else
-            If IsNumeric(TempV) = False Then
+            If FitsInteger(TempV) = False Then
                 TempV = ""
             Else
                 TempV = CInt(TempV)
@@ -590,7 +589,7 @@ Partial Public Class Form2
         If IsDBNull(TempV) Then
             TempV = ""
         Else
-            If IsNumeric(TempV) = False Then
+            If FitsInteger(TempV) = False Then
                 TempV = ""
             Else
                 TempV = CInt(TempV)
@@ -622,7 +621,7 @@ Partial Public Class Form2
             ElseIf TempV = "r" Then
                 TempV = "r"
             Else
-                If IsNumeric(TempV) = False Then
+                If FitsInteger(TempV) = False Then
                     TempV = "r"
                 Else
                     TempV = CInt(TempV)

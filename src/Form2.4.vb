@@ -199,9 +199,8 @@ Partial Public Class Form2
             tmp = ""
         Else
             ' Non-numeric text becomes "". Numbers are rounded by CInt to the nearest even value,
-            ' so "3.6" gives 4 and "2.5" gives 2. Text beyond the Integer range throws
-            ' OverflowException.
-            If Not IsNumeric(tmp) Then tmp = "" Else tmp = CInt(tmp)
+            ' so "3.6" gives 4 and "2.5" gives 2. Text beyond the Integer range becomes "" too.
+            If Not FitsInteger(tmp) Then tmp = "" Else tmp = CInt(tmp)
         End If
         ' If the text changed, this assignment raises TextChanged again. The nested call runs
         ' while this connection is still open and saves the same normalised value.
@@ -228,7 +227,7 @@ Partial Public Class Form2
             tmp = ""
         Else
             ' Same normalisation as T59_TextChanged.
-            If Not IsNumeric(tmp) Then tmp = "" Else tmp = CInt(tmp)
+            If Not FitsInteger(tmp) Then tmp = "" Else tmp = CInt(tmp)
         End If
         T60.Text = tmp
 
@@ -251,7 +250,7 @@ Partial Public Class Form2
         If IsDBNull(tmp) Then
             tmp = ""
         Else
-            If Not IsNumeric(tmp) Then tmp = "" Else tmp = CInt(tmp)
+            If Not FitsInteger(tmp) Then tmp = "" Else tmp = CInt(tmp)
         End If
         T61.Text = tmp
 
@@ -274,7 +273,7 @@ Partial Public Class Form2
         If IsDBNull(tmp) Then
             tmp = ""
         Else
-            If Not IsNumeric(tmp) Then tmp = "" Else tmp = CInt(tmp)
+            If Not FitsInteger(tmp) Then tmp = "" Else tmp = CInt(tmp)
         End If
         T62.Text = tmp
 
@@ -410,7 +409,7 @@ Partial Public Class Form2
             tmp = ""
         Else
             ' Same normalisation as T59_TextChanged.
-            If Not IsNumeric(tmp) Then tmp = "" Else tmp = CInt(tmp)
+            If Not FitsInteger(tmp) Then tmp = "" Else tmp = CInt(tmp)
         End If
         T78.Text = tmp
 
@@ -433,7 +432,7 @@ Partial Public Class Form2
         If IsDBNull(tmp) Then
             tmp = ""
         Else
-            If Not IsNumeric(tmp) Then tmp = "" Else tmp = CInt(tmp)
+            If Not FitsInteger(tmp) Then tmp = "" Else tmp = CInt(tmp)
         End If
         T79.Text = tmp
 
@@ -456,7 +455,7 @@ Partial Public Class Form2
         If IsDBNull(tmp) Then
             tmp = ""
         Else
-            If Not IsNumeric(tmp) Then tmp = "" Else tmp = CInt(tmp)
+            If Not FitsInteger(tmp) Then tmp = "" Else tmp = CInt(tmp)
         End If
         T80.Text = tmp
 
@@ -479,7 +478,7 @@ Partial Public Class Form2
         If IsDBNull(tmp) Then
             tmp = ""
         Else
-            If Not IsNumeric(tmp) Then tmp = "" Else tmp = CInt(tmp)
+            If Not FitsInteger(tmp) Then tmp = "" Else tmp = CInt(tmp)
         End If
         T81.Text = tmp
 
@@ -604,7 +603,7 @@ Partial Public Class Form2
             tmp = ""
         Else
             ' Same normalisation as T59_TextChanged.
-            If Not IsNumeric(tmp) Then tmp = "" Else tmp = CInt(tmp)
+            If Not FitsInteger(tmp) Then tmp = "" Else tmp = CInt(tmp)
         End If
         T86.Text = tmp
 
@@ -627,7 +626,7 @@ Partial Public Class Form2
         If IsDBNull(tmp) Then
             tmp = ""
         Else
-            If Not IsNumeric(tmp) Then tmp = "" Else tmp = CInt(tmp)
+            If Not FitsInteger(tmp) Then tmp = "" Else tmp = CInt(tmp)
         End If
         T87.Text = tmp
 
@@ -683,7 +682,7 @@ Partial Public Class Form2
         Else
             ' Same normalisation as T59_TextChanged. Its result is saved whether or not T46 has
             ' disabled this box.
-            If Not IsNumeric(tmp) Then tmp = "" Else tmp = CInt(tmp)
+            If Not FitsInteger(tmp) Then tmp = "" Else tmp = CInt(tmp)
         End If
         T47.Text = tmp
 
@@ -778,7 +777,7 @@ Partial Public Class Form2
             tmp = ""
         Else
             ' Same normalisation as T59_TextChanged.
-            If Not IsNumeric(tmp) Then tmp = "" Else tmp = CInt(tmp)
+            If Not FitsInteger(tmp) Then tmp = "" Else tmp = CInt(tmp)
         End If
         T42.Text = tmp
 

@@ -5,8 +5,8 @@ Partial Public Class Form2
     ''' <summary>
     ''' This is a numeric field. Text that IsNumeric accepts is rounded by CInt, and anything else
     ''' clears the box. For example, "3.6" becomes "4", "2.5" becomes "2" because CInt rounds halves
-    ''' to even, and "abc" or a lone "-" becomes "". A value outside the Integer range makes CInt
-    ''' throw OverflowException, which is not caught here.
+    ''' to even, and "abc" or a lone "-" becomes "". A value outside the Integer range becomes ""
+    ''' too.
     ''' </summary>
     Private Sub T48_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles T48.TextChanged
         Dim cnstr As New OleDb.OleDbConnection
@@ -16,7 +16,7 @@ Partial Public Class Form2
         X = Me.T48.Text
         If IsDBNull(X) Then
             X = ""
-        ElseIf Not IsNumeric(X) Then
+        ElseIf Not FitsInteger(X) Then
             X = ""
         Else
             X = CInt(X)
@@ -186,7 +186,7 @@ Partial Public Class Form2
         X = Me.T33.Text
         If IsDBNull(X) Then
             X = ""
-        ElseIf Not IsNumeric(X) Then
+        ElseIf Not FitsInteger(X) Then
             X = ""
         Else
             X = CInt(X)
@@ -210,7 +210,7 @@ Partial Public Class Form2
         X = Me.T27.Text
         If IsDBNull(X) Then
             X = ""
-        ElseIf Not IsNumeric(X) Then
+        ElseIf Not FitsInteger(X) Then
             X = ""
         Else
             X = CInt(X)
@@ -299,7 +299,7 @@ Partial Public Class Form2
         X = Me.T70.Text
         If IsDBNull(X) Then
             X = ""
-        ElseIf Not IsNumeric(X) Then
+        ElseIf Not FitsInteger(X) Then
             X = ""
         Else
             X = CInt(X)
@@ -323,7 +323,7 @@ Partial Public Class Form2
         X = Me.T71.Text
         If IsDBNull(X) Then
             X = ""
-        ElseIf Not IsNumeric(X) Then
+        ElseIf Not FitsInteger(X) Then
             X = ""
         Else
             X = CInt(X)
@@ -411,7 +411,7 @@ Partial Public Class Form2
         X = Me.T68.Text
         If IsDBNull(X) Then
             X = ""
-        ElseIf Not IsNumeric(X) Then
+        ElseIf Not FitsInteger(X) Then
             X = ""
         Else
             X = CInt(X)
@@ -435,7 +435,7 @@ Partial Public Class Form2
         X = Me.T69.Text
         If IsDBNull(X) Then
             X = ""
-        ElseIf Not IsNumeric(X) Then
+        ElseIf Not FitsInteger(X) Then
             X = ""
         Else
             X = CInt(X)
@@ -523,7 +523,7 @@ Partial Public Class Form2
         X = Me.T11.Text
         If IsDBNull(X) Then
             X = ""
-        ElseIf Not IsNumeric(X) Then
+        ElseIf Not FitsInteger(X) Then
             X = ""
         Else
             X = CInt(X)
@@ -547,7 +547,7 @@ Partial Public Class Form2
         X = Me.T12.Text
         If IsDBNull(X) Then
             X = ""
-        ElseIf Not IsNumeric(X) Then
+        ElseIf Not FitsInteger(X) Then
             X = ""
         Else
             X = CInt(X)
@@ -642,7 +642,7 @@ Partial Public Class Form2
         X = Me.T43.Text
         If IsDBNull(X) Then
             X = ""
-        ElseIf Not IsNumeric(X) Then
+        ElseIf Not FitsInteger(X) Then
             X = ""
         Else
             X = CInt(X)
@@ -802,7 +802,7 @@ Partial Public Class Form2
         X = Me.T23.Text
         If IsDBNull(X) Then
             X = ""
-        ElseIf Not IsNumeric(X) Then
+        ElseIf Not FitsInteger(X) Then
             X = ""
         Else
             X = CInt(X)
@@ -827,7 +827,7 @@ Partial Public Class Form2
         X = Me.T24.Text
         If IsDBNull(X) Then
             X = ""
-        ElseIf Not IsNumeric(X) Then
+        ElseIf Not FitsInteger(X) Then
             X = ""
         Else
             X = CInt(X)
@@ -918,7 +918,7 @@ Partial Public Class Form2
         X = Me.T28.Text
         If IsDBNull(X) Then
             X = ""
-        ElseIf Not IsNumeric(X) Then
+        ElseIf Not FitsInteger(X) Then
             X = ""
         Else
             X = CInt(X)
@@ -943,7 +943,7 @@ Partial Public Class Form2
         X = Me.T29.Text
         If IsDBNull(X) Then
             X = ""
-        ElseIf Not IsNumeric(X) Then
+        ElseIf Not FitsInteger(X) Then
             X = ""
         Else
             X = CInt(X)

@@ -13,11 +13,11 @@ Partial Public Class Form2
         Dim tv0 As String
         ' Text that is not numeric is cleared. Numeric text is rounded to an Integer by CInt,
         ' which rounds halves to even: "2.5" gives "2" and "3.5" gives "4". Numeric text beyond
-        ' the Integer range makes CInt throw before anything is saved.
+        ' the Integer range is cleared too.
         tv0 = T65.Text '判断值是否为整数
         If IsDBNull(tv0) Then
             tv0 = ""
-        ElseIf IsNumeric(tv0) = False Then
+        ElseIf FitsInteger(tv0) = False Then
             tv0 = ""
         Else
             tv0 = CInt(tv0)
@@ -45,7 +45,7 @@ Partial Public Class Form2
         tv0 = T66.Text '判断值是否为整数
         If IsDBNull(tv0) Then
             tv0 = ""
-        ElseIf IsNumeric(tv0) = False Then
+        ElseIf FitsInteger(tv0) = False Then
             tv0 = ""
         Else
             tv0 = CInt(tv0)
@@ -68,7 +68,7 @@ Partial Public Class Form2
         tv0 = T53.Text '判断值是否为整数
         If IsDBNull(tv0) Then
             tv0 = ""
-        ElseIf IsNumeric(tv0) = False Then
+        ElseIf FitsInteger(tv0) = False Then
             tv0 = ""
         Else
             tv0 = CInt(tv0)
@@ -91,7 +91,7 @@ Partial Public Class Form2
         tv0 = T54.Text '判断值是否为整数
         If IsDBNull(tv0) Then
             tv0 = ""
-        ElseIf IsNumeric(tv0) = False Then
+        ElseIf FitsInteger(tv0) = False Then
             tv0 = ""
         Else
             tv0 = CInt(tv0)
@@ -114,7 +114,7 @@ Partial Public Class Form2
         tv0 = T55.Text '判断值是否为整数
         If IsDBNull(tv0) Then
             tv0 = ""
-        ElseIf IsNumeric(tv0) = False Then
+        ElseIf FitsInteger(tv0) = False Then
             tv0 = ""
         Else
             tv0 = CInt(tv0)
@@ -137,7 +137,7 @@ Partial Public Class Form2
         tv0 = T56.Text '判断值是否为整数
         If IsDBNull(tv0) Then
             tv0 = ""
-        ElseIf IsNumeric(tv0) = False Then
+        ElseIf FitsInteger(tv0) = False Then
             tv0 = ""
         Else
             tv0 = CInt(tv0)
@@ -400,7 +400,7 @@ Partial Public Class Form2
         tv0 = TJ43.Text '判断值是否为整数
         If IsDBNull(tv0) Then
             tv0 = ""
-        ElseIf IsNumeric(tv0) = False Then
+        ElseIf FitsInteger(tv0) = False Then
             tv0 = ""
         Else
             tv0 = CInt(tv0)
@@ -423,7 +423,7 @@ Partial Public Class Form2
         tv0 = TJ44.Text '判断值是否为整数
         If IsDBNull(tv0) Then
             tv0 = ""
-        ElseIf IsNumeric(tv0) = False Then
+        ElseIf FitsInteger(tv0) = False Then
             tv0 = ""
         Else
             tv0 = CInt(tv0)
@@ -611,7 +611,7 @@ Partial Public Class Form2
         tv0 = T111.Text '判断值是否为整数
         If IsDBNull(tv0) Then
             tv0 = ""
-        ElseIf IsNumeric(tv0) = False Then
+        ElseIf FitsInteger(tv0) = False Then
             tv0 = ""
         Else
             tv0 = CInt(tv0)
@@ -634,7 +634,7 @@ Partial Public Class Form2
         tv0 = T112.Text '判断值是否为整数
         If IsDBNull(tv0) Then
             tv0 = ""
-        ElseIf IsNumeric(tv0) = False Then
+        ElseIf FitsInteger(tv0) = False Then
             tv0 = ""
         Else
             tv0 = CInt(tv0)
@@ -657,7 +657,7 @@ Partial Public Class Form2
         tv0 = T115.Text '判断值是否为整数
         If IsDBNull(tv0) Then
             tv0 = ""
-        ElseIf IsNumeric(tv0) = False Then
+        ElseIf FitsInteger(tv0) = False Then
             tv0 = ""
         Else
             tv0 = CInt(tv0)
@@ -680,7 +680,7 @@ Partial Public Class Form2
         tv0 = T116.Text '判断值是否为整数
         If IsDBNull(tv0) Then
             tv0 = ""
-        ElseIf IsNumeric(tv0) = False Then
+        ElseIf FitsInteger(tv0) = False Then
             tv0 = ""
         Else
             tv0 = CInt(tv0)

@@ -327,11 +327,9 @@ Partial Public Class Form2
 
         If IsDBNull(T110_As_is) Then
             T110_As_is = ""
-        ElseIf Not IsNumeric(T110_As_is) Then
+        ElseIf Not FitsInteger(T110_As_is) Then
             T110_As_is = ""
         Else
-            ' A number outside the Integer range makes CInt throw, and this handler does not catch
-            ' it.
             T110_As_is = CInt(T110_As_is)
         End If
 
@@ -362,7 +360,7 @@ Partial Public Class Form2
 
         If IsDBNull(T110_As_is) Then
             T110_As_is = ""
-        ElseIf Not IsNumeric(T110_As_is) Then
+        ElseIf Not FitsInteger(T110_As_is) Then
             T110_As_is = ""
         Else
             T110_As_is = CInt(T110_As_is)
@@ -392,7 +390,7 @@ Partial Public Class Form2
 
         If IsDBNull(T110_As_is) Then
             T110_As_is = ""
-        ElseIf Not IsNumeric(T110_As_is) Then
+        ElseIf Not FitsInteger(T110_As_is) Then
             T110_As_is = ""
         Else
             T110_As_is = CInt(T110_As_is)
@@ -422,7 +420,7 @@ Partial Public Class Form2
 
         If IsDBNull(T110_As_is) Then
             T110_As_is = ""
-        ElseIf Not IsNumeric(T110_As_is) Then
+        ElseIf Not FitsInteger(T110_As_is) Then
             T110_As_is = ""
         Else
             T110_As_is = CInt(T110_As_is)
@@ -517,7 +515,7 @@ Partial Public Class Form2
 
         If IsDBNull(T110_As_is) Then
             T110_As_is = ""
-        ElseIf Not IsNumeric(T110_As_is) Then
+        ElseIf Not FitsInteger(T110_As_is) Then
             T110_As_is = ""
         Else
             T110_As_is = CInt(T110_As_is)
@@ -547,7 +545,7 @@ Partial Public Class Form2
 
         If IsDBNull(T110_As_is) Then
             T110_As_is = ""
-        ElseIf Not IsNumeric(T110_As_is) Then
+        ElseIf Not FitsInteger(T110_As_is) Then
             T110_As_is = ""
         Else
             T110_As_is = CInt(T110_As_is)
@@ -577,7 +575,7 @@ Partial Public Class Form2
 
         If IsDBNull(T110_As_is) Then
             T110_As_is = ""
-        ElseIf Not IsNumeric(T110_As_is) Then
+        ElseIf Not FitsInteger(T110_As_is) Then
             T110_As_is = ""
         Else
             T110_As_is = CInt(T110_As_is)
@@ -607,7 +605,7 @@ Partial Public Class Form2
 
         If IsDBNull(T110_As_is) Then
             T110_As_is = ""
-        ElseIf Not IsNumeric(T110_As_is) Then
+        ElseIf Not FitsInteger(T110_As_is) Then
             T110_As_is = ""
         Else
             T110_As_is = CInt(T110_As_is)
@@ -702,7 +700,7 @@ Partial Public Class Form2
 
         If IsDBNull(T110_As_is) Then
             T110_As_is = ""
-        ElseIf Not IsNumeric(T110_As_is) Then
+        ElseIf Not FitsInteger(T110_As_is) Then
             T110_As_is = ""
         Else
             T110_As_is = CInt(T110_As_is)
@@ -732,7 +730,7 @@ Partial Public Class Form2
 
         If IsDBNull(T110_As_is) Then
             T110_As_is = ""
-        ElseIf Not IsNumeric(T110_As_is) Then
+        ElseIf Not FitsInteger(T110_As_is) Then
             T110_As_is = ""
         Else
             T110_As_is = CInt(T110_As_is)
@@ -762,7 +760,7 @@ Partial Public Class Form2
 
         If IsDBNull(T110_As_is) Then
             T110_As_is = ""
-        ElseIf Not IsNumeric(T110_As_is) Then
+        ElseIf Not FitsInteger(T110_As_is) Then
             T110_As_is = ""
         Else
             T110_As_is = CInt(T110_As_is)

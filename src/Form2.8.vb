@@ -16,12 +16,12 @@ Partial Public Class Form2
         If IsDBNull(aa) Then
             aa = ""
         Else
-            ' Anything IsNumeric rejects, including an empty box, is stored as an empty string.
-            If Not IsNumeric(aa) Then
+            ' Anything IsNumeric rejects, including an empty box, and a number outside the Integer
+            ' range are stored as an empty string.
+            If Not FitsInteger(aa) Then
                 aa = ""
             Else
-                ' CInt rounds to an Integer, so "007" becomes "7" and "3.6" becomes "4". A numeric
-                ' value outside the Integer range makes CInt throw before anything is saved.
+                ' CInt rounds to an Integer, so "007" becomes "7" and "3.6" becomes "4".
                 aa = CStr(CInt(aa))
             End If
         End If

@@ -241,6 +241,26 @@ Public Class Form2Tests
     End Sub
 
     <Fact>
+    Public Sub OverLongNumbersInNumericBoxesAreClearedAndTheFormGoesOn()
+        Ui.Run(Sub()
+                   Dim f2 As Form2 = Open()
+                   ' One box of each kind of numeric handler; a number past the Integer range is not a number.
+                   For Each box As TextBox In New TextBox() {f2.T23, f2.T59, f2.T65, f2.T123, f2.T138}
+                       box.Text = "99999999999"
+                       Assert.Equal("", box.Text)
+                       Assert.Equal("", Q("select q" & box.Name.Substring(1) & " from qnbase"))
+                   Next
+                   f2.TJ14.Text = "-99999999999"
+                   Assert.Equal("", Q("select q14 from jiangxiang"))
+                   f2.TJ41.Text = "99999999999"
+                   Assert.Equal("r", Q("select q41 from jiangxiang"))
+                   f2.T23.Text = "12"
+                   Assert.Equal("12", Q("select q23 from qnbase"))
+                   Assert.True(f2.Visible)
+               End Sub)
+    End Sub
+
+    <Fact>
     Public Sub CheckboxesStoreZeroWhenCheckedAndFullScreenLocksSize()
         Ui.Run(Sub()
                    Forms.Form1.Show()
