@@ -62,7 +62,7 @@ Partial Public Class Form2
             ' A file already under the program folder is stored relative to it. Example:
             ' "C:\App\Music\a.wav" with start path "C:\App" becomes "\Music\a.wav", and Right
             ' drops the first character, giving "Music\a.wav".
-            If Microsoft.VisualBasic.Left(tPath, Len(tStartPath)) = tStartPath Then
+            If Microsoft.VisualBasic.Left(tPath, Len(tStartPath) + 1) = tStartPath & Path.DirectorySeparatorChar Then
                 tPath = Microsoft.VisualBasic.Right(Replace(tPath, tStartPath, ""), (Len(Replace(tPath, tStartPath, "")) - 1))
             Else
                 ' A file outside the program folder is copied into Music. The True flag overwrites
@@ -314,7 +314,7 @@ Partial Public Class Form2
         Dim tStartPath As String = Application.StartupPath
         Dim tPath As String = OpenFileDialog1.FileName
         If tPath <> "" Then
-            If Microsoft.VisualBasic.Left(tPath, Len(tStartPath)) = tStartPath Then
+            If Microsoft.VisualBasic.Left(tPath, Len(tStartPath) + 1) = tStartPath & Path.DirectorySeparatorChar Then
                 tPath = Microsoft.VisualBasic.Right(Replace(tPath, tStartPath, ""), (Len(Replace(tPath, tStartPath, "")) - 1))
             Else
                 File.Copy(tPath, Application.StartupPath & "/Music/" & Path.GetFileName(OpenFileDialog1.FileName), True)
@@ -723,7 +723,7 @@ Partial Public Class Form2
         Dim tStartPath As String = Application.StartupPath
         Dim tPath As String = OpenFileDialog1.FileName
         If tPath <> "" Then
-            If Microsoft.VisualBasic.Left(tPath, Len(tStartPath)) = tStartPath Then
+            If Microsoft.VisualBasic.Left(tPath, Len(tStartPath) + 1) = tStartPath & Path.DirectorySeparatorChar Then
                 tPath = Microsoft.VisualBasic.Right(Replace(tPath, tStartPath, ""), (Len(Replace(tPath, tStartPath, "")) - 1))
             Else
                 File.Copy(tPath, Application.StartupPath & "/Music/" & Path.GetFileName(OpenFileDialog1.FileName), True)

@@ -987,7 +987,7 @@ Partial Public Class Form2
             Me.OpenFileDialog1.ShowDialog()
             tPath = Me.OpenFileDialog1.FileName
             If tPath = "" Then Exit Sub
-            If Strings.Left(tPath, Len(Application.StartupPath)) = Application.StartupPath Then
+            If Strings.Left(tPath, Len(Application.StartupPath) + 1) = Application.StartupPath & Path.DirectorySeparatorChar Then
                 tPath = Strings.Right(Replace(tPath, Application.StartupPath, ""), Len(Replace(tPath, Application.StartupPath, "")) - 1)
             Else
                 File.Copy(tPath, Application.StartupPath & "/shuju/" & Path.GetFileName(tPath), True)

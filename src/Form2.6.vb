@@ -284,7 +284,7 @@ Partial Public Class Form2
         If mystr = "" Then Exit Sub
         ' A file under the program folder is stored relative to it. With StartupPath "C:\App", the
         ' file "C:\App\Music\a.wav" becomes "Music\a.wav" once the leading separator is dropped.
-        If Strings.Left(mystr, Len(mypath)) = mypath Then
+        If Strings.Left(mystr, Len(mypath) + 1) = mypath & Path.DirectorySeparatorChar Then
             mystr = Strings.Right(Replace(mystr, mypath, ""), Len(Replace(mystr, mypath, "")) - 1)
         Else
             ' A file from anywhere else is copied into the Music folder, replacing a file of the
@@ -560,7 +560,7 @@ Partial Public Class Form2
         Dim mystr As String
         mystr = OpenFileDialog1.FileName
         If mystr = "" Then Exit Sub
-        If Strings.Left(mystr, Len(mypath)) = mypath Then
+        If Strings.Left(mystr, Len(mypath) + 1) = mypath & Path.DirectorySeparatorChar Then
             mystr = Strings.Right(Replace(mystr, mypath, ""), Len(Replace(mystr, mypath, "")) - 1)
         Else
             File.Copy(mystr, Application.StartupPath & "/Music/" & Path.GetFileName(OpenFileDialog1.FileName), True)
