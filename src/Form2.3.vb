@@ -517,6 +517,7 @@ Partial Public Class Form2
                 ' name in images. If the folder does not exist, Save throws and the message box
                 ' below is shown.
                 image1.Save(ImgPath & Path.GetFileName(Me.OpenFileDialog1.FileName))
+                image1.Dispose()
                 image1 = Nothing
                 ' TJ37 is set only after the save succeeds, and its TextChanged handler then
                 ' writes this relative path to q37.

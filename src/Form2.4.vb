@@ -134,6 +134,7 @@ Partial Public Class Form2
                     ' saved under its own file name in images.
                     Dim tPic As Image = GetMinPic1(Bitmap.FromFile(OpenFileDialog1.FileName))
                     tPic.Save(saveP & Path.GetFileName(OpenFileDialog1.FileName))
+                    tPic.Dispose()
                     tPic = Nothing
                     T58.Text = "images/" & Path.GetFileName(OpenFileDialog1.FileName)
                 End If
@@ -178,6 +179,7 @@ Partial Public Class Form2
                     Dim saveP As String = Application.StartupPath & "/images/"
                     Dim tPic As Image = GetMinPic1(Bitmap.FromFile(OpenFileDialog1.FileName))
                     tPic.Save(saveP & Path.GetFileName(OpenFileDialog1.FileName))
+                    tPic.Dispose()
                     tPic = Nothing
                     T14.Text = "images/" & Path.GetFileName(OpenFileDialog1.FileName)
                 End If

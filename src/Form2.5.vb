@@ -69,6 +69,7 @@ Partial Public Class Form2
                     ' Only the shrunken result of GetMinPic is saved.
                     x1 = GetMinPic(System.Drawing.Image.FromFile(Me.OpenFileDialog1.FileName))
                     x1.Save(SaveImagesPath & System.IO.Path.GetFileName(Me.OpenFileDialog1.FileName))
+                    x1.Dispose()
                     x1 = Nothing
                     ' This branch stores a forward-slash path such as "images/a.png", while the
                     ' branch above keeps the backslashes of the picked path. Readers of q49
@@ -685,6 +686,7 @@ Partial Public Class Form2
                     Dim x1 As System.Drawing.Image
                     x1 = GetMinPic(System.Drawing.Image.FromFile(Me.OpenFileDialog1.FileName))
                     x1.Save(SaveImagesPath & System.IO.Path.GetFileName(Me.OpenFileDialog1.FileName))
+                    x1.Dispose()
                     x1 = Nothing
                     ' TextBox1_TextChanged saves the path to q1.
                     Me.TextBox1.Text = "images/" & System.IO.Path.GetFileName(Me.OpenFileDialog1.FileName)

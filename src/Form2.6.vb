@@ -510,6 +510,7 @@ Partial Public Class Form2
                     Dim img As Image
                     img = GetMinPic(System.Drawing.Image.FromFile(OpenFileDialog1.FileName))
                     img.Save(PicPath & System.IO.Path.GetFileName(OpenFileDialog1.FileName))
+                    img.Dispose()
                     img = Nothing
                     T106.Text = "images/" & System.IO.Path.GetFileName(OpenFileDialog1.FileName)
                 End If

@@ -301,6 +301,7 @@ Partial Public Class Form2
                     Dim path1 As String = Application.StartupPath + "/images/"
                     Dim ImgResource As Image = GetMinPic1(Image.FromFile(OpenFileDialog1.FileName))
                     ImgResource.Save(path1 + System.IO.Path.GetFileName(OpenFileDialog1.FileName))
+                    ImgResource.Dispose()
                     ImgResource = Nothing
                     T122.Text = "images" & "/" & System.IO.Path.GetFileName(OpenFileDialog1.FileName)
                 End If
@@ -492,6 +493,7 @@ Partial Public Class Form2
                     Dim path1 As String = Application.StartupPath + "/images/"
                     Dim ImgResource As Image = GetMinPic1(Image.FromFile(OpenFileDialog1.FileName))
                     ImgResource.Save(path1 + System.IO.Path.GetFileName(OpenFileDialog1.FileName))
+                    ImgResource.Dispose()
                     ImgResource = Nothing
                     T128.Text = "images" & "/" & System.IO.Path.GetFileName(OpenFileDialog1.FileName)
                 End If
@@ -677,6 +679,7 @@ Partial Public Class Form2
                     Dim path1 As String = Application.StartupPath + "/images/"
                     Dim ImgResource As Image = GetMinPic1(Image.FromFile(OpenFileDialog1.FileName))
                     ImgResource.Save(path1 + System.IO.Path.GetFileName(OpenFileDialog1.FileName))
+                    ImgResource.Dispose()
                     ImgResource = Nothing
                     T134.Text = "images" & "/" & System.IO.Path.GetFileName(OpenFileDialog1.FileName)
                 End If
