@@ -62,7 +62,7 @@ Partial Public Class Form2
             ' A file already under the program folder is stored relative to it. Example:
             ' "C:\App\Music\a.wav" with start path "C:\App" becomes "\Music\a.wav", and Right
             ' drops the first character, giving "Music\a.wav".
-            If Microsoft.VisualBasic.Left(tPath, Len(tStartPath)) = tStartPath Then
+            If Microsoft.VisualBasic.Left(tPath, Len(tStartPath) + 1) = tStartPath & Path.DirectorySeparatorChar Then
                 tPath = Microsoft.VisualBasic.Right(Replace(tPath, tStartPath, ""), (Len(Replace(tPath, tStartPath, "")) - 1))
             Else
                 ' A file outside the program folder is copied into Music. The True flag overwrites
@@ -134,6 +134,7 @@ Partial Public Class Form2
                     ' saved under its own file name in images.
                     Dim tPic As Image = GetMinPic1(Bitmap.FromFile(OpenFileDialog1.FileName))
                     tPic.Save(saveP & Path.GetFileName(OpenFileDialog1.FileName))
+                    tPic.Dispose()
                     tPic = Nothing
                     T58.Text = "images/" & Path.GetFileName(OpenFileDialog1.FileName)
                 End If
@@ -178,6 +179,7 @@ Partial Public Class Form2
                     Dim saveP As String = Application.StartupPath & "/images/"
                     Dim tPic As Image = GetMinPic1(Bitmap.FromFile(OpenFileDialog1.FileName))
                     tPic.Save(saveP & Path.GetFileName(OpenFileDialog1.FileName))
+                    tPic.Dispose()
                     tPic = Nothing
                     T14.Text = "images/" & Path.GetFileName(OpenFileDialog1.FileName)
                 End If
@@ -199,9 +201,8 @@ Partial Public Class Form2
             tmp = ""
         Else
             ' Non-numeric text becomes "". Numbers are rounded by CInt to the nearest even value,
-            ' so "3.6" gives 4 and "2.5" gives 2. Text beyond the Integer range throws
-            ' OverflowException.
-            If Not IsNumeric(tmp) Then tmp = "" Else tmp = CInt(tmp)
+            ' so "3.6" gives 4 and "2.5" gives 2. Text beyond the Integer range becomes "" too.
+            If Not FitsInteger(tmp) Then tmp = "" Else tmp = CInt(tmp)
         End If
         ' If the text changed, this assignment raises TextChanged again. The nested call runs
         ' while this connection is still open and saves the same normalised value.
@@ -228,7 +229,7 @@ Partial Public Class Form2
             tmp = ""
         Else
             ' Same normalisation as T59_TextChanged.
-            If Not IsNumeric(tmp) Then tmp = "" Else tmp = CInt(tmp)
+            If Not FitsInteger(tmp) Then tmp = "" Else tmp = CInt(tmp)
         End If
         T60.Text = tmp
 
@@ -251,7 +252,7 @@ Partial Public Class Form2
         If IsDBNull(tmp) Then
             tmp = ""
         Else
-            If Not IsNumeric(tmp) Then tmp = "" Else tmp = CInt(tmp)
+            If Not FitsInteger(tmp) Then tmp = "" Else tmp = CInt(tmp)
         End If
         T61.Text = tmp
 
@@ -274,7 +275,7 @@ Partial Public Class Form2
         If IsDBNull(tmp) Then
             tmp = ""
         Else
-            If Not IsNumeric(tmp) Then tmp = "" Else tmp = CInt(tmp)
+            If Not FitsInteger(tmp) Then tmp = "" Else tmp = CInt(tmp)
         End If
         T62.Text = tmp
 
@@ -315,7 +316,7 @@ Partial Public Class Form2
         Dim tStartPath As String = Application.StartupPath
         Dim tPath As String = OpenFileDialog1.FileName
         If tPath <> "" Then
-            If Microsoft.VisualBasic.Left(tPath, Len(tStartPath)) = tStartPath Then
+            If Microsoft.VisualBasic.Left(tPath, Len(tStartPath) + 1) = tStartPath & Path.DirectorySeparatorChar Then
                 tPath = Microsoft.VisualBasic.Right(Replace(tPath, tStartPath, ""), (Len(Replace(tPath, tStartPath, "")) - 1))
             Else
                 File.Copy(tPath, Application.StartupPath & "/Music/" & Path.GetFileName(OpenFileDialog1.FileName), True)
@@ -410,7 +411,7 @@ Partial Public Class Form2
             tmp = ""
         Else
             ' Same normalisation as T59_TextChanged.
-            If Not IsNumeric(tmp) Then tmp = "" Else tmp = CInt(tmp)
+            If Not FitsInteger(tmp) Then tmp = "" Else tmp = CInt(tmp)
         End If
         T78.Text = tmp
 
@@ -433,7 +434,7 @@ Partial Public Class Form2
         If IsDBNull(tmp) Then
             tmp = ""
         Else
-            If Not IsNumeric(tmp) Then tmp = "" Else tmp = CInt(tmp)
+            If Not FitsInteger(tmp) Then tmp = "" Else tmp = CInt(tmp)
         End If
         T79.Text = tmp
 
@@ -456,7 +457,7 @@ Partial Public Class Form2
         If IsDBNull(tmp) Then
             tmp = ""
         Else
-            If Not IsNumeric(tmp) Then tmp = "" Else tmp = CInt(tmp)
+            If Not FitsInteger(tmp) Then tmp = "" Else tmp = CInt(tmp)
         End If
         T80.Text = tmp
 
@@ -479,7 +480,7 @@ Partial Public Class Form2
         If IsDBNull(tmp) Then
             tmp = ""
         Else
-            If Not IsNumeric(tmp) Then tmp = "" Else tmp = CInt(tmp)
+            If Not FitsInteger(tmp) Then tmp = "" Else tmp = CInt(tmp)
         End If
         T81.Text = tmp
 
@@ -604,7 +605,7 @@ Partial Public Class Form2
             tmp = ""
         Else
             ' Same normalisation as T59_TextChanged.
-            If Not IsNumeric(tmp) Then tmp = "" Else tmp = CInt(tmp)
+            If Not FitsInteger(tmp) Then tmp = "" Else tmp = CInt(tmp)
         End If
         T86.Text = tmp
 
@@ -627,7 +628,7 @@ Partial Public Class Form2
         If IsDBNull(tmp) Then
             tmp = ""
         Else
-            If Not IsNumeric(tmp) Then tmp = "" Else tmp = CInt(tmp)
+            If Not FitsInteger(tmp) Then tmp = "" Else tmp = CInt(tmp)
         End If
         T87.Text = tmp
 
@@ -683,7 +684,7 @@ Partial Public Class Form2
         Else
             ' Same normalisation as T59_TextChanged. Its result is saved whether or not T46 has
             ' disabled this box.
-            If Not IsNumeric(tmp) Then tmp = "" Else tmp = CInt(tmp)
+            If Not FitsInteger(tmp) Then tmp = "" Else tmp = CInt(tmp)
         End If
         T47.Text = tmp
 
@@ -724,7 +725,7 @@ Partial Public Class Form2
         Dim tStartPath As String = Application.StartupPath
         Dim tPath As String = OpenFileDialog1.FileName
         If tPath <> "" Then
-            If Microsoft.VisualBasic.Left(tPath, Len(tStartPath)) = tStartPath Then
+            If Microsoft.VisualBasic.Left(tPath, Len(tStartPath) + 1) = tStartPath & Path.DirectorySeparatorChar Then
                 tPath = Microsoft.VisualBasic.Right(Replace(tPath, tStartPath, ""), (Len(Replace(tPath, tStartPath, "")) - 1))
             Else
                 File.Copy(tPath, Application.StartupPath & "/Music/" & Path.GetFileName(OpenFileDialog1.FileName), True)
@@ -778,7 +779,7 @@ Partial Public Class Form2
             tmp = ""
         Else
             ' Same normalisation as T59_TextChanged.
-            If Not IsNumeric(tmp) Then tmp = "" Else tmp = CInt(tmp)
+            If Not FitsInteger(tmp) Then tmp = "" Else tmp = CInt(tmp)
         End If
         T42.Text = tmp
 

@@ -5,8 +5,8 @@ Partial Public Class Form2
     ''' <summary>
     ''' This is a numeric field. Text that IsNumeric accepts is rounded by CInt, and anything else
     ''' clears the box. For example, "3.6" becomes "4", "2.5" becomes "2" because CInt rounds halves
-    ''' to even, and "abc" or a lone "-" becomes "". A value outside the Integer range makes CInt
-    ''' throw OverflowException, which is not caught here.
+    ''' to even, and "abc" or a lone "-" becomes "". A value outside the Integer range becomes ""
+    ''' too.
     ''' </summary>
     Private Sub T48_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles T48.TextChanged
         Dim cnstr As New OleDb.OleDbConnection
@@ -16,7 +16,7 @@ Partial Public Class Form2
         X = Me.T48.Text
         If IsDBNull(X) Then
             X = ""
-        ElseIf Not IsNumeric(X) Then
+        ElseIf Not FitsInteger(X) Then
             X = ""
         Else
             X = CInt(X)
@@ -69,6 +69,7 @@ Partial Public Class Form2
                     ' Only the shrunken result of GetMinPic is saved.
                     x1 = GetMinPic(System.Drawing.Image.FromFile(Me.OpenFileDialog1.FileName))
                     x1.Save(SaveImagesPath & System.IO.Path.GetFileName(Me.OpenFileDialog1.FileName))
+                    x1.Dispose()
                     x1 = Nothing
                     ' This branch stores a forward-slash path such as "images/a.png", while the
                     ' branch above keeps the backslashes of the picked path. Readers of q49
@@ -186,7 +187,7 @@ Partial Public Class Form2
         X = Me.T33.Text
         If IsDBNull(X) Then
             X = ""
-        ElseIf Not IsNumeric(X) Then
+        ElseIf Not FitsInteger(X) Then
             X = ""
         Else
             X = CInt(X)
@@ -210,7 +211,7 @@ Partial Public Class Form2
         X = Me.T27.Text
         If IsDBNull(X) Then
             X = ""
-        ElseIf Not IsNumeric(X) Then
+        ElseIf Not FitsInteger(X) Then
             X = ""
         Else
             X = CInt(X)
@@ -299,7 +300,7 @@ Partial Public Class Form2
         X = Me.T70.Text
         If IsDBNull(X) Then
             X = ""
-        ElseIf Not IsNumeric(X) Then
+        ElseIf Not FitsInteger(X) Then
             X = ""
         Else
             X = CInt(X)
@@ -323,7 +324,7 @@ Partial Public Class Form2
         X = Me.T71.Text
         If IsDBNull(X) Then
             X = ""
-        ElseIf Not IsNumeric(X) Then
+        ElseIf Not FitsInteger(X) Then
             X = ""
         Else
             X = CInt(X)
@@ -411,7 +412,7 @@ Partial Public Class Form2
         X = Me.T68.Text
         If IsDBNull(X) Then
             X = ""
-        ElseIf Not IsNumeric(X) Then
+        ElseIf Not FitsInteger(X) Then
             X = ""
         Else
             X = CInt(X)
@@ -435,7 +436,7 @@ Partial Public Class Form2
         X = Me.T69.Text
         If IsDBNull(X) Then
             X = ""
-        ElseIf Not IsNumeric(X) Then
+        ElseIf Not FitsInteger(X) Then
             X = ""
         Else
             X = CInt(X)
@@ -523,7 +524,7 @@ Partial Public Class Form2
         X = Me.T11.Text
         If IsDBNull(X) Then
             X = ""
-        ElseIf Not IsNumeric(X) Then
+        ElseIf Not FitsInteger(X) Then
             X = ""
         Else
             X = CInt(X)
@@ -547,7 +548,7 @@ Partial Public Class Form2
         X = Me.T12.Text
         If IsDBNull(X) Then
             X = ""
-        ElseIf Not IsNumeric(X) Then
+        ElseIf Not FitsInteger(X) Then
             X = ""
         Else
             X = CInt(X)
@@ -642,7 +643,7 @@ Partial Public Class Form2
         X = Me.T43.Text
         If IsDBNull(X) Then
             X = ""
-        ElseIf Not IsNumeric(X) Then
+        ElseIf Not FitsInteger(X) Then
             X = ""
         Else
             X = CInt(X)
@@ -685,6 +686,7 @@ Partial Public Class Form2
                     Dim x1 As System.Drawing.Image
                     x1 = GetMinPic(System.Drawing.Image.FromFile(Me.OpenFileDialog1.FileName))
                     x1.Save(SaveImagesPath & System.IO.Path.GetFileName(Me.OpenFileDialog1.FileName))
+                    x1.Dispose()
                     x1 = Nothing
                     ' TextBox1_TextChanged saves the path to q1.
                     Me.TextBox1.Text = "images/" & System.IO.Path.GetFileName(Me.OpenFileDialog1.FileName)
@@ -802,7 +804,7 @@ Partial Public Class Form2
         X = Me.T23.Text
         If IsDBNull(X) Then
             X = ""
-        ElseIf Not IsNumeric(X) Then
+        ElseIf Not FitsInteger(X) Then
             X = ""
         Else
             X = CInt(X)
@@ -827,7 +829,7 @@ Partial Public Class Form2
         X = Me.T24.Text
         If IsDBNull(X) Then
             X = ""
-        ElseIf Not IsNumeric(X) Then
+        ElseIf Not FitsInteger(X) Then
             X = ""
         Else
             X = CInt(X)
@@ -918,7 +920,7 @@ Partial Public Class Form2
         X = Me.T28.Text
         If IsDBNull(X) Then
             X = ""
-        ElseIf Not IsNumeric(X) Then
+        ElseIf Not FitsInteger(X) Then
             X = ""
         Else
             X = CInt(X)
@@ -943,7 +945,7 @@ Partial Public Class Form2
         X = Me.T29.Text
         If IsDBNull(X) Then
             X = ""
-        ElseIf Not IsNumeric(X) Then
+        ElseIf Not FitsInteger(X) Then
             X = ""
         Else
             X = CInt(X)
@@ -987,7 +989,7 @@ Partial Public Class Form2
             Me.OpenFileDialog1.ShowDialog()
             tPath = Me.OpenFileDialog1.FileName
             If tPath = "" Then Exit Sub
-            If Strings.Left(tPath, Len(Application.StartupPath)) = Application.StartupPath Then
+            If Strings.Left(tPath, Len(Application.StartupPath) + 1) = Application.StartupPath & Path.DirectorySeparatorChar Then
                 tPath = Strings.Right(Replace(tPath, Application.StartupPath, ""), Len(Replace(tPath, Application.StartupPath, "")) - 1)
             Else
                 File.Copy(tPath, Application.StartupPath & "/shuju/" & Path.GetFileName(tPath), True)

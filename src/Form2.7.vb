@@ -301,6 +301,7 @@ Partial Public Class Form2
                     Dim path1 As String = Application.StartupPath + "/images/"
                     Dim ImgResource As Image = GetMinPic1(Image.FromFile(OpenFileDialog1.FileName))
                     ImgResource.Save(path1 + System.IO.Path.GetFileName(OpenFileDialog1.FileName))
+                    ImgResource.Dispose()
                     ImgResource = Nothing
                     T122.Text = "images" & "/" & System.IO.Path.GetFileName(OpenFileDialog1.FileName)
                 End If
@@ -327,11 +328,9 @@ Partial Public Class Form2
 
         If IsDBNull(T110_As_is) Then
             T110_As_is = ""
-        ElseIf Not IsNumeric(T110_As_is) Then
+        ElseIf Not FitsInteger(T110_As_is) Then
             T110_As_is = ""
         Else
-            ' A number outside the Integer range makes CInt throw, and this handler does not catch
-            ' it.
             T110_As_is = CInt(T110_As_is)
         End If
 
@@ -362,7 +361,7 @@ Partial Public Class Form2
 
         If IsDBNull(T110_As_is) Then
             T110_As_is = ""
-        ElseIf Not IsNumeric(T110_As_is) Then
+        ElseIf Not FitsInteger(T110_As_is) Then
             T110_As_is = ""
         Else
             T110_As_is = CInt(T110_As_is)
@@ -392,7 +391,7 @@ Partial Public Class Form2
 
         If IsDBNull(T110_As_is) Then
             T110_As_is = ""
-        ElseIf Not IsNumeric(T110_As_is) Then
+        ElseIf Not FitsInteger(T110_As_is) Then
             T110_As_is = ""
         Else
             T110_As_is = CInt(T110_As_is)
@@ -422,7 +421,7 @@ Partial Public Class Form2
 
         If IsDBNull(T110_As_is) Then
             T110_As_is = ""
-        ElseIf Not IsNumeric(T110_As_is) Then
+        ElseIf Not FitsInteger(T110_As_is) Then
             T110_As_is = ""
         Else
             T110_As_is = CInt(T110_As_is)
@@ -494,6 +493,7 @@ Partial Public Class Form2
                     Dim path1 As String = Application.StartupPath + "/images/"
                     Dim ImgResource As Image = GetMinPic1(Image.FromFile(OpenFileDialog1.FileName))
                     ImgResource.Save(path1 + System.IO.Path.GetFileName(OpenFileDialog1.FileName))
+                    ImgResource.Dispose()
                     ImgResource = Nothing
                     T128.Text = "images" & "/" & System.IO.Path.GetFileName(OpenFileDialog1.FileName)
                 End If
@@ -517,7 +517,7 @@ Partial Public Class Form2
 
         If IsDBNull(T110_As_is) Then
             T110_As_is = ""
-        ElseIf Not IsNumeric(T110_As_is) Then
+        ElseIf Not FitsInteger(T110_As_is) Then
             T110_As_is = ""
         Else
             T110_As_is = CInt(T110_As_is)
@@ -547,7 +547,7 @@ Partial Public Class Form2
 
         If IsDBNull(T110_As_is) Then
             T110_As_is = ""
-        ElseIf Not IsNumeric(T110_As_is) Then
+        ElseIf Not FitsInteger(T110_As_is) Then
             T110_As_is = ""
         Else
             T110_As_is = CInt(T110_As_is)
@@ -577,7 +577,7 @@ Partial Public Class Form2
 
         If IsDBNull(T110_As_is) Then
             T110_As_is = ""
-        ElseIf Not IsNumeric(T110_As_is) Then
+        ElseIf Not FitsInteger(T110_As_is) Then
             T110_As_is = ""
         Else
             T110_As_is = CInt(T110_As_is)
@@ -607,7 +607,7 @@ Partial Public Class Form2
 
         If IsDBNull(T110_As_is) Then
             T110_As_is = ""
-        ElseIf Not IsNumeric(T110_As_is) Then
+        ElseIf Not FitsInteger(T110_As_is) Then
             T110_As_is = ""
         Else
             T110_As_is = CInt(T110_As_is)
@@ -679,6 +679,7 @@ Partial Public Class Form2
                     Dim path1 As String = Application.StartupPath + "/images/"
                     Dim ImgResource As Image = GetMinPic1(Image.FromFile(OpenFileDialog1.FileName))
                     ImgResource.Save(path1 + System.IO.Path.GetFileName(OpenFileDialog1.FileName))
+                    ImgResource.Dispose()
                     ImgResource = Nothing
                     T134.Text = "images" & "/" & System.IO.Path.GetFileName(OpenFileDialog1.FileName)
                 End If
@@ -702,7 +703,7 @@ Partial Public Class Form2
 
         If IsDBNull(T110_As_is) Then
             T110_As_is = ""
-        ElseIf Not IsNumeric(T110_As_is) Then
+        ElseIf Not FitsInteger(T110_As_is) Then
             T110_As_is = ""
         Else
             T110_As_is = CInt(T110_As_is)
@@ -732,7 +733,7 @@ Partial Public Class Form2
 
         If IsDBNull(T110_As_is) Then
             T110_As_is = ""
-        ElseIf Not IsNumeric(T110_As_is) Then
+        ElseIf Not FitsInteger(T110_As_is) Then
             T110_As_is = ""
         Else
             T110_As_is = CInt(T110_As_is)
@@ -762,7 +763,7 @@ Partial Public Class Form2
 
         If IsDBNull(T110_As_is) Then
             T110_As_is = ""
-        ElseIf Not IsNumeric(T110_As_is) Then
+        ElseIf Not FitsInteger(T110_As_is) Then
             T110_As_is = ""
         Else
             T110_As_is = CInt(T110_As_is)
