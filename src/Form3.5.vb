@@ -467,6 +467,11 @@ Partial Public Class Form3
                         MeiPingXianShi = JiangXiangZhongJiangRenShuArr(DangQianJiangXiang) Mod MeiPingXianShi
                     End If
                 End If
+                ' Without repeated winning a round draws no more names than are left, as a
+                ' supplementary prize can ask for more.
+                If ChuJiangFangShi = True AndAlso MeiPingXianShi > ChouJiangMingDanShengYuArr.Length Then
+                    MeiPingXianShi = ChouJiangMingDanShengYuArr.Length
+                End If
 
                 JXAdd()
                 PlayFileLoop(MusicGunDong)

@@ -124,9 +124,11 @@ Partial Public Class Form3
                 End Try
 
             Else
+                ' The screen's names differ until every name is on it; a screen with more places
+                ' than names then takes names again.
                 Do
                     j = Int(Rnd() * (UBound(ChouJiangMingDanShengYuArr) + 1))
-                Loop While InStr(ZhongShengYuStr, "^" & j & "^") <> 0
+                Loop While i <= UBound(ChouJiangMingDanShengYuArr) AndAlso InStr(ZhongShengYuStr, "^" & j & "^") <> 0
                 ZhongShengYuStr = ZhongShengYuStr & j & "^"
                 ZhongArr(i) = ChouJiangMingDanShengYuArr(j)
                 If WenOrImg = False Then

@@ -148,6 +148,33 @@ Public Class Form3Tests
     End Sub
 
     <Fact>
+    Public Sub ARoundForMoreThanTheNamesLeftNeitherHangsNorShowsAWinnerAgain()
+        ' A round that never ends holds the window thread for good, so the run is then stopped with a message.
+        Using watch As New Threading.Timer(Sub(s) Environment.FailFast("A round for more than the names left did not end"), Nothing, 20000, Threading.Timeout.Infinite)
+            Ui.Run(Sub()
+                       List("two.txt", 2)
+                       Dim f3 = Open("update qnbase set Q16='Repeated winning', Q3='shuju/two.txt'", "update jiangxiang set Q18='3', Q19='3'")
+                       Round(f3)
+                       Assert.Equal({"Name 01", "Name 02"}, Winners().Distinct().OrderBy(Function(s) s))
+                       Assert.Equal(3, Cells(f3).Count)
+                   End Sub)
+        End Using
+        Ui.Run(Sub()
+                   List("three.txt", 3)
+                   Dim f3 = Open("update qnbase set Q3='shuju/three.txt'", "update jiangxiang set Q18='2', Q19='2'")
+                   Round(f3)
+                   Key(f3, Keys.F3)
+                   f3.ComboBox1.SelectedIndex = 0
+                   f3.TJ18.Value = 2
+                   Ui.Click(f3.Button1)
+                   Round(f3)
+                   Dim all = Winners()
+                   Assert.Equal({"Name 01", "Name 02", "Name 03"}, all.OrderBy(Function(s) s))
+                   Assert.Equal({all.Last()}, Cells(f3))
+               End Sub)
+    End Sub
+
+    <Fact>
     Public Sub PressesWithinTheProtectionTimeAreIgnored()
         Ui.Run(Sub()
                    Dim f3 = Open("update qnbase set Q145='1'")
