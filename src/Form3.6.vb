@@ -166,6 +166,7 @@ Partial Public Class Form3
         JiangXiangTxtTopArr(YiChouWanJiangId) = LinShiJXTop.ToString
         JXTxtTop = LinShiJXTop.ToString
         JiangXiangTxtLeftArr(YiChouWanJiangId) = LinShiJXLeft.ToString
+        JXTxtLeft = LinShiJXLeft.ToString
     End Sub
     ''' <summary>
     ''' 判断页面文字的每个控件,并调整文字上左边距

@@ -302,6 +302,22 @@ Public Class Form3Tests
                    Mouse(cell, "OnMouseMove", 5, 35)
                    Mouse(cell, "OnMouseUp", 5, 35)
                    Assert.Equal(CStr(cell.Top), Ui.Scalar("select Q16 from jiangxiang"))
+                   Mouse(cell, "OnMouseDown", 5, 5)
+                   Mouse(cell, "OnMouseMove", 35, 5)
+                   Mouse(cell, "OnMouseUp", 35, 5)
+                   Dim at As Point = cell.Location
+                   ' The grid's font dialog is closed, and the grid is laid out again where it was dragged to.
+                   Dim answer As New Timer With {.Interval = 100}
+                   AddHandler answer.Tick, Sub()
+                                               For Each d As Form In Application.OpenForms.Cast(Of Form)().Where(Function(o) o.Modal).ToList()
+                                                   answer.Dispose()
+                                                   d.DialogResult = DialogResult.Cancel
+                                               Next
+                                           End Sub
+                   answer.Start()
+                   Menu(cell)
+                   f3.ToolStripMenuItemFont.PerformClick()
+                   Assert.Equal(at, f3.Panel1.Controls("JX_0").Location)
                    f3.Close()
                    f3 = Open()
                    Assert.False(f3.L25.Visible)
