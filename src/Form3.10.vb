@@ -171,11 +171,16 @@ Partial Public Class Form3
                 End If
             End If
             If IsDBNull(JiangXiangImgWidthArr(YiChouWanJiangId)) Then
-                JiangXiangImgWidthArr(YiChouWanJiangId) = 220
+                JiangXiangImgWidthArr(YiChouWanJiangId) = "220"
             Else
                 If JiangXiangImgWidthArr(YiChouWanJiangId) = "" Then
-                    JiangXiangImgWidthArr(YiChouWanJiangId) = 220
+                    JiangXiangImgWidthArr(YiChouWanJiangId) = "220"
                 End If
+            End If
+            If IsDBNull(JiangXiangImgHeightArr(YiChouWanJiangId)) Then
+                JiangXiangImgHeightArr(YiChouWanJiangId) = "220"
+            ElseIf JiangXiangImgHeightArr(YiChouWanJiangId) = "" Then
+                JiangXiangImgHeightArr(YiChouWanJiangId) = "220"
             End If
             If WenOrImg = True Then
                 '文字

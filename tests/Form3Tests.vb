@@ -199,13 +199,19 @@ Public Class Form3Tests
                            b.Save(Path.Combine(dir, n & ".png"), Imaging.ImageFormat.Png)
                        End Using
                    Next
-                   Dim f3 = Open("update qnbase set Q119='1', Q3='/shuju/tu/form3/'", "update jiangxiang set Q18='3', Q19='3'")
+                   Dim f3 = Open("update qnbase set Q119='1', Q3='/shuju/tu/form3/'", "update jiangxiang set Q18='3', Q19='3', Q43=null, Q44=null")
                    Round(f3)
                    Assert.Equal({"Ann", "Ben", "Cat"}, Winners().OrderBy(Function(s) s))
                    Assert.Equal(3L, Ui.Scalar("select count(*) from shuju where Q6='PictureDraw' and Q5='/shuju/tu/form3/' || Q4 || '.png'"))
                    Dim pics = f3.Panel1.Controls.OfType(Of PictureBox)().ToList()
                    Assert.Equal(3, pics.Count)
                    Assert.All(pics, Sub(p) Assert.Equal(New Size(30, 20), p.Image.Size))
+                   ' Auto-arrange with no stored photo size shrinks the three rows to fit the screen.
+                   Menu(pics(0))
+                   f3.ToolStripMenuItemAuto.PerformClick()
+                   Dim height As Integer = CInt(Ui.Scalar("select Q44 from jiangxiang"))
+                   Assert.InRange(height, 1, 219)
+                   Assert.All(f3.Panel1.Controls.OfType(Of PictureBox)(), Sub(p) Assert.Equal(height, p.Height))
                End Sub)
         Directory.Delete(dir, True)
     End Sub
