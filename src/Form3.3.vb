@@ -114,7 +114,7 @@ Partial Public Class Form3
                 Me.MinimizeBox = True
                 Me.MaximizeBox = False
                 Me.ControlBox = True
-                Me.Text = myReader.Item("Q20")
+                Me.Text = myReader.Item("Q20").ToString
 
 
                 If IsDBNull(myReader.Item("Q42")) Then

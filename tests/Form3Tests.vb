@@ -86,6 +86,10 @@ Public Class Form3Tests
                    Assert.NotNull(f3.PLogo.BackgroundImage)
                    Assert.Equal(150, f3.PLogo.Top)
                    Assert.InRange(f3.L20.Left * 2 + f3.L20.Width, 899, 901)
+                   f3.Close()
+                   f3 = Open("update qnbase set Q20=null")
+                   Assert.Equal("", f3.Text)
+                   Assert.Equal("The draw has not yet begun!", f3.LZhuangTai.Text)
                End Sub)
     End Sub
 
