@@ -170,7 +170,6 @@ Partial Public Class Form3
 
             Dim sw4 As New StreamWriter(Application.StartupPath & "/shuju/system.ini", False, Encoding.UTF8)
             sw4.Write(JiaMi(NeiDingYiChouZhongStr))
-            sw4.Write(NeiDingYiChouZhongStr)
             sw4.Close()
             sw4.Dispose()
         Catch ex As Exception
