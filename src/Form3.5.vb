@@ -4,8 +4,8 @@ Partial Public Class Form3
     Inherits System.Windows.Forms.Form
 
     Public Sub Chou()
-        ' This is cleared on entry. It is set True only when a start completes or the end-of-draw
-        ' branch finishes; the stop branch and any exception leave it False.
+        ' This is cleared on entry. It is set True when a start completes, the end-of-draw branch
+        ' finishes or a start fails (in the Catch); the stop branch leaves it False.
         ChouJiangBaoHuBool = False
         Try
             ' Every press counts. From the 30th press on, while ZhongJiangTiShiC is False, Panel7
@@ -34,7 +34,7 @@ Partial Public Class Form3
             If ChouJiangKaiGuan = True Then
                 ChouJiangBaoHuBool = False
                 ' From here on, any exception reaches the outer Catch with the switch already
-                ' False. The next press then runs the stop branch even though no round started.
+                ' False; the Catch turns it back on, since no round started.
                 ChouJiangKaiGuan = False
                 ChaRuBool = False
                 '还原按钮
@@ -528,6 +528,7 @@ Partial Public Class Form3
             End If
         Catch ex As Exception
             MsgBox(ex.Message & vbCrLf & "Possible cause of the draw list is too small or draw the list is empty, please check the draw list!" & vbCrLf & vbCrLf & LianXi)
+            If ChaRuBool = False Then ChouJiangKaiGuan = True : ChouJiangBaoHuBool = True
         End Try
     End Sub
 End Class
