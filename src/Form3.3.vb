@@ -530,10 +530,12 @@ Partial Public Class Form3
             If IsDBNull(myReader.Item("Q3")) Then '4
                 MsgBox("Current draw list is empty!" & vbCrLf & "Please set the drawing list!" & vbCrLf & "mutator:[Draw set]-[Basic setting]-[Draw list]" & vbCrLf & vbCrLf & LianXi)
                 Me.Close()
+                myConn1.Close()
                 Exit Sub
             ElseIf myReader.Item("Q3") = "" Then
                 MsgBox("Current draw list is empty!" & vbCrLf & "Please set the drawing list!" & vbCrLf & "mutator:[Draw set]-[Basic setting]-[Draw list]" & vbCrLf & vbCrLf & LianXi)
                 Me.Close()
+                myConn1.Close()
                 Exit Sub
             Else
                 ' In picture mode the Q3 value is joined to the startup path. In text mode it is
@@ -635,6 +637,7 @@ Partial Public Class Form3
 
                                 MsgBox("You are using the lottery software trial version" & vbCrLf & "Trial version of the total number of winners can not be more than 30." & vbCrLf & "Please adjust the trial after the trial, please contact us to buy the official version of the serial number." & vbCrLf & vbCrLf & LianXi)
                                 Me.Close()
+                                myConn1.Close()
                                 Exit Sub
                             End If
                         End If
@@ -698,6 +701,7 @@ Partial Public Class Form3
                 Catch ex As Exception
                     MsgBox(ex.Message & vbCrLf & "Draw list is incorrect, please set the correct" & vbCrLf & vbCrLf & LianXi)
                     Me.Close()
+                    myConn1.Close()
                     Exit Sub
                 End Try
             End If
@@ -706,6 +710,7 @@ Partial Public Class Form3
             If ZongZhongJiangRenShu <= 0 Then
                 MsgBox("Winning award data for 0" & vbCrLf & vbCrLf & "Please re set, or contact our official technical support." & vbCrLf & vbCrLf & LianXi)
                 Me.Close()
+                myConn1.Close()
                 Exit Sub
             End If
             '总共中奖人数 大于 抽奖名单人数
@@ -713,6 +718,7 @@ Partial Public Class Form3
                 If ZongZhongJiangRenShu > (UBound(ChouJiangMingDanArr) + 1) Then
                     MsgBox("Draw list of data, less than winning data!" & vbCrLf & vbCrLf & "Please increase the draw list of data, or reduce the number of winning awards." & vbCrLf & vbCrLf & LianXi)
                     Me.Close()
+                    myConn1.Close()
                     Exit Sub
                 End If
             End If
