@@ -86,6 +86,10 @@ Public Class Form3Tests
                    Assert.NotNull(f3.PLogo.BackgroundImage)
                    Assert.Equal(150, f3.PLogo.Top)
                    Assert.InRange(f3.L20.Left * 2 + f3.L20.Width, 899, 901)
+                   f3.Close()
+                   f3 = Open("update qnbase set Q20=null")
+                   Assert.Equal("", f3.Text)
+                   Assert.Equal("The draw has not yet begun!", f3.LZhuangTai.Text)
                End Sub)
     End Sub
 
@@ -148,6 +152,33 @@ Public Class Form3Tests
     End Sub
 
     <Fact>
+    Public Sub ARoundForMoreThanTheNamesLeftNeitherHangsNorShowsAWinnerAgain()
+        ' A round that never ends holds the window thread for good, so the run is then stopped with a message.
+        Using watch As New Threading.Timer(Sub(s) Environment.FailFast("A round for more than the names left did not end"), Nothing, 20000, Threading.Timeout.Infinite)
+            Ui.Run(Sub()
+                       List("two.txt", 2)
+                       Dim f3 = Open("update qnbase set Q16='Repeated winning', Q3='shuju/two.txt'", "update jiangxiang set Q18='3', Q19='3'")
+                       Round(f3)
+                       Assert.Equal({"Name 01", "Name 02"}, Winners().Distinct().OrderBy(Function(s) s))
+                       Assert.Equal(3, Cells(f3).Count)
+                   End Sub)
+        End Using
+        Ui.Run(Sub()
+                   List("three.txt", 3)
+                   Dim f3 = Open("update qnbase set Q3='shuju/three.txt'", "update jiangxiang set Q18='2', Q19='2'")
+                   Round(f3)
+                   Key(f3, Keys.F3)
+                   f3.ComboBox1.SelectedIndex = 0
+                   f3.TJ18.Value = 2
+                   Ui.Click(f3.Button1)
+                   Round(f3)
+                   Dim all = Winners()
+                   Assert.Equal({"Name 01", "Name 02", "Name 03"}, all.OrderBy(Function(s) s))
+                   Assert.Equal({all.Last()}, Cells(f3))
+               End Sub)
+    End Sub
+
+    <Fact>
     Public Sub PressesWithinTheProtectionTimeAreIgnored()
         Ui.Run(Sub()
                    Dim f3 = Open("update qnbase set Q145='1'")
@@ -172,13 +203,19 @@ Public Class Form3Tests
                            b.Save(Path.Combine(dir, n & ".png"), Imaging.ImageFormat.Png)
                        End Using
                    Next
-                   Dim f3 = Open("update qnbase set Q119='1', Q3='/shuju/tu/form3/'", "update jiangxiang set Q18='3', Q19='3'")
+                   Dim f3 = Open("update qnbase set Q119='1', Q3='/shuju/tu/form3/'", "update jiangxiang set Q18='3', Q19='3', Q43=null, Q44=null")
                    Round(f3)
                    Assert.Equal({"Ann", "Ben", "Cat"}, Winners().OrderBy(Function(s) s))
                    Assert.Equal(3L, Ui.Scalar("select count(*) from shuju where Q6='PictureDraw' and Q5='/shuju/tu/form3/' || Q4 || '.png'"))
                    Dim pics = f3.Panel1.Controls.OfType(Of PictureBox)().ToList()
                    Assert.Equal(3, pics.Count)
                    Assert.All(pics, Sub(p) Assert.Equal(New Size(30, 20), p.Image.Size))
+                   ' Auto-arrange with no stored photo size shrinks the three rows to fit the screen.
+                   Menu(pics(0))
+                   f3.ToolStripMenuItemAuto.PerformClick()
+                   Dim height As Integer = CInt(Ui.Scalar("select Q44 from jiangxiang"))
+                   Assert.InRange(height, 1, 219)
+                   Assert.All(f3.Panel1.Controls.OfType(Of PictureBox)(), Sub(p) Assert.Equal(height, p.Height))
                End Sub)
         Directory.Delete(dir, True)
     End Sub
@@ -275,6 +312,22 @@ Public Class Form3Tests
                    Mouse(cell, "OnMouseMove", 5, 35)
                    Mouse(cell, "OnMouseUp", 5, 35)
                    Assert.Equal(CStr(cell.Top), Ui.Scalar("select Q16 from jiangxiang"))
+                   Mouse(cell, "OnMouseDown", 5, 5)
+                   Mouse(cell, "OnMouseMove", 35, 5)
+                   Mouse(cell, "OnMouseUp", 35, 5)
+                   Dim at As Point = cell.Location
+                   ' The grid's font dialog is closed, and the grid is laid out again where it was dragged to.
+                   Dim answer As New Timer With {.Interval = 100}
+                   AddHandler answer.Tick, Sub()
+                                               For Each d As Form In Application.OpenForms.Cast(Of Form)().Where(Function(o) o.Modal).ToList()
+                                                   answer.Dispose()
+                                                   d.DialogResult = DialogResult.Cancel
+                                               Next
+                                           End Sub
+                   answer.Start()
+                   Menu(cell)
+                   f3.ToolStripMenuItemFont.PerformClick()
+                   Assert.Equal(at, f3.Panel1.Controls("JX_0").Location)
                    f3.Close()
                    f3 = Open()
                    Assert.False(f3.L25.Visible)
