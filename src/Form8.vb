@@ -172,7 +172,7 @@ Public Class Form8
                 Me.MinimizeBox = True
                 Me.MaximizeBox = False
                 Me.ControlBox = True
-                Me.Text = rgd.Item("Q45")
+                Me.Text = rgd.Item("Q45").ToString()
 
                 If IsDBNull(rgd.Item("Q47")) Then
                     Me.Width = CStr("800")
@@ -1374,7 +1374,7 @@ Public Class Form8
         cmd = New System.Data.OleDb.OleDbCommand("select Q42 from jiangxiang where Q0=" & CInt(JXId) & "", cn)
         rgd = cmd.ExecuteReader()
         If rgd.Read() Then
-            If rgd.Item(0) = "0" Then
+            If Not IsDBNull(rgd.Item(0)) AndAlso rgd.Item(0) = "0" Then
                 lgb = 0
             Else
                 lgb = 1

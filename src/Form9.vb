@@ -100,7 +100,7 @@ Public Class Form9
                     Me.MinimizeBox = True
                     Me.MaximizeBox = False
                     Me.ControlBox = True
-                    Me.Text = myOleDbDataReader("Q20")
+                    Me.Text = myOleDbDataReader("Q20").ToString()
                     ' A null or empty width falls back to 800, and likewise height to 600 below.
                     If IsDBNull(myOleDbDataReader("Q42")) Then
                         Me.Width = "800"

@@ -142,6 +142,23 @@ Public Class Form8Tests
     End Sub
 
     <Fact>
+    Public Sub PagesInAWindowWithNoTitleAndPhotosWithNoCaptionFlagOpen()
+        Ui.Run(Sub()
+                   Drawn(1, "PictureDraw", "Li Na")
+                   Sql("update jiangxiang set Q42=NULL")
+                   Sql("update qnbase set q46='1'")
+                   Dim f As Form8 = Press(Keys.F8, "PictureDraw")
+                   Assert.Equal({FormWindowState.Normal, ""}, {f.WindowState, f.Text})
+                   Assert.Single(f.Panel1.Controls.OfType(Of PictureBox)())
+                   Assert.DoesNotContain("Li Na", Shown(f))
+                   ' The draw screen reads Q13 and Q20 itself when it opens, so they are changed once it is open.
+                   Sql("update qnbase set q13='1',q20=NULL,q109='Welcome'")
+                   Dim c As Form9 = Press(Keys.F1, "PictureDraw")
+                   Assert.Equal({FormWindowState.Normal, "", "Welcome"}, {c.WindowState, c.Text, c.L109.Text})
+               End Sub)
+    End Sub
+
+    <Fact>
     Public Sub DigitsAreHiddenByDisplayColumnAsQ5ToQ7Say()
         Ui.Run(Sub()
                    Sql("update qnbase set q5='0',q6='4',q7='7'")
