@@ -560,15 +560,14 @@ Public Class Form8
             End If
 
 
+            ' The first config line serves both as the query key for shuju.Q11 and as LDate's
+            ' text. A key that is missing or not a date leaves LDate empty; the tooltip shows the
+            ' raw value.
             Try
-
+                LDate.Text = Format(DateValue(ChouJiangQiShu), "yyyy-MM-dd")
             Catch ex As Exception
 
             End Try
-
-            ' The first config line serves both as the query key for shuju.Q11 and as LDate's
-            ' text, so it must parse as a date. The tooltip shows the raw value.
-            LDate.Text = Format(DateValue(ChouJiangQiShu), "yyyy-MM-dd")
             ToolTip1.SetToolTip(LDate, ChouJiangQiShu)
 
             Try

@@ -17,12 +17,12 @@ Public Class Form8Tests
 
     ''' <summary>
     ''' A key of the draw screen, from the program's start: Form1's Start draw opens Form3 on the
-    ''' finished draw of DrawKey in the given mode; F7 shows the prize of the last round (which the
+    ''' finished draw of drawName (DrawKey unless given) in the given mode; F7 shows the prize of the last round (which the
     ''' round leaves in YiChouWanJiang), F8 all prizes, F1 the cover page.
     ''' </summary>
-    Private Shared Function Press(ByVal key As Keys, Optional ByVal mode As String = "TextDraw", Optional ByVal lastPrize As Integer = 1) As Form
+    Private Shared Function Press(ByVal key As Keys, Optional ByVal mode As String = "TextDraw", Optional ByVal lastPrize As Integer = 1, Optional ByVal drawName As String = DrawKey) As Form
         Dim picture As Boolean = mode = "PictureDraw"
-        Sql("update qnbase set q90='" & DrawKey & "',q91='-2',q119='" & If(picture, "1", "0") & "',q3='" & If(picture, "/shuju/tu/", "shuju/hao.txt") & "'")
+        Sql("update qnbase set q90='" & drawName & "',q91='-2',q119='" & If(picture, "1", "0") & "',q3='" & If(picture, "/shuju/tu/", "shuju/hao.txt") & "'")
         Dim f1 As Form1 = Forms.Form1
         f1.Show()
         Ui.Click(f1.Button2)
@@ -155,6 +155,17 @@ Public Class Form8Tests
                    Sql("update qnbase set q13='1',q20=NULL,q109='Welcome'")
                    Dim c As Form9 = Press(Keys.F1, "PictureDraw")
                    Assert.Equal({FormWindowState.Normal, "", "Welcome"}, {c.WindowState, c.Text, c.L109.Text})
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub ADrawKeyThatIsNoDateShowsItsWinnersWithoutADate()
+        Ui.Run(Sub()
+                   Drawn(1, "TextDraw", "Zhang Wei")
+                   Sql("update shuju set Q11='Spring party'")
+                   Dim f As Form8 = Press(Keys.F8, drawName:="Spring party")
+                   Assert.Equal({"Zhang Wei"}, Shown(f).Skip(1))
+                   Assert.Equal({"", "Spring party"}, {f.LDate.Text, f.ToolTip1.GetToolTip(f.LDate)})
                End Sub)
     End Sub
 
