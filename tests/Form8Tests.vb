@@ -255,10 +255,14 @@ Public Class Form8Tests
                    Dim f As Form8 = Press(Keys.F8)
                    Drag(f.L45, 30, 20)
                    Dim l45 As Point = f.L45.Location
+                   ' A right-click without a move keeps the item's own place, not the one dragged before.
+                   Raise(f.L50, "MouseDown", New MouseEventArgs(MouseButtons.Right, 1, 5, 5, 0))
+                   Raise(f.L50, "MouseUp", New MouseEventArgs(MouseButtons.Right, 1, 5, 5, 0))
                    Menu(f.L50, "Hide")
                    Menu(f.L9, "Center")
                    Menu(f.Panel1.Controls.OfType(Of Label)().Last(), "Font", f.FontDialog1)
                    Assert.Equal("1|180|", Q("q151,q11,q12"))
+                   Assert.Equal(f.L50.Top & "|" & f.L50.Left, Q("q70,q71"))
                    Assert.StartsWith("Red,", Q("q103"))
                    f.Close()
                    f = Press(Keys.F8)
