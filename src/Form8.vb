@@ -1187,7 +1187,7 @@ Public Class Form8
                     JX.Location = New Point((Panel1.Width - JXa.Width) / 2, Panel1.Height)
                     Panel1.Height = Panel1.Height + JXa.Height + JXJianJuTop
                 ElseIf JXCount = 2 Then
-                    JX.Location = New Point((Panel1.Width - 2 * (JXa.Width + 50) + 50) / 2 + PaiCountCount * (JXa.Width + 50), Panel1.Height + JXa.Height)
+                    JX.Location = New Point((Panel1.Width - 2 * (JXa.Width + 50) + 50) / 2 + PaiCountCount * (JXa.Width + 50), Panel1.Height)
                     If PaiCountCount = 1 Then
                         Panel1.Height = Panel1.Height + JXa.Height + JXJianJuTop
                     End If
