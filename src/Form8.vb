@@ -69,9 +69,9 @@ Public Class Form8
         Get
             Dim cp As CreateParams = MyBase.CreateParams
             ' 0x02000000 is WS_EX_COMPOSITED, which double-buffers the window together with its
-            ' child controls and reduces flicker while Panel1 moves every tick. 0x00080000 is
-            ' WS_EX_LAYERED.
-            cp.ExStyle = cp.ExStyle Or &H2000000 Or &H80000
+            ' child controls and reduces flicker while Panel1 moves every tick. WS_EX_LAYERED is not
+            ' set: a layered window is not drawn until its layered attributes are applied.
+            cp.ExStyle = cp.ExStyle Or &H2000000
             Return cp
         End Get
     End Property

@@ -14,10 +14,11 @@ Public Class Form9
 
     Protected Overrides ReadOnly Property CreateParams() As System.Windows.Forms.CreateParams
         Get
-            ' Extra extended styles are OR'ed onto the base ones so the styles Windows Forms sets
-            ' itself are kept.
+            ' The extra extended style (WS_EX_COMPOSITED) is OR'ed onto the base ones so the styles
+            ' Windows Forms sets itself are kept. WS_EX_LAYERED is not set: a layered window is not
+            ' drawn until its layered attributes are applied.
             Dim cp As System.Windows.Forms.CreateParams = MyBase.CreateParams
-            cp.ExStyle = cp.ExStyle Or &H2000000 Or &H80000
+            cp.ExStyle = cp.ExStyle Or &H2000000
             Return cp
         End Get
     End Property
