@@ -69,9 +69,9 @@ Public Class Form8
         Get
             Dim cp As CreateParams = MyBase.CreateParams
             ' 0x02000000 is WS_EX_COMPOSITED, which double-buffers the window together with its
-            ' child controls and reduces flicker while Panel1 moves every tick. 0x00080000 is
-            ' WS_EX_LAYERED.
-            cp.ExStyle = cp.ExStyle Or &H2000000 Or &H80000
+            ' child controls and reduces flicker while Panel1 moves every tick. WS_EX_LAYERED is not
+            ' set: a layered window is not drawn until its layered attributes are applied.
+            cp.ExStyle = cp.ExStyle Or &H2000000
             Return cp
         End Get
     End Property
@@ -172,7 +172,7 @@ Public Class Form8
                 Me.MinimizeBox = True
                 Me.MaximizeBox = False
                 Me.ControlBox = True
-                Me.Text = rgd.Item("Q45")
+                Me.Text = rgd.Item("Q45").ToString()
 
                 If IsDBNull(rgd.Item("Q47")) Then
                     Me.Width = CStr("800")
@@ -560,15 +560,14 @@ Public Class Form8
             End If
 
 
+            ' The first config line serves both as the query key for shuju.Q11 and as LDate's
+            ' text. A key that is missing or not a date leaves LDate empty; the tooltip shows the
+            ' raw value.
             Try
-
+                LDate.Text = Format(DateValue(ChouJiangQiShu), "yyyy-MM-dd")
             Catch ex As Exception
 
             End Try
-
-            ' The first config line serves both as the query key for shuju.Q11 and as LDate's
-            ' text, so it must parse as a date. The tooltip shows the raw value.
-            LDate.Text = Format(DateValue(ChouJiangQiShu), "yyyy-MM-dd")
             ToolTip1.SetToolTip(LDate, ChouJiangQiShu)
 
             Try
@@ -1188,7 +1187,7 @@ Public Class Form8
                     JX.Location = New Point((Panel1.Width - JXa.Width) / 2, Panel1.Height)
                     Panel1.Height = Panel1.Height + JXa.Height + JXJianJuTop
                 ElseIf JXCount = 2 Then
-                    JX.Location = New Point((Panel1.Width - 2 * (JXa.Width + 50) + 50) / 2 + PaiCountCount * (JXa.Width + 50), Panel1.Height + JXa.Height)
+                    JX.Location = New Point((Panel1.Width - 2 * (JXa.Width + 50) + 50) / 2 + PaiCountCount * (JXa.Width + 50), Panel1.Height)
                     If PaiCountCount = 1 Then
                         Panel1.Height = Panel1.Height + JXa.Height + JXJianJuTop
                     End If
@@ -1374,7 +1373,7 @@ Public Class Form8
         cmd = New System.Data.OleDb.OleDbCommand("select Q42 from jiangxiang where Q0=" & CInt(JXId) & "", cn)
         rgd = cmd.ExecuteReader()
         If rgd.Read() Then
-            If rgd.Item(0) = "0" Then
+            If Not IsDBNull(rgd.Item(0)) AndAlso rgd.Item(0) = "0" Then
                 lgb = 0
             Else
                 lgb = 1
