@@ -71,9 +71,10 @@ Partial Public Class Form3
     Protected Overrides ReadOnly Property CreateParams() As System.Windows.Forms.CreateParams
         Get
             Dim cp As CreateParams = MyBase.CreateParams
-            ' Adds two extra extended-style bits on top of the base ones, so the styles the base
-            ' class sets are kept.
-            cp.ExStyle = cp.ExStyle Or 33554432 Or 524288
+            ' Adds WS_EX_COMPOSITED on top of the base styles, so the styles the base class sets are
+            ' kept. WS_EX_LAYERED is not set: a layered window is not drawn until its layered
+            ' attributes are applied.
+            cp.ExStyle = cp.ExStyle Or 33554432
             Return cp
         End Get
     End Property
