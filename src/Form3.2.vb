@@ -270,6 +270,8 @@ Partial Public Class Form3
 
 
                 LJPImg.Visible = True
+                ' The picture of an earlier F2 press is disposed before it is replaced.
+                If LJPImg.BackgroundImage IsNot Nothing Then LJPImg.BackgroundImage.Dispose()
                 Try
                     ' The picture is copied into a new Bitmap and the original disposed, so the
                     ' file is not left locked by Image.FromFile.

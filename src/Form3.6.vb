@@ -239,6 +239,11 @@ Partial Public Class Form3
         Dim I, J, K As Integer
         I = 0
         J = 0
+        ' The last screen's names and photos are disposed, as Clear alone keeps them alive.
+        For Each Ctrl As Control In New ArrayList(Panel1.Controls)
+            Ctrl.Dispose()
+            If TypeOf Ctrl Is PictureBox AndAlso CType(Ctrl, PictureBox).Image IsNot Nothing Then CType(Ctrl, PictureBox).Image.Dispose()
+        Next
         Panel1.Controls.Clear()
         If WenOrImg = True Then
             ' Hidden AutoSize label holding the longest name plus two spaces; every cell takes its

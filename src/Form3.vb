@@ -153,11 +153,12 @@ Partial Public Class Form3
     End Sub
     ''' <summary>
     ''' Only direct children of the collection are checked, not controls nested inside them. Each
-    ''' PictureBox has its image disposed before the control itself. An exception stops the loop,
-    ''' and the caller swallows it.
+    ''' PictureBox has its image disposed before the control itself. The loop runs over a copy, since
+    ''' a disposed control leaves the collection. An exception stops the loop, and the caller
+    ''' swallows it.
     ''' </summary>
     Public Sub IsJXTextDispose(ByVal objs As Control.ControlCollection)
-        For Each var As Control In objs
+        For Each var As Control In New ArrayList(objs)
             If TypeOf (var) Is PictureBox Then
                 Dim _pic As PictureBox = CType(var, PictureBox)
                 _pic.Image.Dispose()
