@@ -277,20 +277,19 @@ Public Class Form1
         KeyStr = Mid(Replace(funcMD5(KeyJoin), "-", ""), 7, 17)
     End Sub
     Private Sub Button4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button4.Click
-        Dim ik9 As MsgBoxResult
-        ik9 = MsgBox("Whether to open a new draw?", MsgBoxStyle.YesNo + MsgBoxStyle.OkOnly, "Draw software prompts you")
+        Dim answer As MsgBoxResult
+        answer = MsgBox("Whether to open a new draw?", MsgBoxStyle.YesNo, "Draw software prompts you")
         '定义结果
-        If ik9 = MsgBoxResult.Yes Then
+        If answer = MsgBoxResult.Yes Then
             Button2.Text = "Continue the current draw"
             Dim strsql As String
-            Dim comm As System.Data.OleDb.OleDbCommand
-            Dim cn As New System.Data.OleDb.OleDbConnection
+            Dim comm As OleDbCommand
+            Dim cn As New OleDbConnection
             cn.ConnectionString = DB_CnStr()
             cn.Open()
-            comm = New System.Data.OleDb.OleDbCommand()
             ' "-1" is the value QiDong reads as no draw started.
             strsql = "update qnbase set [q91]='-1',[q92]='0' where [q0]=1"
-            comm = New System.Data.OleDb.OleDbCommand(strsql, cn)
+            comm = New OleDbCommand(strsql, cn)
             comm.ExecuteNonQuery()
             cn.Close()
             cn = Nothing
