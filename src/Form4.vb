@@ -96,7 +96,6 @@ Public Class Form4
                 ElseIf LTit.Text = "LoginViewDrawData" Then
                     Form5.Show()
                     Me.Close()
-                Else
                 End If
             End If
 
