@@ -141,18 +141,12 @@ Public Class Form8
                 Timer1.Interval = rgd.Item("Q52")
             End If
 
-            Dim AaaBool As Boolean
             If IsDBNull(rgd.Item("Q91")) Then
                 LPaoMaDeng.Text = "The draw has not yet begun."
-                AaaBool = False
             ElseIf rgd.Item("Q91") = "" Then
                 LPaoMaDeng.Text = "The draw has not yet begun."
-                AaaBool = False
             ElseIf rgd.Item("Q91") = "-1" Then
                 LPaoMaDeng.Text = "The draw has not yet begun."
-                AaaBool = False
-            Else
-                AaaBool = True
             End If
 
 
@@ -1010,8 +1004,6 @@ Public Class Form8
         Dim cn As System.Data.OleDb.OleDbConnection = New System.Data.OleDb.OleDbConnection()
         Dim cmd As System.Data.OleDb.OleDbCommand
         Dim rgd As System.Data.OleDb.OleDbDataReader
-        Dim da As System.Data.OleDb.OleDbDataAdapter = New System.Data.OleDb.OleDbDataAdapter()
-        Dim ds As System.Data.DataSet = New System.Data.DataSet
         cn.ConnectionString = DB_CnStr()
         cn.Open()
 
@@ -1118,8 +1110,6 @@ Public Class Form8
         Dim cn As System.Data.OleDb.OleDbConnection = New System.Data.OleDb.OleDbConnection()
 
         Dim cmd As System.Data.OleDb.OleDbCommand
-        Dim daa As System.Data.OleDb.OleDbDataAdapter = New System.Data.OleDb.OleDbDataAdapter()
-        Dim dsa As System.Data.DataSet = New System.Data.DataSet
         Dim rga As System.Data.OleDb.OleDbDataReader
         cn.ConnectionString = DB_CnStr()
         cn.Open()
@@ -1129,11 +1119,9 @@ Public Class Form8
         cmd.Parameters.AddWithValue("?", JXId)
 
         rga = cmd.ExecuteReader()
-        Dim MingDan As String = ""
         Dim JX As System.Windows.Forms.Label
         Dim JXa As System.Windows.Forms.Label
         Dim PaiCountCount As Integer = 0
-        Dim CountIndex As Integer = 0
         Dim CountLie As Integer = 0
         While rga.Read()
             ' The hidden JXa holds the sample text MaxLenJiangStr plus two spaces. Its AutoSize
@@ -1200,7 +1188,6 @@ Public Class Form8
                     JX.Location = New Point((Panel1.Width - 3 * (JXa.Width + 50) + 50) / 2 + CountLie * (JXa.Width + 50), Panel1.Height - JXa.Height)
                     If CountLie = 2 Then
                         CountLie = -1
-                        CountIndex = CountIndex + 1
                     End If
                     CountLie = CountLie + 1
                 End If
@@ -1237,8 +1224,6 @@ Public Class Form8
         Dim cn As System.Data.OleDb.OleDbConnection = New System.Data.OleDb.OleDbConnection()
 
         Dim cmd As System.Data.OleDb.OleDbCommand
-        Dim daa As System.Data.OleDb.OleDbDataAdapter = New System.Data.OleDb.OleDbDataAdapter()
-        Dim dsa As System.Data.DataSet = New System.Data.DataSet
         Dim rga As System.Data.OleDb.OleDbDataReader
         cn.ConnectionString = DB_CnStr()
         cn.Open()
@@ -1247,11 +1232,9 @@ Public Class Form8
         cmd.Parameters.AddWithValue("?", ChouJiangQiShu)
         cmd.Parameters.AddWithValue("?", JXId)
         rga = cmd.ExecuteReader()
-        Dim MingDan As String = ""
         Dim JX As System.Windows.Forms.Label
         Dim JXa As System.Windows.Forms.Label
         Dim PaiCountCount As Integer = 0
-        Dim CountIndex As Integer = 0
         Dim CountLie As Integer = 0
         While rga.Read()
             JXa = New Label
@@ -1339,7 +1322,6 @@ Public Class Form8
                     JX.Location = New Point((Panel1.Width - 3 * (JXIMG.Width + 50) + 50) / 2 + CountLie * (JXIMG.Width + 50) + (JXIMG.Width - JXa.Width) / 2, Panel1.Height - JXa.Height)
                     If CountLie = 2 Then
                         CountLie = -1
-                        CountIndex = CountIndex + 1
                     End If
                     CountLie = CountLie + 1
                 End If
@@ -1366,8 +1348,6 @@ Public Class Form8
         Dim cn As System.Data.OleDb.OleDbConnection = New System.Data.OleDb.OleDbConnection()
         Dim cmd As System.Data.OleDb.OleDbCommand
         Dim rgd As System.Data.OleDb.OleDbDataReader
-        Dim da As System.Data.OleDb.OleDbDataAdapter = New System.Data.OleDb.OleDbDataAdapter()
-        Dim ds As System.Data.DataSet = New System.Data.DataSet
         cn.ConnectionString = DB_CnStr()
         cn.Open()
         cmd = New System.Data.OleDb.OleDbCommand("select Q42 from jiangxiang where Q0=" & CInt(JXId) & "", cn)
@@ -1410,8 +1390,6 @@ Public Class Form8
     Public Sub MingDan(ByVal JXId As String, ByVal JXCount As Integer)
         Dim cn As System.Data.OleDb.OleDbConnection = New System.Data.OleDb.OleDbConnection()
         Dim cmd As System.Data.OleDb.OleDbCommand
-        Dim da As System.Data.OleDb.OleDbDataAdapter = New System.Data.OleDb.OleDbDataAdapter()
-        Dim ds As System.Data.DataSet = New System.Data.DataSet
         Dim rgd As System.Data.OleDb.OleDbDataReader
         cn.ConnectionString = DB_CnStr()
         cn.Open()
@@ -1683,7 +1661,6 @@ Public Class Form8
         cn.ConnectionString = DB_CnStr()
         cn.Open()
         Dim mmmSqlStr As String
-        cmd = New OleDbCommand
 
 
         ' Column names cannot be OleDb parameters, so they are inserted as bracketed identifiers.
@@ -1946,7 +1923,7 @@ Public Class Form8
             Else
                 ys = ys & ",0"
             End If
-            Dim cmd As New OleDbCommand
+            Dim cmd As OleDbCommand
             Dim mysql As String
 
             mysql = "update qnbase set [" & Qid & "]=? where [q0]=1"
@@ -1969,7 +1946,7 @@ Public Class Form8
         Dim cn As System.Data.OleDb.OleDbConnection = New System.Data.OleDb.OleDbConnection()
         cn.ConnectionString = DB_CnStr()
         cn.Open()
-        Dim cmd As New OleDbCommand
+        Dim cmd As OleDbCommand
         Dim mysql As String
 
         ' "1" is the hidden value in Load's visibility checks.
@@ -2042,7 +2019,7 @@ Public Class Form8
                                 Else
                                     ys = ys & ",0"
                                 End If
-                                Dim cmd As New OleDbCommand
+                                Dim cmd As OleDbCommand
                                 Dim mysql As String
 
                                 mysql = "update qnbase set [q103]=? where [q0]=1"

@@ -564,7 +564,6 @@ Public Class Form9
         Cnn = New OleDbConnection
         Cnn.ConnectionString = DB_CnStr()
         Cnn.Open()
-        myOleDbc = New OleDbCommand
 
         Dim sqlstr As String
         sqlstr = "update qnbase set [" & TopIntId & "]=?,[" & LeftIntId & "]=? where [q0]=1"
@@ -746,7 +745,7 @@ Public Class Form9
             Else
                 AllStr = AllStr & ",0"
             End If
-            myOleDbc = New OleDbCommand  '更新
+            '更新
             Dim sqlstr As String
             sqlstr = "update qnbase set [" & Qid & "]=? where [q0]=1"
             myOleDbc = New OleDbCommand(sqlstr, Cnn)
@@ -769,7 +768,6 @@ Public Class Form9
         Cnn = New OleDbConnection
         Cnn.ConnectionString = DB_CnStr()
         Cnn.Open()
-        myOleDbc = New OleDbCommand
 
         Dim sqlstr As String
         sqlstr = "update qnbase set [" & Qid & "]='1' where [q0]=1"
