@@ -169,17 +169,17 @@ Public Class Form8
                 Me.Text = rgd.Item("Q45").ToString()
 
                 If IsDBNull(rgd.Item("Q47")) Then
-                    Me.Width = CStr("800")
+                    Me.Width = 800
                 ElseIf rgd.Item("Q47") = "" Then
-                    Me.Width = CStr("800")
+                    Me.Width = 800
                 Else
                     Me.Width = rgd.Item("Q47")
                 End If
 
                 If IsDBNull(rgd.Item("Q48")) Then
-                    Me.Height = CStr("600")
+                    Me.Height = 600
                 ElseIf rgd.Item("Q48") = "" Then
-                    Me.Height = CStr("600")
+                    Me.Height = 600
                 Else
                     Me.Height = rgd.Item("Q48")
                 End If
@@ -367,9 +367,9 @@ Public Class Form8
             If IsDBNull(rgd.Item("Q27")) Then
                 ' Runs after Text and Font are set, because the AutoSize width feeds the centring.
                 ' The centring uses the form's outer Width, not ClientSize.
-                L45.Left = CInt(CDbl((Me.Width - L45.Width) / 2))
+                L45.Left = CInt((Me.Width - L45.Width) / 2)
             ElseIf rgd.Item("Q27") = "" Then
-                L45.Left = CInt(CDbl((Me.Width - L45.Width) / 2))
+                L45.Left = CInt((Me.Width - L45.Width) / 2)
             Else
                 L45.Left = rgd.Item("Q27")
 
@@ -404,17 +404,17 @@ Public Class Form8
 
 
             If IsDBNull(rgd.Item("Q129")) Then
-                PLogo.Width = CStr("200")
+                PLogo.Width = 200
             ElseIf rgd.Item("Q129") = "" Then
-                PLogo.Width = CStr("200")
+                PLogo.Width = 200
             Else
                 PLogo.Width = rgd.Item("Q129")
             End If
 
             If IsDBNull(rgd.Item("Q130")) Then
-                PLogo.Height = CStr("80")
+                PLogo.Height = 80
             ElseIf rgd.Item("Q130") = "" Then
-                PLogo.Height = CStr("80")
+                PLogo.Height = 80
             Else
                 PLogo.Height = rgd.Item("Q130")
             End If
@@ -430,9 +430,9 @@ Public Class Form8
 
 
             If IsDBNull(rgd.Item("Q132")) Then
-                PLogo.Left = CInt(CDbl((Me.Width - PLogo.Width) / 2))
+                PLogo.Left = CInt((Me.Width - PLogo.Width) / 2)
             ElseIf rgd.Item("Q132") = "" Then
-                PLogo.Left = CInt(CDbl((Me.Width - PLogo.Width) / 2))
+                PLogo.Left = CInt((Me.Width - PLogo.Width) / 2)
             Else
                 PLogo.Left = rgd.Item("Q132")
 
@@ -508,9 +508,9 @@ Public Class Form8
             '------------left-----------------------------
 
             If IsDBNull(rgd.Item("Q71")) Then
-                L50.Left = CInt(CDbl((Me.Width - L50.Width) / 2))
+                L50.Left = CInt((Me.Width - L50.Width) / 2)
             ElseIf rgd.Item("Q71") = "" Then
-                L50.Left = CInt(CDbl((Me.Width - L50.Width) / 2))
+                L50.Left = CInt((Me.Width - L50.Width) / 2)
             Else
                 L50.Left = rgd.Item("Q71")
 
@@ -696,15 +696,15 @@ Public Class Form8
                 ' gap, date on the left. Example: Width 800, LDate 200 and L67 300 gives
                 ' LDate.Left 145 and L67.Left 355. Both Tops must be set before this comparison.
                 If L67.Top = LDate.Top Then
-                    L67.Left = CInt(CDbl((Me.Width - L67.Width - LDate.Width - 10) / 2 + LDate.Width + 10))
+                    L67.Left = CInt((Me.Width - L67.Width - LDate.Width - 10) / 2 + LDate.Width + 10)
                 Else
-                    L67.Left = CInt(CDbl((Me.Width - L67.Width) / 2))
+                    L67.Left = CInt((Me.Width - L67.Width) / 2)
                 End If
             ElseIf rgd.Item("Q69") = "" Then
                 If L67.Top = LDate.Top Then
-                    L67.Left = CInt(CDbl((Me.Width - L67.Width - LDate.Width - 10) / 2 + LDate.Width + 10))
+                    L67.Left = CInt((Me.Width - L67.Width - LDate.Width - 10) / 2 + LDate.Width + 10)
                 Else
-                    L67.Left = CInt(CDbl((Me.Width - L67.Width) / 2))
+                    L67.Left = CInt((Me.Width - L67.Width) / 2)
                 End If
             Else
                 L67.Left = rgd.Item("Q69")
@@ -713,15 +713,15 @@ Public Class Form8
 
             If IsDBNull(rgd.Item("Q66")) Then
                 If L67.Top = LDate.Top Then
-                    LDate.Left = CInt(CDbl((Me.Width - L67.Width - LDate.Width - 10) / 2))
+                    LDate.Left = CInt((Me.Width - L67.Width - LDate.Width - 10) / 2)
                 Else
-                    LDate.Left = CInt(CDbl((Me.Width - LDate.Width) / 2))
+                    LDate.Left = CInt((Me.Width - LDate.Width) / 2)
                 End If
             ElseIf rgd.Item("Q66") = "" Then
                 If L67.Top = LDate.Top Then
-                    LDate.Left = CInt(CDbl((Me.Width - L67.Width - LDate.Width - 10) / 2))
+                    LDate.Left = CInt((Me.Width - L67.Width - LDate.Width - 10) / 2)
                 Else
-                    LDate.Left = CInt(CDbl((Me.Width - LDate.Width) / 2))
+                    LDate.Left = CInt((Me.Width - LDate.Width) / 2)
                 End If
             Else
                 LDate.Left = rgd.Item("Q66")
@@ -796,9 +796,9 @@ Public Class Form8
             '-----------------------left-------------------
 
             If IsDBNull(rgd.Item("Q12")) Then
-                L9.Left = CInt(CDbl((Me.Width - L9.Width) / 2))
+                L9.Left = CInt((Me.Width - L9.Width) / 2)
             ElseIf rgd.Item("Q12") = "" Then
-                L9.Left = CInt(CDbl((Me.Width - L9.Width) / 2))
+                L9.Left = CInt((Me.Width - L9.Width) / 2)
             Else
                 L9.Left = rgd.Item("Q12")
 
@@ -863,9 +863,9 @@ Public Class Form8
 
             'left----------------------
             If IsDBNull(rgd.Item("Q56")) Then
-                Panel2.Left = CInt(CDbl((Me.Width - Panel2.Width) / 2))
+                Panel2.Left = CInt((Me.Width - Panel2.Width) / 2)
             ElseIf rgd.Item("Q56") = "" Then
-                Panel2.Left = CInt(CDbl((Me.Width - Panel2.Width) / 2))
+                Panel2.Left = CInt((Me.Width - Panel2.Width) / 2)
             Else
                 Panel2.Left = rgd.Item("Q56")
             End If
@@ -1827,7 +1827,7 @@ Public Class Form8
     Private Sub ToolStripMenuItemCenter_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItemCenter.Click
         ' Me.Controls.Item finds only direct children of the form. This is why Centre and Hide are
         ' not offered for list labels inside Panel1.
-        Me.Controls.Item(IdStr).Left = CInt(CDbl((Me.Width - Me.Controls.Item(IdStr).Width) / 2))
+        Me.Controls.Item(IdStr).Left = CInt((Me.Width - Me.Controls.Item(IdStr).Width) / 2)
         If IdStr = "L45" Then
             ' An empty left value is saved on purpose: Load treats "" as "centre on the form", so
             ' the element stays centred after a resize.
@@ -2058,24 +2058,24 @@ Public Class Form8
         Call WeiZhiTopLeft("q131", "q132", PLogo.Top, PLogo.Left)
 
         L45.Top = 30
-        L45.Left = CInt(CDbl((Me.Width - L45.Width) / 2))
+        L45.Left = CInt((Me.Width - L45.Width) / 2)
         Call WeiZhiTopLeft("q33", "q27", L45.Top, "")
         L50.Top = 96
-        L50.Left = CInt(CDbl((Me.Width - L50.Width) / 2))
+        L50.Left = CInt((Me.Width - L50.Width) / 2)
         Call WeiZhiTopLeft("q70", "q71", L50.Top, "")
         L9.Top = 180
-        L9.Left = CInt(CDbl((Me.Width - L9.Width) / 2))
+        L9.Left = CInt((Me.Width - L9.Width) / 2)
         Call WeiZhiTopLeft("q11", "q12", L9.Top, "")
         L67.Top = 140
         ' Same side-by-side layout that Load uses when both Tops are equal; the equal Tops of 140
         ' here keep that true on reload.
-        L67.Left = CInt(CDbl((Me.Width - L67.Width - LDate.Width - 10) / 2 + LDate.Width + 10))
+        L67.Left = CInt((Me.Width - L67.Width - LDate.Width - 10) / 2 + LDate.Width + 10)
         Call WeiZhiTopLeft("q68", "q69", L67.Top, "")
         LDate.Top = 140
-        LDate.Left = CInt(CDbl((Me.Width - L67.Width - LDate.Width - 10) / 2))
+        LDate.Left = CInt((Me.Width - L67.Width - LDate.Width - 10) / 2)
         Call WeiZhiTopLeft("q65", "q66", LDate.Top, "")
         Panel2.Top = 222
-        Panel2.Left = CInt(CDbl((Me.Width - Panel2.Width) / 2))
+        Panel2.Left = CInt((Me.Width - Panel2.Width) / 2)
         Call WeiZhiTopLeft("q55", "q56", Panel2.Top, "")
     End Sub
 

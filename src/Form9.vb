@@ -104,19 +104,19 @@ Public Class Form9
                     Me.Text = myOleDbDataReader("Q20").ToString()
                     ' A null or empty width falls back to 800, and likewise height to 600 below.
                     If IsDBNull(myOleDbDataReader("Q42")) Then
-                        Me.Width = "800"
+                        Me.Width = 800
                     Else
                         If myOleDbDataReader("Q42") = "" Then
-                            Me.Width = "800"
+                            Me.Width = 800
                         Else
                             Me.Width = myOleDbDataReader("Q42")
                         End If
                     End If
                     If IsDBNull(myOleDbDataReader("Q43")) Then
-                        Me.Height = "600"
+                        Me.Height = 600
                     Else
                         If myOleDbDataReader("Q43") = "" Then
-                            Me.Height = "600"
+                            Me.Height = 600
                         Else
                             Me.Height = myOleDbDataReader("Q43")
                         End If
@@ -318,19 +318,19 @@ Public Class Form9
             ' The logo size must be set before the centering of its left edge below, which depends
             ' on it. Defaults are 200 x 80.
             If IsDBNull(myOleDbDataReader("Q135")) Then
-                PLogo.Width = "200"
+                PLogo.Width = 200
             Else
                 If myOleDbDataReader("Q135") = "" Then
-                    PLogo.Width = "200"
+                    PLogo.Width = 200
                 Else
                     PLogo.Width = myOleDbDataReader("Q135")
                 End If
             End If
             If IsDBNull(myOleDbDataReader("Q136")) Then
-                PLogo.Height = "80"
+                PLogo.Height = 80
             Else
                 If myOleDbDataReader("Q136") = "" Then
-                    PLogo.Height = "80"
+                    PLogo.Height = 80
                 Else
                     PLogo.Height = myOleDbDataReader("Q136")
                 End If
