@@ -1372,11 +1372,10 @@ Public Class Form8
     ''' 6.
     ''' </summary>
     Private Function LenCLong(ByVal ps As String)
-        Dim kkk As Integer
-        Dim LenI As Integer = 1
+        Dim i As Integer
         Dim PaiCountLong As Integer
-        For kkk = LenI To Len(ps)
-            If AscW(Mid(ps, kkk, 1)) > 256 Then
+        For i = 1 To Len(ps)
+            If AscW(Mid(ps, i, 1)) > 256 Then
                 PaiCountLong = PaiCountLong + 2
             Else
                 PaiCountLong = PaiCountLong + 1
@@ -1484,12 +1483,11 @@ Public Class Form8
     ''' </summary>
     Private Function LenC(ByVal ps As String)
         Dim StrLR As String
-        Dim kkk As Integer
+        Dim i As Integer
         Dim GBPaiCount As Integer
-        Dim LenI As Integer = 1
         StrLR = ""
-        For kkk = LenI To Len(ps)
-            If AscW(Mid(ps, kkk, 1)) > 256 Then
+        For i = 1 To Len(ps)
+            If AscW(Mid(ps, i, 1)) > 256 Then
                 GBPaiCount = GBPaiCount + 2
             Else
                 GBPaiCount = GBPaiCount + 1
@@ -1497,7 +1495,7 @@ Public Class Form8
             If GBPaiCount >= YinCangHaoMaWeiSart And GBPaiCount <= YinCangHaoMaWeiEnd Then
                 StrLR = StrLR & "*"
             Else
-                StrLR = StrLR & Mid(ps, kkk, 1)
+                StrLR = StrLR & Mid(ps, i, 1)
             End If
         Next
         Return StrLR
@@ -1660,15 +1658,15 @@ Public Class Form8
         Dim cmd As System.Data.OleDb.OleDbCommand
         cn.ConnectionString = DB_CnStr()
         cn.Open()
-        Dim mmmSqlStr As String
+        Dim sqlStr As String
 
 
         ' Column names cannot be OleDb parameters, so they are inserted as bracketed identifiers.
         ' The values are positional "?" parameters, top first and then left.
-        mmmSqlStr = "update qnbase set [" & TopIntId & "]=?,[" & LeftIntId & "]=? where [q0]=1"
+        sqlStr = "update qnbase set [" & TopIntId & "]=?,[" & LeftIntId & "]=? where [q0]=1"
 
 
-        cmd = New System.Data.OleDb.OleDbCommand(mmmSqlStr, cn)
+        cmd = New System.Data.OleDb.OleDbCommand(sqlStr, cn)
         cmd.Parameters.AddWithValue("?", TopIntVal)
         cmd.Parameters.AddWithValue("?", LeftIntVal)
 
