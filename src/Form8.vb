@@ -277,40 +277,40 @@ Public Class Form8
                     ' already be changed while Font keeps its previous value.
                     Dim arrStr() = Split(rgd.Item("Q32"), ",")
 
-                    Dim Str1 As String = arrStr(0)
-                    Dim Str2 As String = arrStr(1)
-                    Dim Str3 As String = arrStr(2)
-                    Dim Str4 As String = arrStr(3)
-                    Dim Str5 As String = arrStr(4)
-                    Dim Str6 As String = arrStr(5)
+                    Dim Font_Color As String = arrStr(0)
+                    Dim Font_Family As String = arrStr(1)
+                    Dim Font_Size As String = arrStr(2)
+                    Dim Font_GraphicsUnit As String = arrStr(3)
+                    Dim Font_GdiCharSet As String = arrStr(4)
+                    Dim Font_GdiVerticalFont As String = arrStr(5)
 
-                    Dim Str7 As String = arrStr(6)
-                    Dim Str8 As String = arrStr(7)
-                    Dim Str9 As String = arrStr(8)
-                    Dim Str10 As String = arrStr(9)
+                    Dim Font_Bold As String = arrStr(6)
+                    Dim Font_Italic As String = arrStr(7)
+                    Dim Font_Underline As String = arrStr(8)
+                    Dim Font_Strikeout As String = arrStr(9)
 
                     Dim ImgColor As System.Drawing.Color
-                    ImgColor = System.Drawing.ColorTranslator.FromHtml(Str1)
+                    ImgColor = System.Drawing.ColorTranslator.FromHtml(Font_Color)
 
                     L45.ForeColor = ImgColor
 
-                    Dim ImgFamily As New FontFamily(Str2)
+                    Dim ImgFamily As New FontFamily(Font_Family)
                     Dim ImgFontStyle As FontStyle = FontStyle.Regular
-                    If Str7 = 1 Then
+                    If Font_Bold = 1 Then
                         ImgFontStyle = ImgFontStyle Or FontStyle.Bold
                     End If
-                    If Str8 = 1 Then
+                    If Font_Italic = 1 Then
                         ImgFontStyle = ImgFontStyle Or FontStyle.Italic
                     End If
-                    If Str9 = 1 Then
+                    If Font_Underline = 1 Then
                         ImgFontStyle = ImgFontStyle Or FontStyle.Underline
                     End If
-                    If Str10 = 1 Then
+                    If Font_Strikeout = 1 Then
                         ImgFontStyle = ImgFontStyle Or FontStyle.Strikeout
                     End If
                     ' The numeric text becomes the enum value, so "3" is GraphicsUnit.Point.
-                    Dim ImgGraphics As GraphicsUnit = Str4
-                    L45.Font = New Font(ImgFamily, Str3, ImgFontStyle, ImgGraphics, Str5, Str6)
+                    Dim ImgGraphics As GraphicsUnit = Font_GraphicsUnit
+                    L45.Font = New Font(ImgFamily, Font_Size, ImgFontStyle, ImgGraphics, Font_GdiCharSet, Font_GdiVerticalFont)
                 End If
             Catch ex As Exception
 
@@ -456,39 +456,39 @@ Public Class Form8
                 Else
                     Dim arrStr() = Split(rgd.Item("Q51"), ",")
 
-                    Dim Str1 As String = arrStr(0)
-                    Dim Str2 As String = arrStr(1)
-                    Dim Str3 As String = arrStr(2)
-                    Dim Str4 As String = arrStr(3)
-                    Dim Str5 As String = arrStr(4)
-                    Dim Str6 As String = arrStr(5)
+                    Dim Font_Color As String = arrStr(0)
+                    Dim Font_Family As String = arrStr(1)
+                    Dim Font_Size As String = arrStr(2)
+                    Dim Font_GraphicsUnit As String = arrStr(3)
+                    Dim Font_GdiCharSet As String = arrStr(4)
+                    Dim Font_GdiVerticalFont As String = arrStr(5)
 
-                    Dim Str7 As String = arrStr(6)
-                    Dim Str8 As String = arrStr(7)
-                    Dim Str9 As String = arrStr(8)
-                    Dim Str10 As String = arrStr(9)
+                    Dim Font_Bold As String = arrStr(6)
+                    Dim Font_Italic As String = arrStr(7)
+                    Dim Font_Underline As String = arrStr(8)
+                    Dim Font_Strikeout As String = arrStr(9)
 
                     Dim ImgColor As System.Drawing.Color
-                    ImgColor = System.Drawing.ColorTranslator.FromHtml(Str1)
+                    ImgColor = System.Drawing.ColorTranslator.FromHtml(Font_Color)
 
                     L50.ForeColor = ImgColor
 
-                    Dim ImgFamily As New FontFamily(Str2)
+                    Dim ImgFamily As New FontFamily(Font_Family)
                     Dim ImgFontStyle As FontStyle = FontStyle.Regular
-                    If Str7 = 1 Then
+                    If Font_Bold = 1 Then
                         ImgFontStyle = ImgFontStyle Or FontStyle.Bold
                     End If
-                    If Str8 = 1 Then
+                    If Font_Italic = 1 Then
                         ImgFontStyle = ImgFontStyle Or FontStyle.Italic
                     End If
-                    If Str9 = 1 Then
+                    If Font_Underline = 1 Then
                         ImgFontStyle = ImgFontStyle Or FontStyle.Underline
                     End If
-                    If Str10 = 1 Then
+                    If Font_Strikeout = 1 Then
                         ImgFontStyle = ImgFontStyle Or FontStyle.Strikeout
                     End If
-                    Dim ImgGraphics As GraphicsUnit = Str4
-                    L50.Font = New Font(ImgFamily, Str3, ImgFontStyle, ImgGraphics, Str5, Str6)
+                    Dim ImgGraphics As GraphicsUnit = Font_GraphicsUnit
+                    L50.Font = New Font(ImgFamily, Font_Size, ImgFontStyle, ImgGraphics, Font_GdiCharSet, Font_GdiVerticalFont)
                 End If
 
             Catch ex As Exception
@@ -575,39 +575,39 @@ Public Class Form8
                 Else
                     Dim arrStr() = Split(rgd.Item("Q64"), ",")
 
-                    Dim Str1 As String = arrStr(0)
-                    Dim Str2 As String = arrStr(1)
-                    Dim Str3 As String = arrStr(2)
-                    Dim Str4 As String = arrStr(3)
-                    Dim Str5 As String = arrStr(4)
-                    Dim Str6 As String = arrStr(5)
+                    Dim Font_Color As String = arrStr(0)
+                    Dim Font_Family As String = arrStr(1)
+                    Dim Font_Size As String = arrStr(2)
+                    Dim Font_GraphicsUnit As String = arrStr(3)
+                    Dim Font_GdiCharSet As String = arrStr(4)
+                    Dim Font_GdiVerticalFont As String = arrStr(5)
 
-                    Dim Str7 As String = arrStr(6)
-                    Dim Str8 As String = arrStr(7)
-                    Dim Str9 As String = arrStr(8)
-                    Dim Str10 As String = arrStr(9)
+                    Dim Font_Bold As String = arrStr(6)
+                    Dim Font_Italic As String = arrStr(7)
+                    Dim Font_Underline As String = arrStr(8)
+                    Dim Font_Strikeout As String = arrStr(9)
 
                     Dim ImgColor As System.Drawing.Color
-                    ImgColor = System.Drawing.ColorTranslator.FromHtml(Str1)
+                    ImgColor = System.Drawing.ColorTranslator.FromHtml(Font_Color)
 
                     LDate.ForeColor = ImgColor
 
-                    Dim ImgFamily As New FontFamily(Str2)
+                    Dim ImgFamily As New FontFamily(Font_Family)
                     Dim ImgFontStyle As FontStyle = FontStyle.Regular
-                    If Str7 = 1 Then
+                    If Font_Bold = 1 Then
                         ImgFontStyle = ImgFontStyle Or FontStyle.Bold
                     End If
-                    If Str8 = 1 Then
+                    If Font_Italic = 1 Then
                         ImgFontStyle = ImgFontStyle Or FontStyle.Italic
                     End If
-                    If Str9 = 1 Then
+                    If Font_Underline = 1 Then
                         ImgFontStyle = ImgFontStyle Or FontStyle.Underline
                     End If
-                    If Str10 = 1 Then
+                    If Font_Strikeout = 1 Then
                         ImgFontStyle = ImgFontStyle Or FontStyle.Strikeout
                     End If
-                    Dim ImgGraphics As GraphicsUnit = Str4
-                    LDate.Font = New Font(ImgFamily, Str3, ImgFontStyle, ImgGraphics, Str5, Str6)
+                    Dim ImgGraphics As GraphicsUnit = Font_GraphicsUnit
+                    LDate.Font = New Font(ImgFamily, Font_Size, ImgFontStyle, ImgGraphics, Font_GdiCharSet, Font_GdiVerticalFont)
                 End If
             Catch ex As Exception
 
@@ -632,39 +632,39 @@ Public Class Form8
                 Else
                     Dim arrStr() = Split(rgd.Item("Q72"), ",")
 
-                    Dim Str1 As String = arrStr(0)
-                    Dim Str2 As String = arrStr(1)
-                    Dim Str3 As String = arrStr(2)
-                    Dim Str4 As String = arrStr(3)
-                    Dim Str5 As String = arrStr(4)
-                    Dim Str6 As String = arrStr(5)
+                    Dim Font_Color As String = arrStr(0)
+                    Dim Font_Family As String = arrStr(1)
+                    Dim Font_Size As String = arrStr(2)
+                    Dim Font_GraphicsUnit As String = arrStr(3)
+                    Dim Font_GdiCharSet As String = arrStr(4)
+                    Dim Font_GdiVerticalFont As String = arrStr(5)
 
-                    Dim Str7 As String = arrStr(6)
-                    Dim Str8 As String = arrStr(7)
-                    Dim Str9 As String = arrStr(8)
-                    Dim Str10 As String = arrStr(9)
+                    Dim Font_Bold As String = arrStr(6)
+                    Dim Font_Italic As String = arrStr(7)
+                    Dim Font_Underline As String = arrStr(8)
+                    Dim Font_Strikeout As String = arrStr(9)
 
                     Dim ImgColor As System.Drawing.Color
-                    ImgColor = System.Drawing.ColorTranslator.FromHtml(Str1)
+                    ImgColor = System.Drawing.ColorTranslator.FromHtml(Font_Color)
 
                     L67.ForeColor = ImgColor
 
-                    Dim ImgFamily As New FontFamily(Str2)
+                    Dim ImgFamily As New FontFamily(Font_Family)
                     Dim ImgFontStyle As FontStyle = FontStyle.Regular
-                    If Str7 = 1 Then
+                    If Font_Bold = 1 Then
                         ImgFontStyle = ImgFontStyle Or FontStyle.Bold
                     End If
-                    If Str8 = 1 Then
+                    If Font_Italic = 1 Then
                         ImgFontStyle = ImgFontStyle Or FontStyle.Italic
                     End If
-                    If Str9 = 1 Then
+                    If Font_Underline = 1 Then
                         ImgFontStyle = ImgFontStyle Or FontStyle.Underline
                     End If
-                    If Str10 = 1 Then
+                    If Font_Strikeout = 1 Then
                         ImgFontStyle = ImgFontStyle Or FontStyle.Strikeout
                     End If
-                    Dim ImgGraphics As GraphicsUnit = Str4
-                    L67.Font = New Font(ImgFamily, Str3, ImgFontStyle, ImgGraphics, Str5, Str6)
+                    Dim ImgGraphics As GraphicsUnit = Font_GraphicsUnit
+                    L67.Font = New Font(ImgFamily, Font_Size, ImgFontStyle, ImgGraphics, Font_GdiCharSet, Font_GdiVerticalFont)
                 End If
             Catch ex As Exception
 
@@ -745,39 +745,39 @@ Public Class Form8
                 Else
                     Dim arrStr() = Split(rgd.Item("Q10"), ",")
 
-                    Dim Str1 As String = arrStr(0)
-                    Dim Str2 As String = arrStr(1)
-                    Dim Str3 As String = arrStr(2)
-                    Dim Str4 As String = arrStr(3)
-                    Dim Str5 As String = arrStr(4)
-                    Dim Str6 As String = arrStr(5)
+                    Dim Font_Color As String = arrStr(0)
+                    Dim Font_Family As String = arrStr(1)
+                    Dim Font_Size As String = arrStr(2)
+                    Dim Font_GraphicsUnit As String = arrStr(3)
+                    Dim Font_GdiCharSet As String = arrStr(4)
+                    Dim Font_GdiVerticalFont As String = arrStr(5)
 
-                    Dim Str7 As String = arrStr(6)
-                    Dim Str8 As String = arrStr(7)
-                    Dim Str9 As String = arrStr(8)
-                    Dim Str10 As String = arrStr(9)
+                    Dim Font_Bold As String = arrStr(6)
+                    Dim Font_Italic As String = arrStr(7)
+                    Dim Font_Underline As String = arrStr(8)
+                    Dim Font_Strikeout As String = arrStr(9)
 
                     Dim ImgColor As System.Drawing.Color
-                    ImgColor = System.Drawing.ColorTranslator.FromHtml(Str1)
+                    ImgColor = System.Drawing.ColorTranslator.FromHtml(Font_Color)
 
                     L9.ForeColor = ImgColor
 
-                    Dim ImgFamily As New FontFamily(Str2)
+                    Dim ImgFamily As New FontFamily(Font_Family)
                     Dim ImgFontStyle As FontStyle = FontStyle.Regular
-                    If Str7 = 1 Then
+                    If Font_Bold = 1 Then
                         ImgFontStyle = ImgFontStyle Or FontStyle.Bold
                     End If
-                    If Str8 = 1 Then
+                    If Font_Italic = 1 Then
                         ImgFontStyle = ImgFontStyle Or FontStyle.Italic
                     End If
-                    If Str9 = 1 Then
+                    If Font_Underline = 1 Then
                         ImgFontStyle = ImgFontStyle Or FontStyle.Underline
                     End If
-                    If Str10 = 1 Then
+                    If Font_Strikeout = 1 Then
                         ImgFontStyle = ImgFontStyle Or FontStyle.Strikeout
                     End If
-                    Dim ImgGraphics As GraphicsUnit = Str4
-                    L9.Font = New Font(ImgFamily, Str3, ImgFontStyle, ImgGraphics, Str5, Str6)
+                    Dim ImgGraphics As GraphicsUnit = Font_GraphicsUnit
+                    L9.Font = New Font(ImgFamily, Font_Size, ImgFontStyle, ImgGraphics, Font_GdiCharSet, Font_GdiVerticalFont)
                 End If
             Catch ex As Exception
 
@@ -896,41 +896,41 @@ Public Class Form8
                 Else
                     Dim arrStr() = Split(rgd.Item("Q103"), ",")
 
-                    Dim Str1 As String = arrStr(0)
-                    Dim Str2 As String = arrStr(1)
-                    Dim Str3 As String = arrStr(2)
-                    Dim Str4 As String = arrStr(3)
-                    Dim Str5 As String = arrStr(4)
-                    Dim Str6 As String = arrStr(5)
+                    Dim Font_Color As String = arrStr(0)
+                    Dim Font_Family As String = arrStr(1)
+                    Dim Font_Size As String = arrStr(2)
+                    Dim Font_GraphicsUnit As String = arrStr(3)
+                    Dim Font_GdiCharSet As String = arrStr(4)
+                    Dim Font_GdiVerticalFont As String = arrStr(5)
 
-                    Dim Str7 As String = arrStr(6)
-                    Dim Str8 As String = arrStr(7)
-                    Dim Str9 As String = arrStr(8)
-                    Dim Str10 As String = arrStr(9)
+                    Dim Font_Bold As String = arrStr(6)
+                    Dim Font_Italic As String = arrStr(7)
+                    Dim Font_Underline As String = arrStr(8)
+                    Dim Font_Strikeout As String = arrStr(9)
 
                     Dim PaoMaDengColor As System.Drawing.Color
-                    PaoMaDengColor = System.Drawing.ColorTranslator.FromHtml(Str1)
+                    PaoMaDengColor = System.Drawing.ColorTranslator.FromHtml(Font_Color)
 
                     ImgColor = PaoMaDengColor
                     LPaoMaDeng.ForeColor = PaoMaDengColor
 
-                    Dim ImgFamily As New FontFamily(Str2)
+                    Dim ImgFamily As New FontFamily(Font_Family)
                     Dim ImgFontStyle As FontStyle = FontStyle.Regular
-                    If Str7 = 1 Then
+                    If Font_Bold = 1 Then
                         ImgFontStyle = ImgFontStyle Or FontStyle.Bold
                     End If
-                    If Str8 = 1 Then
+                    If Font_Italic = 1 Then
                         ImgFontStyle = ImgFontStyle Or FontStyle.Italic
                     End If
-                    If Str9 = 1 Then
+                    If Font_Underline = 1 Then
                         ImgFontStyle = ImgFontStyle Or FontStyle.Underline
                     End If
-                    If Str10 = 1 Then
+                    If Font_Strikeout = 1 Then
                         ImgFontStyle = ImgFontStyle Or FontStyle.Strikeout
                     End If
-                    Dim ImgGraphics As GraphicsUnit = Str4
-                    ImgFont = New Font(ImgFamily, Str3, ImgFontStyle, ImgGraphics, Str5, Str6)
-                    LPaoMaDeng.Font = New Font(ImgFamily, Str3, ImgFontStyle, ImgGraphics, Str5, Str6)
+                    Dim ImgGraphics As GraphicsUnit = Font_GraphicsUnit
+                    ImgFont = New Font(ImgFamily, Font_Size, ImgFontStyle, ImgGraphics, Font_GdiCharSet, Font_GdiVerticalFont)
+                    LPaoMaDeng.Font = New Font(ImgFamily, Font_Size, ImgFontStyle, ImgGraphics, Font_GdiCharSet, Font_GdiVerticalFont)
 
 
                 End If
