@@ -141,18 +141,12 @@ Public Class Form8
                 Timer1.Interval = rgd.Item("Q52")
             End If
 
-            Dim AaaBool As Boolean
             If IsDBNull(rgd.Item("Q91")) Then
                 LPaoMaDeng.Text = "The draw has not yet begun."
-                AaaBool = False
             ElseIf rgd.Item("Q91") = "" Then
                 LPaoMaDeng.Text = "The draw has not yet begun."
-                AaaBool = False
             ElseIf rgd.Item("Q91") = "-1" Then
                 LPaoMaDeng.Text = "The draw has not yet begun."
-                AaaBool = False
-            Else
-                AaaBool = True
             End If
 
 
@@ -175,17 +169,17 @@ Public Class Form8
                 Me.Text = rgd.Item("Q45").ToString()
 
                 If IsDBNull(rgd.Item("Q47")) Then
-                    Me.Width = CStr("800")
+                    Me.Width = 800
                 ElseIf rgd.Item("Q47") = "" Then
-                    Me.Width = CStr("800")
+                    Me.Width = 800
                 Else
                     Me.Width = rgd.Item("Q47")
                 End If
 
                 If IsDBNull(rgd.Item("Q48")) Then
-                    Me.Height = CStr("600")
+                    Me.Height = 600
                 ElseIf rgd.Item("Q48") = "" Then
-                    Me.Height = CStr("600")
+                    Me.Height = 600
                 Else
                     Me.Height = rgd.Item("Q48")
                 End If
@@ -283,40 +277,40 @@ Public Class Form8
                     ' already be changed while Font keeps its previous value.
                     Dim arrStr() = Split(rgd.Item("Q32"), ",")
 
-                    Dim Str1 As String = arrStr(0)
-                    Dim Str2 As String = arrStr(1)
-                    Dim Str3 As String = arrStr(2)
-                    Dim Str4 As String = arrStr(3)
-                    Dim Str5 As String = arrStr(4)
-                    Dim Str6 As String = arrStr(5)
+                    Dim Font_Color As String = arrStr(0)
+                    Dim Font_Family As String = arrStr(1)
+                    Dim Font_Size As String = arrStr(2)
+                    Dim Font_GraphicsUnit As String = arrStr(3)
+                    Dim Font_GdiCharSet As String = arrStr(4)
+                    Dim Font_GdiVerticalFont As String = arrStr(5)
 
-                    Dim Str7 As String = arrStr(6)
-                    Dim Str8 As String = arrStr(7)
-                    Dim Str9 As String = arrStr(8)
-                    Dim Str10 As String = arrStr(9)
+                    Dim Font_Bold As String = arrStr(6)
+                    Dim Font_Italic As String = arrStr(7)
+                    Dim Font_Underline As String = arrStr(8)
+                    Dim Font_Strikeout As String = arrStr(9)
 
                     Dim ImgColor As System.Drawing.Color
-                    ImgColor = System.Drawing.ColorTranslator.FromHtml(Str1)
+                    ImgColor = System.Drawing.ColorTranslator.FromHtml(Font_Color)
 
                     L45.ForeColor = ImgColor
 
-                    Dim ImgFamily As New FontFamily(Str2)
+                    Dim ImgFamily As New FontFamily(Font_Family)
                     Dim ImgFontStyle As FontStyle = FontStyle.Regular
-                    If Str7 = 1 Then
+                    If Font_Bold = 1 Then
                         ImgFontStyle = ImgFontStyle Or FontStyle.Bold
                     End If
-                    If Str8 = 1 Then
+                    If Font_Italic = 1 Then
                         ImgFontStyle = ImgFontStyle Or FontStyle.Italic
                     End If
-                    If Str9 = 1 Then
+                    If Font_Underline = 1 Then
                         ImgFontStyle = ImgFontStyle Or FontStyle.Underline
                     End If
-                    If Str10 = 1 Then
+                    If Font_Strikeout = 1 Then
                         ImgFontStyle = ImgFontStyle Or FontStyle.Strikeout
                     End If
                     ' The numeric text becomes the enum value, so "3" is GraphicsUnit.Point.
-                    Dim ImgGraphics As GraphicsUnit = Str4
-                    L45.Font = New Font(ImgFamily, Str3, ImgFontStyle, ImgGraphics, Str5, Str6)
+                    Dim ImgGraphics As GraphicsUnit = Font_GraphicsUnit
+                    L45.Font = New Font(ImgFamily, Font_Size, ImgFontStyle, ImgGraphics, Font_GdiCharSet, Font_GdiVerticalFont)
                 End If
             Catch ex As Exception
 
@@ -373,9 +367,9 @@ Public Class Form8
             If IsDBNull(rgd.Item("Q27")) Then
                 ' Runs after Text and Font are set, because the AutoSize width feeds the centring.
                 ' The centring uses the form's outer Width, not ClientSize.
-                L45.Left = CInt(CDbl((Me.Width - L45.Width) / 2))
+                L45.Left = CInt((Me.Width - L45.Width) / 2)
             ElseIf rgd.Item("Q27") = "" Then
-                L45.Left = CInt(CDbl((Me.Width - L45.Width) / 2))
+                L45.Left = CInt((Me.Width - L45.Width) / 2)
             Else
                 L45.Left = rgd.Item("Q27")
 
@@ -410,17 +404,17 @@ Public Class Form8
 
 
             If IsDBNull(rgd.Item("Q129")) Then
-                PLogo.Width = CStr("200")
+                PLogo.Width = 200
             ElseIf rgd.Item("Q129") = "" Then
-                PLogo.Width = CStr("200")
+                PLogo.Width = 200
             Else
                 PLogo.Width = rgd.Item("Q129")
             End If
 
             If IsDBNull(rgd.Item("Q130")) Then
-                PLogo.Height = CStr("80")
+                PLogo.Height = 80
             ElseIf rgd.Item("Q130") = "" Then
-                PLogo.Height = CStr("80")
+                PLogo.Height = 80
             Else
                 PLogo.Height = rgd.Item("Q130")
             End If
@@ -436,9 +430,9 @@ Public Class Form8
 
 
             If IsDBNull(rgd.Item("Q132")) Then
-                PLogo.Left = CInt(CDbl((Me.Width - PLogo.Width) / 2))
+                PLogo.Left = CInt((Me.Width - PLogo.Width) / 2)
             ElseIf rgd.Item("Q132") = "" Then
-                PLogo.Left = CInt(CDbl((Me.Width - PLogo.Width) / 2))
+                PLogo.Left = CInt((Me.Width - PLogo.Width) / 2)
             Else
                 PLogo.Left = rgd.Item("Q132")
 
@@ -462,39 +456,39 @@ Public Class Form8
                 Else
                     Dim arrStr() = Split(rgd.Item("Q51"), ",")
 
-                    Dim Str1 As String = arrStr(0)
-                    Dim Str2 As String = arrStr(1)
-                    Dim Str3 As String = arrStr(2)
-                    Dim Str4 As String = arrStr(3)
-                    Dim Str5 As String = arrStr(4)
-                    Dim Str6 As String = arrStr(5)
+                    Dim Font_Color As String = arrStr(0)
+                    Dim Font_Family As String = arrStr(1)
+                    Dim Font_Size As String = arrStr(2)
+                    Dim Font_GraphicsUnit As String = arrStr(3)
+                    Dim Font_GdiCharSet As String = arrStr(4)
+                    Dim Font_GdiVerticalFont As String = arrStr(5)
 
-                    Dim Str7 As String = arrStr(6)
-                    Dim Str8 As String = arrStr(7)
-                    Dim Str9 As String = arrStr(8)
-                    Dim Str10 As String = arrStr(9)
+                    Dim Font_Bold As String = arrStr(6)
+                    Dim Font_Italic As String = arrStr(7)
+                    Dim Font_Underline As String = arrStr(8)
+                    Dim Font_Strikeout As String = arrStr(9)
 
                     Dim ImgColor As System.Drawing.Color
-                    ImgColor = System.Drawing.ColorTranslator.FromHtml(Str1)
+                    ImgColor = System.Drawing.ColorTranslator.FromHtml(Font_Color)
 
                     L50.ForeColor = ImgColor
 
-                    Dim ImgFamily As New FontFamily(Str2)
+                    Dim ImgFamily As New FontFamily(Font_Family)
                     Dim ImgFontStyle As FontStyle = FontStyle.Regular
-                    If Str7 = 1 Then
+                    If Font_Bold = 1 Then
                         ImgFontStyle = ImgFontStyle Or FontStyle.Bold
                     End If
-                    If Str8 = 1 Then
+                    If Font_Italic = 1 Then
                         ImgFontStyle = ImgFontStyle Or FontStyle.Italic
                     End If
-                    If Str9 = 1 Then
+                    If Font_Underline = 1 Then
                         ImgFontStyle = ImgFontStyle Or FontStyle.Underline
                     End If
-                    If Str10 = 1 Then
+                    If Font_Strikeout = 1 Then
                         ImgFontStyle = ImgFontStyle Or FontStyle.Strikeout
                     End If
-                    Dim ImgGraphics As GraphicsUnit = Str4
-                    L50.Font = New Font(ImgFamily, Str3, ImgFontStyle, ImgGraphics, Str5, Str6)
+                    Dim ImgGraphics As GraphicsUnit = Font_GraphicsUnit
+                    L50.Font = New Font(ImgFamily, Font_Size, ImgFontStyle, ImgGraphics, Font_GdiCharSet, Font_GdiVerticalFont)
                 End If
 
             Catch ex As Exception
@@ -514,9 +508,9 @@ Public Class Form8
             '------------left-----------------------------
 
             If IsDBNull(rgd.Item("Q71")) Then
-                L50.Left = CInt(CDbl((Me.Width - L50.Width) / 2))
+                L50.Left = CInt((Me.Width - L50.Width) / 2)
             ElseIf rgd.Item("Q71") = "" Then
-                L50.Left = CInt(CDbl((Me.Width - L50.Width) / 2))
+                L50.Left = CInt((Me.Width - L50.Width) / 2)
             Else
                 L50.Left = rgd.Item("Q71")
 
@@ -581,39 +575,39 @@ Public Class Form8
                 Else
                     Dim arrStr() = Split(rgd.Item("Q64"), ",")
 
-                    Dim Str1 As String = arrStr(0)
-                    Dim Str2 As String = arrStr(1)
-                    Dim Str3 As String = arrStr(2)
-                    Dim Str4 As String = arrStr(3)
-                    Dim Str5 As String = arrStr(4)
-                    Dim Str6 As String = arrStr(5)
+                    Dim Font_Color As String = arrStr(0)
+                    Dim Font_Family As String = arrStr(1)
+                    Dim Font_Size As String = arrStr(2)
+                    Dim Font_GraphicsUnit As String = arrStr(3)
+                    Dim Font_GdiCharSet As String = arrStr(4)
+                    Dim Font_GdiVerticalFont As String = arrStr(5)
 
-                    Dim Str7 As String = arrStr(6)
-                    Dim Str8 As String = arrStr(7)
-                    Dim Str9 As String = arrStr(8)
-                    Dim Str10 As String = arrStr(9)
+                    Dim Font_Bold As String = arrStr(6)
+                    Dim Font_Italic As String = arrStr(7)
+                    Dim Font_Underline As String = arrStr(8)
+                    Dim Font_Strikeout As String = arrStr(9)
 
                     Dim ImgColor As System.Drawing.Color
-                    ImgColor = System.Drawing.ColorTranslator.FromHtml(Str1)
+                    ImgColor = System.Drawing.ColorTranslator.FromHtml(Font_Color)
 
                     LDate.ForeColor = ImgColor
 
-                    Dim ImgFamily As New FontFamily(Str2)
+                    Dim ImgFamily As New FontFamily(Font_Family)
                     Dim ImgFontStyle As FontStyle = FontStyle.Regular
-                    If Str7 = 1 Then
+                    If Font_Bold = 1 Then
                         ImgFontStyle = ImgFontStyle Or FontStyle.Bold
                     End If
-                    If Str8 = 1 Then
+                    If Font_Italic = 1 Then
                         ImgFontStyle = ImgFontStyle Or FontStyle.Italic
                     End If
-                    If Str9 = 1 Then
+                    If Font_Underline = 1 Then
                         ImgFontStyle = ImgFontStyle Or FontStyle.Underline
                     End If
-                    If Str10 = 1 Then
+                    If Font_Strikeout = 1 Then
                         ImgFontStyle = ImgFontStyle Or FontStyle.Strikeout
                     End If
-                    Dim ImgGraphics As GraphicsUnit = Str4
-                    LDate.Font = New Font(ImgFamily, Str3, ImgFontStyle, ImgGraphics, Str5, Str6)
+                    Dim ImgGraphics As GraphicsUnit = Font_GraphicsUnit
+                    LDate.Font = New Font(ImgFamily, Font_Size, ImgFontStyle, ImgGraphics, Font_GdiCharSet, Font_GdiVerticalFont)
                 End If
             Catch ex As Exception
 
@@ -638,39 +632,39 @@ Public Class Form8
                 Else
                     Dim arrStr() = Split(rgd.Item("Q72"), ",")
 
-                    Dim Str1 As String = arrStr(0)
-                    Dim Str2 As String = arrStr(1)
-                    Dim Str3 As String = arrStr(2)
-                    Dim Str4 As String = arrStr(3)
-                    Dim Str5 As String = arrStr(4)
-                    Dim Str6 As String = arrStr(5)
+                    Dim Font_Color As String = arrStr(0)
+                    Dim Font_Family As String = arrStr(1)
+                    Dim Font_Size As String = arrStr(2)
+                    Dim Font_GraphicsUnit As String = arrStr(3)
+                    Dim Font_GdiCharSet As String = arrStr(4)
+                    Dim Font_GdiVerticalFont As String = arrStr(5)
 
-                    Dim Str7 As String = arrStr(6)
-                    Dim Str8 As String = arrStr(7)
-                    Dim Str9 As String = arrStr(8)
-                    Dim Str10 As String = arrStr(9)
+                    Dim Font_Bold As String = arrStr(6)
+                    Dim Font_Italic As String = arrStr(7)
+                    Dim Font_Underline As String = arrStr(8)
+                    Dim Font_Strikeout As String = arrStr(9)
 
                     Dim ImgColor As System.Drawing.Color
-                    ImgColor = System.Drawing.ColorTranslator.FromHtml(Str1)
+                    ImgColor = System.Drawing.ColorTranslator.FromHtml(Font_Color)
 
                     L67.ForeColor = ImgColor
 
-                    Dim ImgFamily As New FontFamily(Str2)
+                    Dim ImgFamily As New FontFamily(Font_Family)
                     Dim ImgFontStyle As FontStyle = FontStyle.Regular
-                    If Str7 = 1 Then
+                    If Font_Bold = 1 Then
                         ImgFontStyle = ImgFontStyle Or FontStyle.Bold
                     End If
-                    If Str8 = 1 Then
+                    If Font_Italic = 1 Then
                         ImgFontStyle = ImgFontStyle Or FontStyle.Italic
                     End If
-                    If Str9 = 1 Then
+                    If Font_Underline = 1 Then
                         ImgFontStyle = ImgFontStyle Or FontStyle.Underline
                     End If
-                    If Str10 = 1 Then
+                    If Font_Strikeout = 1 Then
                         ImgFontStyle = ImgFontStyle Or FontStyle.Strikeout
                     End If
-                    Dim ImgGraphics As GraphicsUnit = Str4
-                    L67.Font = New Font(ImgFamily, Str3, ImgFontStyle, ImgGraphics, Str5, Str6)
+                    Dim ImgGraphics As GraphicsUnit = Font_GraphicsUnit
+                    L67.Font = New Font(ImgFamily, Font_Size, ImgFontStyle, ImgGraphics, Font_GdiCharSet, Font_GdiVerticalFont)
                 End If
             Catch ex As Exception
 
@@ -702,15 +696,15 @@ Public Class Form8
                 ' gap, date on the left. Example: Width 800, LDate 200 and L67 300 gives
                 ' LDate.Left 145 and L67.Left 355. Both Tops must be set before this comparison.
                 If L67.Top = LDate.Top Then
-                    L67.Left = CInt(CDbl((Me.Width - L67.Width - LDate.Width - 10) / 2 + LDate.Width + 10))
+                    L67.Left = CInt((Me.Width - L67.Width - LDate.Width - 10) / 2 + LDate.Width + 10)
                 Else
-                    L67.Left = CInt(CDbl((Me.Width - L67.Width) / 2))
+                    L67.Left = CInt((Me.Width - L67.Width) / 2)
                 End If
             ElseIf rgd.Item("Q69") = "" Then
                 If L67.Top = LDate.Top Then
-                    L67.Left = CInt(CDbl((Me.Width - L67.Width - LDate.Width - 10) / 2 + LDate.Width + 10))
+                    L67.Left = CInt((Me.Width - L67.Width - LDate.Width - 10) / 2 + LDate.Width + 10)
                 Else
-                    L67.Left = CInt(CDbl((Me.Width - L67.Width) / 2))
+                    L67.Left = CInt((Me.Width - L67.Width) / 2)
                 End If
             Else
                 L67.Left = rgd.Item("Q69")
@@ -719,15 +713,15 @@ Public Class Form8
 
             If IsDBNull(rgd.Item("Q66")) Then
                 If L67.Top = LDate.Top Then
-                    LDate.Left = CInt(CDbl((Me.Width - L67.Width - LDate.Width - 10) / 2))
+                    LDate.Left = CInt((Me.Width - L67.Width - LDate.Width - 10) / 2)
                 Else
-                    LDate.Left = CInt(CDbl((Me.Width - LDate.Width) / 2))
+                    LDate.Left = CInt((Me.Width - LDate.Width) / 2)
                 End If
             ElseIf rgd.Item("Q66") = "" Then
                 If L67.Top = LDate.Top Then
-                    LDate.Left = CInt(CDbl((Me.Width - L67.Width - LDate.Width - 10) / 2))
+                    LDate.Left = CInt((Me.Width - L67.Width - LDate.Width - 10) / 2)
                 Else
-                    LDate.Left = CInt(CDbl((Me.Width - LDate.Width) / 2))
+                    LDate.Left = CInt((Me.Width - LDate.Width) / 2)
                 End If
             Else
                 LDate.Left = rgd.Item("Q66")
@@ -751,39 +745,39 @@ Public Class Form8
                 Else
                     Dim arrStr() = Split(rgd.Item("Q10"), ",")
 
-                    Dim Str1 As String = arrStr(0)
-                    Dim Str2 As String = arrStr(1)
-                    Dim Str3 As String = arrStr(2)
-                    Dim Str4 As String = arrStr(3)
-                    Dim Str5 As String = arrStr(4)
-                    Dim Str6 As String = arrStr(5)
+                    Dim Font_Color As String = arrStr(0)
+                    Dim Font_Family As String = arrStr(1)
+                    Dim Font_Size As String = arrStr(2)
+                    Dim Font_GraphicsUnit As String = arrStr(3)
+                    Dim Font_GdiCharSet As String = arrStr(4)
+                    Dim Font_GdiVerticalFont As String = arrStr(5)
 
-                    Dim Str7 As String = arrStr(6)
-                    Dim Str8 As String = arrStr(7)
-                    Dim Str9 As String = arrStr(8)
-                    Dim Str10 As String = arrStr(9)
+                    Dim Font_Bold As String = arrStr(6)
+                    Dim Font_Italic As String = arrStr(7)
+                    Dim Font_Underline As String = arrStr(8)
+                    Dim Font_Strikeout As String = arrStr(9)
 
                     Dim ImgColor As System.Drawing.Color
-                    ImgColor = System.Drawing.ColorTranslator.FromHtml(Str1)
+                    ImgColor = System.Drawing.ColorTranslator.FromHtml(Font_Color)
 
                     L9.ForeColor = ImgColor
 
-                    Dim ImgFamily As New FontFamily(Str2)
+                    Dim ImgFamily As New FontFamily(Font_Family)
                     Dim ImgFontStyle As FontStyle = FontStyle.Regular
-                    If Str7 = 1 Then
+                    If Font_Bold = 1 Then
                         ImgFontStyle = ImgFontStyle Or FontStyle.Bold
                     End If
-                    If Str8 = 1 Then
+                    If Font_Italic = 1 Then
                         ImgFontStyle = ImgFontStyle Or FontStyle.Italic
                     End If
-                    If Str9 = 1 Then
+                    If Font_Underline = 1 Then
                         ImgFontStyle = ImgFontStyle Or FontStyle.Underline
                     End If
-                    If Str10 = 1 Then
+                    If Font_Strikeout = 1 Then
                         ImgFontStyle = ImgFontStyle Or FontStyle.Strikeout
                     End If
-                    Dim ImgGraphics As GraphicsUnit = Str4
-                    L9.Font = New Font(ImgFamily, Str3, ImgFontStyle, ImgGraphics, Str5, Str6)
+                    Dim ImgGraphics As GraphicsUnit = Font_GraphicsUnit
+                    L9.Font = New Font(ImgFamily, Font_Size, ImgFontStyle, ImgGraphics, Font_GdiCharSet, Font_GdiVerticalFont)
                 End If
             Catch ex As Exception
 
@@ -802,9 +796,9 @@ Public Class Form8
             '-----------------------left-------------------
 
             If IsDBNull(rgd.Item("Q12")) Then
-                L9.Left = CInt(CDbl((Me.Width - L9.Width) / 2))
+                L9.Left = CInt((Me.Width - L9.Width) / 2)
             ElseIf rgd.Item("Q12") = "" Then
-                L9.Left = CInt(CDbl((Me.Width - L9.Width) / 2))
+                L9.Left = CInt((Me.Width - L9.Width) / 2)
             Else
                 L9.Left = rgd.Item("Q12")
 
@@ -869,9 +863,9 @@ Public Class Form8
 
             'left----------------------
             If IsDBNull(rgd.Item("Q56")) Then
-                Panel2.Left = CInt(CDbl((Me.Width - Panel2.Width) / 2))
+                Panel2.Left = CInt((Me.Width - Panel2.Width) / 2)
             ElseIf rgd.Item("Q56") = "" Then
-                Panel2.Left = CInt(CDbl((Me.Width - Panel2.Width) / 2))
+                Panel2.Left = CInt((Me.Width - Panel2.Width) / 2)
             Else
                 Panel2.Left = rgd.Item("Q56")
             End If
@@ -902,41 +896,41 @@ Public Class Form8
                 Else
                     Dim arrStr() = Split(rgd.Item("Q103"), ",")
 
-                    Dim Str1 As String = arrStr(0)
-                    Dim Str2 As String = arrStr(1)
-                    Dim Str3 As String = arrStr(2)
-                    Dim Str4 As String = arrStr(3)
-                    Dim Str5 As String = arrStr(4)
-                    Dim Str6 As String = arrStr(5)
+                    Dim Font_Color As String = arrStr(0)
+                    Dim Font_Family As String = arrStr(1)
+                    Dim Font_Size As String = arrStr(2)
+                    Dim Font_GraphicsUnit As String = arrStr(3)
+                    Dim Font_GdiCharSet As String = arrStr(4)
+                    Dim Font_GdiVerticalFont As String = arrStr(5)
 
-                    Dim Str7 As String = arrStr(6)
-                    Dim Str8 As String = arrStr(7)
-                    Dim Str9 As String = arrStr(8)
-                    Dim Str10 As String = arrStr(9)
+                    Dim Font_Bold As String = arrStr(6)
+                    Dim Font_Italic As String = arrStr(7)
+                    Dim Font_Underline As String = arrStr(8)
+                    Dim Font_Strikeout As String = arrStr(9)
 
                     Dim PaoMaDengColor As System.Drawing.Color
-                    PaoMaDengColor = System.Drawing.ColorTranslator.FromHtml(Str1)
+                    PaoMaDengColor = System.Drawing.ColorTranslator.FromHtml(Font_Color)
 
                     ImgColor = PaoMaDengColor
                     LPaoMaDeng.ForeColor = PaoMaDengColor
 
-                    Dim ImgFamily As New FontFamily(Str2)
+                    Dim ImgFamily As New FontFamily(Font_Family)
                     Dim ImgFontStyle As FontStyle = FontStyle.Regular
-                    If Str7 = 1 Then
+                    If Font_Bold = 1 Then
                         ImgFontStyle = ImgFontStyle Or FontStyle.Bold
                     End If
-                    If Str8 = 1 Then
+                    If Font_Italic = 1 Then
                         ImgFontStyle = ImgFontStyle Or FontStyle.Italic
                     End If
-                    If Str9 = 1 Then
+                    If Font_Underline = 1 Then
                         ImgFontStyle = ImgFontStyle Or FontStyle.Underline
                     End If
-                    If Str10 = 1 Then
+                    If Font_Strikeout = 1 Then
                         ImgFontStyle = ImgFontStyle Or FontStyle.Strikeout
                     End If
-                    Dim ImgGraphics As GraphicsUnit = Str4
-                    ImgFont = New Font(ImgFamily, Str3, ImgFontStyle, ImgGraphics, Str5, Str6)
-                    LPaoMaDeng.Font = New Font(ImgFamily, Str3, ImgFontStyle, ImgGraphics, Str5, Str6)
+                    Dim ImgGraphics As GraphicsUnit = Font_GraphicsUnit
+                    ImgFont = New Font(ImgFamily, Font_Size, ImgFontStyle, ImgGraphics, Font_GdiCharSet, Font_GdiVerticalFont)
+                    LPaoMaDeng.Font = New Font(ImgFamily, Font_Size, ImgFontStyle, ImgGraphics, Font_GdiCharSet, Font_GdiVerticalFont)
 
 
                 End If
@@ -1010,8 +1004,6 @@ Public Class Form8
         Dim cn As System.Data.OleDb.OleDbConnection = New System.Data.OleDb.OleDbConnection()
         Dim cmd As System.Data.OleDb.OleDbCommand
         Dim rgd As System.Data.OleDb.OleDbDataReader
-        Dim da As System.Data.OleDb.OleDbDataAdapter = New System.Data.OleDb.OleDbDataAdapter()
-        Dim ds As System.Data.DataSet = New System.Data.DataSet
         cn.ConnectionString = DB_CnStr()
         cn.Open()
 
@@ -1118,8 +1110,6 @@ Public Class Form8
         Dim cn As System.Data.OleDb.OleDbConnection = New System.Data.OleDb.OleDbConnection()
 
         Dim cmd As System.Data.OleDb.OleDbCommand
-        Dim daa As System.Data.OleDb.OleDbDataAdapter = New System.Data.OleDb.OleDbDataAdapter()
-        Dim dsa As System.Data.DataSet = New System.Data.DataSet
         Dim rga As System.Data.OleDb.OleDbDataReader
         cn.ConnectionString = DB_CnStr()
         cn.Open()
@@ -1129,11 +1119,9 @@ Public Class Form8
         cmd.Parameters.AddWithValue("?", JXId)
 
         rga = cmd.ExecuteReader()
-        Dim MingDan As String = ""
         Dim JX As System.Windows.Forms.Label
         Dim JXa As System.Windows.Forms.Label
         Dim PaiCountCount As Integer = 0
-        Dim CountIndex As Integer = 0
         Dim CountLie As Integer = 0
         While rga.Read()
             ' The hidden JXa holds the sample text MaxLenJiangStr plus two spaces. Its AutoSize
@@ -1200,7 +1188,6 @@ Public Class Form8
                     JX.Location = New Point((Panel1.Width - 3 * (JXa.Width + 50) + 50) / 2 + CountLie * (JXa.Width + 50), Panel1.Height - JXa.Height)
                     If CountLie = 2 Then
                         CountLie = -1
-                        CountIndex = CountIndex + 1
                     End If
                     CountLie = CountLie + 1
                 End If
@@ -1237,8 +1224,6 @@ Public Class Form8
         Dim cn As System.Data.OleDb.OleDbConnection = New System.Data.OleDb.OleDbConnection()
 
         Dim cmd As System.Data.OleDb.OleDbCommand
-        Dim daa As System.Data.OleDb.OleDbDataAdapter = New System.Data.OleDb.OleDbDataAdapter()
-        Dim dsa As System.Data.DataSet = New System.Data.DataSet
         Dim rga As System.Data.OleDb.OleDbDataReader
         cn.ConnectionString = DB_CnStr()
         cn.Open()
@@ -1247,11 +1232,9 @@ Public Class Form8
         cmd.Parameters.AddWithValue("?", ChouJiangQiShu)
         cmd.Parameters.AddWithValue("?", JXId)
         rga = cmd.ExecuteReader()
-        Dim MingDan As String = ""
         Dim JX As System.Windows.Forms.Label
         Dim JXa As System.Windows.Forms.Label
         Dim PaiCountCount As Integer = 0
-        Dim CountIndex As Integer = 0
         Dim CountLie As Integer = 0
         While rga.Read()
             JXa = New Label
@@ -1339,7 +1322,6 @@ Public Class Form8
                     JX.Location = New Point((Panel1.Width - 3 * (JXIMG.Width + 50) + 50) / 2 + CountLie * (JXIMG.Width + 50) + (JXIMG.Width - JXa.Width) / 2, Panel1.Height - JXa.Height)
                     If CountLie = 2 Then
                         CountLie = -1
-                        CountIndex = CountIndex + 1
                     End If
                     CountLie = CountLie + 1
                 End If
@@ -1366,8 +1348,6 @@ Public Class Form8
         Dim cn As System.Data.OleDb.OleDbConnection = New System.Data.OleDb.OleDbConnection()
         Dim cmd As System.Data.OleDb.OleDbCommand
         Dim rgd As System.Data.OleDb.OleDbDataReader
-        Dim da As System.Data.OleDb.OleDbDataAdapter = New System.Data.OleDb.OleDbDataAdapter()
-        Dim ds As System.Data.DataSet = New System.Data.DataSet
         cn.ConnectionString = DB_CnStr()
         cn.Open()
         cmd = New System.Data.OleDb.OleDbCommand("select Q42 from jiangxiang where Q0=" & CInt(JXId) & "", cn)
@@ -1392,11 +1372,10 @@ Public Class Form8
     ''' 6.
     ''' </summary>
     Private Function LenCLong(ByVal ps As String)
-        Dim kkk As Integer
-        Dim LenI As Integer = 1
+        Dim i As Integer
         Dim PaiCountLong As Integer
-        For kkk = LenI To Len(ps)
-            If AscW(Mid(ps, kkk, 1)) > 256 Then
+        For i = 1 To Len(ps)
+            If AscW(Mid(ps, i, 1)) > 256 Then
                 PaiCountLong = PaiCountLong + 2
             Else
                 PaiCountLong = PaiCountLong + 1
@@ -1410,8 +1389,6 @@ Public Class Form8
     Public Sub MingDan(ByVal JXId As String, ByVal JXCount As Integer)
         Dim cn As System.Data.OleDb.OleDbConnection = New System.Data.OleDb.OleDbConnection()
         Dim cmd As System.Data.OleDb.OleDbCommand
-        Dim da As System.Data.OleDb.OleDbDataAdapter = New System.Data.OleDb.OleDbDataAdapter()
-        Dim ds As System.Data.DataSet = New System.Data.DataSet
         Dim rgd As System.Data.OleDb.OleDbDataReader
         cn.ConnectionString = DB_CnStr()
         cn.Open()
@@ -1506,12 +1483,11 @@ Public Class Form8
     ''' </summary>
     Private Function LenC(ByVal ps As String)
         Dim StrLR As String
-        Dim kkk As Integer
+        Dim i As Integer
         Dim GBPaiCount As Integer
-        Dim LenI As Integer = 1
         StrLR = ""
-        For kkk = LenI To Len(ps)
-            If AscW(Mid(ps, kkk, 1)) > 256 Then
+        For i = 1 To Len(ps)
+            If AscW(Mid(ps, i, 1)) > 256 Then
                 GBPaiCount = GBPaiCount + 2
             Else
                 GBPaiCount = GBPaiCount + 1
@@ -1519,7 +1495,7 @@ Public Class Form8
             If GBPaiCount >= YinCangHaoMaWeiSart And GBPaiCount <= YinCangHaoMaWeiEnd Then
                 StrLR = StrLR & "*"
             Else
-                StrLR = StrLR & Mid(ps, kkk, 1)
+                StrLR = StrLR & Mid(ps, i, 1)
             End If
         Next
         Return StrLR
@@ -1682,16 +1658,15 @@ Public Class Form8
         Dim cmd As System.Data.OleDb.OleDbCommand
         cn.ConnectionString = DB_CnStr()
         cn.Open()
-        Dim mmmSqlStr As String
-        cmd = New OleDbCommand
+        Dim sqlStr As String
 
 
         ' Column names cannot be OleDb parameters, so they are inserted as bracketed identifiers.
         ' The values are positional "?" parameters, top first and then left.
-        mmmSqlStr = "update qnbase set [" & TopIntId & "]=?,[" & LeftIntId & "]=? where [q0]=1"
+        sqlStr = "update qnbase set [" & TopIntId & "]=?,[" & LeftIntId & "]=? where [q0]=1"
 
 
-        cmd = New System.Data.OleDb.OleDbCommand(mmmSqlStr, cn)
+        cmd = New System.Data.OleDb.OleDbCommand(sqlStr, cn)
         cmd.Parameters.AddWithValue("?", TopIntVal)
         cmd.Parameters.AddWithValue("?", LeftIntVal)
 
@@ -1850,7 +1825,7 @@ Public Class Form8
     Private Sub ToolStripMenuItemCenter_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItemCenter.Click
         ' Me.Controls.Item finds only direct children of the form. This is why Centre and Hide are
         ' not offered for list labels inside Panel1.
-        Me.Controls.Item(IdStr).Left = CInt(CDbl((Me.Width - Me.Controls.Item(IdStr).Width) / 2))
+        Me.Controls.Item(IdStr).Left = CInt((Me.Width - Me.Controls.Item(IdStr).Width) / 2)
         If IdStr = "L45" Then
             ' An empty left value is saved on purpose: Load treats "" as "centre on the form", so
             ' the element stays centred after a resize.
@@ -1946,7 +1921,7 @@ Public Class Form8
             Else
                 ys = ys & ",0"
             End If
-            Dim cmd As New OleDbCommand
+            Dim cmd As OleDbCommand
             Dim mysql As String
 
             mysql = "update qnbase set [" & Qid & "]=? where [q0]=1"
@@ -1969,7 +1944,7 @@ Public Class Form8
         Dim cn As System.Data.OleDb.OleDbConnection = New System.Data.OleDb.OleDbConnection()
         cn.ConnectionString = DB_CnStr()
         cn.Open()
-        Dim cmd As New OleDbCommand
+        Dim cmd As OleDbCommand
         Dim mysql As String
 
         ' "1" is the hidden value in Load's visibility checks.
@@ -2042,7 +2017,7 @@ Public Class Form8
                                 Else
                                     ys = ys & ",0"
                                 End If
-                                Dim cmd As New OleDbCommand
+                                Dim cmd As OleDbCommand
                                 Dim mysql As String
 
                                 mysql = "update qnbase set [q103]=? where [q0]=1"
@@ -2081,24 +2056,24 @@ Public Class Form8
         Call WeiZhiTopLeft("q131", "q132", PLogo.Top, PLogo.Left)
 
         L45.Top = 30
-        L45.Left = CInt(CDbl((Me.Width - L45.Width) / 2))
+        L45.Left = CInt((Me.Width - L45.Width) / 2)
         Call WeiZhiTopLeft("q33", "q27", L45.Top, "")
         L50.Top = 96
-        L50.Left = CInt(CDbl((Me.Width - L50.Width) / 2))
+        L50.Left = CInt((Me.Width - L50.Width) / 2)
         Call WeiZhiTopLeft("q70", "q71", L50.Top, "")
         L9.Top = 180
-        L9.Left = CInt(CDbl((Me.Width - L9.Width) / 2))
+        L9.Left = CInt((Me.Width - L9.Width) / 2)
         Call WeiZhiTopLeft("q11", "q12", L9.Top, "")
         L67.Top = 140
         ' Same side-by-side layout that Load uses when both Tops are equal; the equal Tops of 140
         ' here keep that true on reload.
-        L67.Left = CInt(CDbl((Me.Width - L67.Width - LDate.Width - 10) / 2 + LDate.Width + 10))
+        L67.Left = CInt((Me.Width - L67.Width - LDate.Width - 10) / 2 + LDate.Width + 10)
         Call WeiZhiTopLeft("q68", "q69", L67.Top, "")
         LDate.Top = 140
-        LDate.Left = CInt(CDbl((Me.Width - L67.Width - LDate.Width - 10) / 2))
+        LDate.Left = CInt((Me.Width - L67.Width - LDate.Width - 10) / 2)
         Call WeiZhiTopLeft("q65", "q66", LDate.Top, "")
         Panel2.Top = 222
-        Panel2.Left = CInt(CDbl((Me.Width - Panel2.Width) / 2))
+        Panel2.Left = CInt((Me.Width - Panel2.Width) / 2)
         Call WeiZhiTopLeft("q55", "q56", Panel2.Top, "")
     End Sub
 

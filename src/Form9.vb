@@ -104,19 +104,19 @@ Public Class Form9
                     Me.Text = myOleDbDataReader("Q20").ToString()
                     ' A null or empty width falls back to 800, and likewise height to 600 below.
                     If IsDBNull(myOleDbDataReader("Q42")) Then
-                        Me.Width = "800"
+                        Me.Width = 800
                     Else
                         If myOleDbDataReader("Q42") = "" Then
-                            Me.Width = "800"
+                            Me.Width = 800
                         Else
                             Me.Width = myOleDbDataReader("Q42")
                         End If
                     End If
                     If IsDBNull(myOleDbDataReader("Q43")) Then
-                        Me.Height = "600"
+                        Me.Height = 600
                     Else
                         If myOleDbDataReader("Q43") = "" Then
-                            Me.Height = "600"
+                            Me.Height = 600
                         Else
                             Me.Height = myOleDbDataReader("Q43")
                         End If
@@ -318,19 +318,19 @@ Public Class Form9
             ' The logo size must be set before the centering of its left edge below, which depends
             ' on it. Defaults are 200 x 80.
             If IsDBNull(myOleDbDataReader("Q135")) Then
-                PLogo.Width = "200"
+                PLogo.Width = 200
             Else
                 If myOleDbDataReader("Q135") = "" Then
-                    PLogo.Width = "200"
+                    PLogo.Width = 200
                 Else
                     PLogo.Width = myOleDbDataReader("Q135")
                 End If
             End If
             If IsDBNull(myOleDbDataReader("Q136")) Then
-                PLogo.Height = "80"
+                PLogo.Height = 80
             Else
                 If myOleDbDataReader("Q136") = "" Then
-                    PLogo.Height = "80"
+                    PLogo.Height = 80
                 Else
                     PLogo.Height = myOleDbDataReader("Q136")
                 End If
@@ -564,7 +564,6 @@ Public Class Form9
         Cnn = New OleDbConnection
         Cnn.ConnectionString = DB_CnStr()
         Cnn.Open()
-        myOleDbc = New OleDbCommand
 
         Dim sqlstr As String
         sqlstr = "update qnbase set [" & TopIntId & "]=?,[" & LeftIntId & "]=? where [q0]=1"
@@ -746,7 +745,7 @@ Public Class Form9
             Else
                 AllStr = AllStr & ",0"
             End If
-            myOleDbc = New OleDbCommand  '更新
+            '更新
             Dim sqlstr As String
             sqlstr = "update qnbase set [" & Qid & "]=? where [q0]=1"
             myOleDbc = New OleDbCommand(sqlstr, Cnn)
@@ -769,7 +768,6 @@ Public Class Form9
         Cnn = New OleDbConnection
         Cnn.ConnectionString = DB_CnStr()
         Cnn.Open()
-        myOleDbc = New OleDbCommand
 
         Dim sqlstr As String
         sqlstr = "update qnbase set [" & Qid & "]='1' where [q0]=1"
