@@ -12,7 +12,7 @@ Partial Public Class Form2
         AdoConn.ConnectionString = DB_CnStr()
         AdoConn.Open()
         Dim aa As String
-        aa = CStr(T138.Text)
+        aa = T138.Text
         If IsDBNull(aa) Then
             aa = ""
         Else
