@@ -124,12 +124,12 @@ Partial Public Class Form2
     ''' code also raises this event, so loading a saved state writes it back to the database.
     ''' </summary>
     Private Sub T117_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles T117.CheckedChanged
-        Dim TCasino_As_is As String
+        Dim T117_As_is As String
 
         If T117.Checked = True Then
-            TCasino_As_is = "0"
+            T117_As_is = "0"
         Else
-            TCasino_As_is = "1"
+            T117_As_is = "1"
         End If
 
         Dim Myconndata = New OleDbConnection '定义连接
@@ -137,7 +137,7 @@ Partial Public Class Form2
         Myconndata.Open()
 
         Dim oOlecmd = New OleDbCommand
-        Dim Zhiling As String = "update qnbase set [q117]='" & TCasino_As_is & "' where [q0]=1"
+        Dim Zhiling As String = "update qnbase set [q117]='" & T117_As_is & "' where [q0]=1"
         oOlecmd = New OleDbCommand(Zhiling, Myconndata)
         oOlecmd.ExecuteNonQuery()
         Myconndata.Close()

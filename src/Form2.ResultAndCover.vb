@@ -414,7 +414,7 @@ Partial Public Class Form2
         TestCn.Close()
         TestCn = Nothing
     End Sub
-    Private Sub T44_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TJ44.TextChanged
+    Private Sub TJ44_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TJ44.TextChanged
         Dim TestCmd As System.Data.OleDb.OleDbCommand
         Dim TestCn As New System.Data.OleDb.OleDbConnection
         TestCn.ConnectionString = DB_CnStr()
