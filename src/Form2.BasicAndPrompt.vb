@@ -32,7 +32,7 @@ Partial Public Class Form2
         Myconn.ConnectionString = DB_CnStr()
         Myconn.Open() '打开连接
 
-        Dim myCmd As New OleDbCommand
+        Dim myCmd As OleDbCommand
         Dim SqlStr As String
         ' OLE DB binds "?" placeholders by position, so the order of Parameters.AddWithValue calls
         ' must match the order of the placeholders.
@@ -88,7 +88,7 @@ Partial Public Class Form2
         Myconn.ConnectionString = DB_CnStr()
         Myconn.Open() '打开连接
 
-        Dim myCmd As New OleDbCommand
+        Dim myCmd As OleDbCommand
         Dim SqlStr As String
         SqlStr = "update qnbase set [q57]='" & m & "' where [q0]=1"
         myCmd = New OleDbCommand(SqlStr, Myconn)
@@ -104,7 +104,7 @@ Partial Public Class Form2
         Myconn.ConnectionString = DB_CnStr()
         Myconn.Open() '打开连接
 
-        Dim myCmd As New OleDbCommand
+        Dim myCmd As OleDbCommand
         Dim SqlStr As String
         SqlStr = "update qnbase set [q58]=? where [q0]=1"
         myCmd = New OleDbCommand(SqlStr, Myconn)
@@ -153,7 +153,7 @@ Partial Public Class Form2
         Myconn.ConnectionString = DB_CnStr()
         Myconn.Open() '打开连接
 
-        Dim myCmd As New OleDbCommand
+        Dim myCmd As OleDbCommand
         Dim SqlStr As String
         SqlStr = "update qnbase set [q14]=? where [q0]=1"
         myCmd = New OleDbCommand(SqlStr, Myconn)
@@ -208,7 +208,7 @@ Partial Public Class Form2
         ' while this connection is still open and saves the same normalised value.
         T59.Text = tmp
 
-        Dim myCmd As New OleDbCommand
+        Dim myCmd As OleDbCommand
         Dim SqlStr As String
         ' After normalisation only "" or an integer string is placed inside the SQL literal.
         SqlStr = "update qnbase set [q59]='" & T59.Text & "' where [q0]=1"
@@ -233,7 +233,7 @@ Partial Public Class Form2
         End If
         T60.Text = tmp
 
-        Dim myCmd As New OleDbCommand
+        Dim myCmd As OleDbCommand
         Dim SqlStr As String
         SqlStr = "update qnbase set [q60]='" & T60.Text & "' where [q0]=1"
         myCmd = New OleDbCommand(SqlStr, Myconn)
@@ -256,7 +256,7 @@ Partial Public Class Form2
         End If
         T61.Text = tmp
 
-        Dim myCmd As New OleDbCommand
+        Dim myCmd As OleDbCommand
         Dim SqlStr As String
         SqlStr = "update qnbase set [q61]='" & T61.Text & "' where [q0]=1"
         myCmd = New OleDbCommand(SqlStr, Myconn)
@@ -279,7 +279,7 @@ Partial Public Class Form2
         End If
         T62.Text = tmp
 
-        Dim myCmd As New OleDbCommand
+        Dim myCmd As OleDbCommand
         Dim SqlStr As String
         SqlStr = "update qnbase set [q62]='" & T62.Text & "' where [q0]=1"
         myCmd = New OleDbCommand(SqlStr, Myconn)
@@ -295,7 +295,7 @@ Partial Public Class Form2
         Myconn.ConnectionString = DB_CnStr()
         Myconn.Open() '打开连接
 
-        Dim myCmd As New OleDbCommand
+        Dim myCmd As OleDbCommand
         Dim SqlStr As String
         SqlStr = "update qnbase set [q4]=? where [q0]=1"
         myCmd = New OleDbCommand(SqlStr, Myconn)
@@ -339,7 +339,7 @@ Partial Public Class Form2
         Myconn.ConnectionString = DB_CnStr()
         Myconn.Open() '打开连接
 
-        Dim myCmd As New OleDbCommand
+        Dim myCmd As OleDbCommand
         Dim SqlStr As String
         SqlStr = "update qnbase set [q76]='" & m & "' where [q0]=1"
         myCmd = New OleDbCommand(SqlStr, Myconn)
@@ -388,7 +388,6 @@ Partial Public Class Form2
         If FontDialog1.Font.Underline Then i = i & ",1" Else i = i & ",0"
         If FontDialog1.Font.Strikeout Then i = i & ",1" Else i = i & ",0"
 
-        myCmd = New OleDbCommand
         ' Stored layout: colour, name, size, units, charset, vertical flag, bold, italic,
         ' underline, strikeout. Example: "Red,Arial,9,3,1,0,1,0,0,0".
         SqlStr = "update qnbase set [q77]='" & i & "' where [q0]=1"
@@ -415,7 +414,7 @@ Partial Public Class Form2
         End If
         T78.Text = tmp
 
-        Dim myCmd As New OleDbCommand
+        Dim myCmd As OleDbCommand
         Dim SqlStr As String
         SqlStr = "update qnbase set [q78]='" & T78.Text & "' where [q0]=1"
         myCmd = New OleDbCommand(SqlStr, Myconn)
@@ -438,7 +437,7 @@ Partial Public Class Form2
         End If
         T79.Text = tmp
 
-        Dim myCmd As New OleDbCommand
+        Dim myCmd As OleDbCommand
         Dim SqlStr As String
         SqlStr = "update qnbase set [q79]='" & T79.Text & "' where [q0]=1"
         myCmd = New OleDbCommand(SqlStr, Myconn)
@@ -461,7 +460,7 @@ Partial Public Class Form2
         End If
         T80.Text = tmp
 
-        Dim myCmd As New OleDbCommand
+        Dim myCmd As OleDbCommand
         Dim SqlStr As String
         SqlStr = "update qnbase set [q80]='" & T80.Text & "' where [q0]=1"
         myCmd = New OleDbCommand(SqlStr, Myconn)
@@ -484,7 +483,7 @@ Partial Public Class Form2
         End If
         T81.Text = tmp
 
-        Dim myCmd As New OleDbCommand
+        Dim myCmd As OleDbCommand
         Dim SqlStr As String
         SqlStr = "update qnbase set [q81]='" & T81.Text & "' where [q0]=1"
         myCmd = New OleDbCommand(SqlStr, Myconn)
@@ -500,7 +499,7 @@ Partial Public Class Form2
         Myconn.ConnectionString = DB_CnStr()
         Myconn.Open() '打开连接
 
-        Dim myCmd As New OleDbCommand
+        Dim myCmd As OleDbCommand
         Dim SqlStr As String
         ' Single quotes are doubled so that an apostrophe in T101 stays inside the SQL string
         ' literal.
@@ -520,7 +519,7 @@ Partial Public Class Form2
         Myconn.ConnectionString = DB_CnStr()
         Myconn.Open() '打开连接
 
-        Dim myCmd As New OleDbCommand
+        Dim myCmd As OleDbCommand
         Dim SqlStr As String
         ' The number is written as quoted text, like the other numeric settings.
         SqlStr = "update qnbase set [q102]='" & T102.Value & "' where [q0]=1"
@@ -542,7 +541,7 @@ Partial Public Class Form2
         Myconn.ConnectionString = DB_CnStr()
         Myconn.Open() '打开连接
 
-        Dim myCmd As New OleDbCommand
+        Dim myCmd As OleDbCommand
         Dim SqlStr As String
         SqlStr = "update qnbase set [q82]='" & m & "' where [q0]=1"
         myCmd = New OleDbCommand(SqlStr, Myconn)
@@ -583,7 +582,6 @@ Partial Public Class Form2
         If FontDialog1.Font.Underline Then i = i & ",1" Else i = i & ",0"
         If FontDialog1.Font.Strikeout Then i = i & ",1" Else i = i & ",0"
 
-        myCmd = New OleDbCommand
         ' Same field layout as q77.
         SqlStr = "update qnbase set [q83]='" & i & "' where [q0]=1"
         myCmd = New OleDbCommand(SqlStr, Myconn)
@@ -609,7 +607,7 @@ Partial Public Class Form2
         End If
         T86.Text = tmp
 
-        Dim myCmd As New OleDbCommand
+        Dim myCmd As OleDbCommand
         Dim SqlStr As String
         SqlStr = "update qnbase set [q86]='" & T86.Text & "' where [q0]=1"
         myCmd = New OleDbCommand(SqlStr, Myconn)
@@ -632,7 +630,7 @@ Partial Public Class Form2
         End If
         T87.Text = tmp
 
-        Dim myCmd As New OleDbCommand
+        Dim myCmd As OleDbCommand
         Dim SqlStr As String
         SqlStr = "update qnbase set [q87]='" & T87.Text & "' where [q0]=1"
         myCmd = New OleDbCommand(SqlStr, Myconn)
@@ -663,7 +661,7 @@ Partial Public Class Form2
         Myconn.ConnectionString = DB_CnStr()
         Myconn.Open() '打开连接
 
-        Dim myCmd As New OleDbCommand
+        Dim myCmd As OleDbCommand
         Dim SqlStr As String
         SqlStr = "update qnbase set [q46]='" & m & "' where [q0]=1"
         myCmd = New OleDbCommand(SqlStr, Myconn)
@@ -688,7 +686,7 @@ Partial Public Class Form2
         End If
         T47.Text = tmp
 
-        Dim myCmd As New OleDbCommand
+        Dim myCmd As OleDbCommand
         Dim SqlStr As String
         SqlStr = "update qnbase set [q47]='" & T47.Text & "' where [q0]=1"
         myCmd = New OleDbCommand(SqlStr, Myconn)
@@ -704,7 +702,7 @@ Partial Public Class Form2
         Myconn.ConnectionString = DB_CnStr()
         Myconn.Open() '打开连接
 
-        Dim myCmd As New OleDbCommand
+        Dim myCmd As OleDbCommand
         Dim SqlStr As String
         SqlStr = "update qnbase set [q17]=? where [q0]=1"
         myCmd = New OleDbCommand(SqlStr, Myconn)
@@ -758,7 +756,7 @@ Partial Public Class Form2
         Myconn.ConnectionString = DB_CnStr()
         Myconn.Open() '打开连接
 
-        Dim myCmd As New OleDbCommand
+        Dim myCmd As OleDbCommand
         Dim SqlStr As String
         SqlStr = "update qnbase set [q13]=? where [q0]=1"
         myCmd = New OleDbCommand(SqlStr, Myconn)
@@ -783,7 +781,7 @@ Partial Public Class Form2
         End If
         T42.Text = tmp
 
-        Dim myCmd As New OleDbCommand
+        Dim myCmd As OleDbCommand
         Dim SqlStr As String
         SqlStr = "update qnbase set [q42]=? where [q0]=1"
         myCmd = New OleDbCommand(SqlStr, Myconn)
@@ -802,7 +800,7 @@ Partial Public Class Form2
         Myconn.ConnectionString = DB_CnStr()
         Myconn.Open() '打开连接
 
-        Dim myCmd As New OleDbCommand
+        Dim myCmd As OleDbCommand
         Dim SqlStr As String
         SqlStr = "update qnbase set [q15]=? where [q0]=1"
         myCmd = New OleDbCommand(SqlStr, Myconn)
@@ -824,7 +822,7 @@ Partial Public Class Form2
         Myconn.ConnectionString = DB_CnStr()
         Myconn.Open() '打开连接
 
-        Dim myCmd As New OleDbCommand
+        Dim myCmd As OleDbCommand
         Dim SqlStr As String
         SqlStr = "update qnbase set [q22]=? where [q0]=1"
         myCmd = New OleDbCommand(SqlStr, Myconn)
@@ -846,7 +844,7 @@ Partial Public Class Form2
         Myconn.ConnectionString = DB_CnStr()
         Myconn.Open() '打开连接
 
-        Dim myCmd As New OleDbCommand
+        Dim myCmd As OleDbCommand
         Dim SqlStr As String
         SqlStr = "update qnbase set [q5]=? where [q0]=1"
         myCmd = New OleDbCommand(SqlStr, Myconn)

@@ -28,7 +28,6 @@ Partial Public Class Form2
         ' If the normalized text differs from what was typed, this assignment raises TextChanged
         ' again. The second pass finds the text already normalized and saves the same value.
         T138.Text = aa
-        AdoCmd = New System.Data.OleDb.OleDbCommand
         strSQL = "update qnbase set [q138]='" & T138.Text & "' where [q0]=1"
         AdoCmd = New System.Data.OleDb.OleDbCommand(strSQL, AdoConn)
         AdoCmd.ExecuteNonQuery()
@@ -64,7 +63,6 @@ Partial Public Class Form2
         AdoConn = New System.Data.OleDb.OleDbConnection
         AdoConn.ConnectionString = DB_CnStr()
         AdoConn.Open()
-        AdoCmd = New System.Data.OleDb.OleDbCommand
         strSQL = "update qnbase set [q141]='" & bb & "' where [q0]=1"
         AdoCmd = New System.Data.OleDb.OleDbCommand(strSQL, AdoConn)
         AdoCmd.ExecuteNonQuery()
@@ -87,7 +85,6 @@ Partial Public Class Form2
         AdoConn = New System.Data.OleDb.OleDbConnection
         AdoConn.ConnectionString = DB_CnStr()
         AdoConn.Open()
-        AdoCmd = New System.Data.OleDb.OleDbCommand
         strSQL = "update qnbase set [q142]='" & bb & "' where [q0]=1"
         AdoCmd = New System.Data.OleDb.OleDbCommand(strSQL, AdoConn)
         AdoCmd.ExecuteNonQuery()
@@ -110,7 +107,6 @@ Partial Public Class Form2
         AdoConn = New System.Data.OleDb.OleDbConnection
         AdoConn.ConnectionString = DB_CnStr()
         AdoConn.Open()
-        AdoCmd = New System.Data.OleDb.OleDbCommand
         strSQL = "update qnbase set [q143]='" & bb & "' where [q0]=1"
         AdoCmd = New System.Data.OleDb.OleDbCommand(strSQL, AdoConn)
         AdoCmd.ExecuteNonQuery()
@@ -129,7 +125,6 @@ Partial Public Class Form2
         AdoConn = New System.Data.OleDb.OleDbConnection
         AdoConn.ConnectionString = DB_CnStr()
         AdoConn.Open()
-        AdoCmd = New System.Data.OleDb.OleDbCommand
         ' OleDb binds "?" placeholders by position and ignores parameter names. Any added
         ' placeholder needs its parameter added in the same order.
         strSQL = "update qnbase set [q144]=? where [q0]=1"
@@ -151,7 +146,6 @@ Partial Public Class Form2
         AdoConn = New System.Data.OleDb.OleDbConnection
         AdoConn.ConnectionString = DB_CnStr()
         AdoConn.Open()
-        AdoCmd = New System.Data.OleDb.OleDbCommand
         ' The Decimal value is stored as text in quotes, the same form the other columns use.
         strSQL = "update qnbase set [q145]='" & T145.Value & "' where [q0]=1"
         AdoCmd = New System.Data.OleDb.OleDbCommand(strSQL, AdoConn)
@@ -175,7 +169,6 @@ Partial Public Class Form2
         AdoConn = New System.Data.OleDb.OleDbConnection
         AdoConn.ConnectionString = DB_CnStr()
         AdoConn.Open()
-        AdoCmd = New System.Data.OleDb.OleDbCommand
         strSQL = "update qnbase set [q146]='" & bb & "' where [q0]=1"
         AdoCmd = New System.Data.OleDb.OleDbCommand(strSQL, AdoConn)
         AdoCmd.ExecuteNonQuery()
@@ -198,7 +191,6 @@ Partial Public Class Form2
         AdoConn = New System.Data.OleDb.OleDbConnection
         AdoConn.ConnectionString = DB_CnStr()
         AdoConn.Open()
-        AdoCmd = New System.Data.OleDb.OleDbCommand
         strSQL = "update qnbase set [q147]='" & bb & "' where [q0]=1"
         AdoCmd = New System.Data.OleDb.OleDbCommand(strSQL, AdoConn)
         AdoCmd.ExecuteNonQuery()
@@ -221,7 +213,6 @@ Partial Public Class Form2
         AdoConn = New System.Data.OleDb.OleDbConnection
         AdoConn.ConnectionString = DB_CnStr()
         AdoConn.Open()
-        AdoCmd = New System.Data.OleDb.OleDbCommand
         strSQL = "update qnbase set [q148]='" & bb & "' where [q0]=1"
         AdoCmd = New System.Data.OleDb.OleDbCommand(strSQL, AdoConn)
         AdoCmd.ExecuteNonQuery()
@@ -244,7 +235,6 @@ Partial Public Class Form2
         AdoConn = New System.Data.OleDb.OleDbConnection
         AdoConn.ConnectionString = DB_CnStr()
         AdoConn.Open()
-        AdoCmd = New System.Data.OleDb.OleDbCommand
         strSQL = "update qnbase set [q149]='" & bb & "' where [q0]=1"
         AdoCmd = New System.Data.OleDb.OleDbCommand(strSQL, AdoConn)
         AdoCmd.ExecuteNonQuery()
@@ -267,7 +257,6 @@ Partial Public Class Form2
         AdoConn = New System.Data.OleDb.OleDbConnection
         AdoConn.ConnectionString = DB_CnStr()
         AdoConn.Open()
-        AdoCmd = New System.Data.OleDb.OleDbCommand
         strSQL = "update qnbase set [q150]='" & bb & "' where [q0]=1"
         AdoCmd = New System.Data.OleDb.OleDbCommand(strSQL, AdoConn)
         AdoCmd.ExecuteNonQuery()
@@ -290,7 +279,6 @@ Partial Public Class Form2
         AdoConn = New System.Data.OleDb.OleDbConnection
         AdoConn.ConnectionString = DB_CnStr()
         AdoConn.Open()
-        AdoCmd = New System.Data.OleDb.OleDbCommand
         strSQL = "update qnbase set [q151]='" & bb & "' where [q0]=1"
         AdoCmd = New System.Data.OleDb.OleDbCommand(strSQL, AdoConn)
         AdoCmd.ExecuteNonQuery()
@@ -313,7 +301,6 @@ Partial Public Class Form2
         AdoConn = New System.Data.OleDb.OleDbConnection
         AdoConn.ConnectionString = DB_CnStr()
         AdoConn.Open()
-        AdoCmd = New System.Data.OleDb.OleDbCommand
         strSQL = "update qnbase set [q152]='" & bb & "' where [q0]=1"
         AdoCmd = New System.Data.OleDb.OleDbCommand(strSQL, AdoConn)
         AdoCmd.ExecuteNonQuery()
@@ -336,7 +323,6 @@ Partial Public Class Form2
         AdoConn = New System.Data.OleDb.OleDbConnection
         AdoConn.ConnectionString = DB_CnStr()
         AdoConn.Open()
-        AdoCmd = New System.Data.OleDb.OleDbCommand
         strSQL = "update qnbase set [q153]='" & bb & "' where [q0]=1"
         AdoCmd = New System.Data.OleDb.OleDbCommand(strSQL, AdoConn)
         AdoCmd.ExecuteNonQuery()
@@ -354,7 +340,6 @@ Partial Public Class Form2
         AdoConn = New System.Data.OleDb.OleDbConnection
         AdoConn.ConnectionString = DB_CnStr()
         AdoConn.Open()
-        AdoCmd = New System.Data.OleDb.OleDbCommand
         strSQL = "update qnbase set [q6]=? where [q0]=1"
         AdoCmd = New System.Data.OleDb.OleDbCommand(strSQL, AdoConn)
         AdoCmd.Parameters.AddWithValue("?", CStr(T6.Value))
@@ -373,7 +358,6 @@ Partial Public Class Form2
         AdoConn = New System.Data.OleDb.OleDbConnection
         AdoConn.ConnectionString = DB_CnStr()
         AdoConn.Open()
-        AdoCmd = New System.Data.OleDb.OleDbCommand
         strSQL = "update qnbase set [q7]=? where [q0]=1"
         AdoCmd = New System.Data.OleDb.OleDbCommand(strSQL, AdoConn)
         AdoCmd.Parameters.AddWithValue("?", CStr(T7.Value))

@@ -56,7 +56,6 @@ Partial Public Class Form2
         Else : ss = ss & ",0"
         End If
 
-        oOlecmd = New OleDbCommand
         ' qnbase keeps its settings in the one row with q0 = 1, and every qnbase update here
         ' targets that row.
         Zhiling = "update qnbase set [q110]=? where [q0]=1"
@@ -110,7 +109,6 @@ Partial Public Class Form2
         Else : ss = ss & ",0"
         End If
 
-        oOlecmd = New OleDbCommand
         Zhiling = "update qnbase set [q114]=? where [q0]=1"
         oOlecmd = New OleDbCommand(Zhiling, Myconndata)
         oOlecmd.Parameters.AddWithValue("@q114", ss)
@@ -136,7 +134,7 @@ Partial Public Class Form2
         Myconndata.ConnectionString = DB_CnStr() '连接串
         Myconndata.Open()
 
-        Dim oOlecmd = New OleDbCommand
+        Dim oOlecmd As OleDbCommand
         Dim Zhiling As String = "update qnbase set [q117]='" & T117_As_is & "' where [q0]=1"
         oOlecmd = New OleDbCommand(Zhiling, Myconndata)
         oOlecmd.ExecuteNonQuery()
@@ -160,7 +158,7 @@ Partial Public Class Form2
         Myconndata.ConnectionString = DB_CnStr() '连接串
         Myconndata.Open()
 
-        Dim oOlecmd = New OleDbCommand
+        Dim oOlecmd As OleDbCommand
         Dim Zhiling As String = "update qnbase set [q118]='" & T118_As_is & "' where [q0]=1"
         oOlecmd = New OleDbCommand(Zhiling, Myconndata)
         oOlecmd.ExecuteNonQuery()
@@ -177,7 +175,7 @@ Partial Public Class Form2
         Myconndata.ConnectionString = DB_CnStr() '连接串
         Myconndata.Open()
 
-        Dim oOlecmd = New OleDbCommand
+        Dim oOlecmd As OleDbCommand
         ' If no jiangxiang row has this q0, the update changes nothing and raises no error.
         Dim Zhiling As String = "update jiangxiang set [q35]=? where [q0]=" & JiangXiangID & ""
         oOlecmd = New OleDbCommand(Zhiling, Myconndata)
@@ -203,7 +201,7 @@ Partial Public Class Form2
         Myconndata.ConnectionString = DB_CnStr() '连接串
         Myconndata.Open()
 
-        Dim oOlecmd = New OleDbCommand
+        Dim oOlecmd As OleDbCommand
         Dim Zhiling As String = "update qnbase set [q93]='" & T93_As_is & "' where [q0]=1"
         oOlecmd = New OleDbCommand(Zhiling, Myconndata)
         oOlecmd.ExecuteNonQuery()
@@ -227,7 +225,7 @@ Partial Public Class Form2
         Myconndata.ConnectionString = DB_CnStr() '连接串
         Myconndata.Open()
 
-        Dim oOlecmd = New OleDbCommand
+        Dim oOlecmd As OleDbCommand
         Dim Zhiling As String = "update qnbase set [q94]='" & T94_As_is & "' where [q0]=1"
         oOlecmd = New OleDbCommand(Zhiling, Myconndata)
         oOlecmd.ExecuteNonQuery()
@@ -252,7 +250,7 @@ Partial Public Class Form2
         Myconndata.ConnectionString = DB_CnStr() '连接串
         Myconndata.Open()
 
-        Dim oOlecmd = New OleDbCommand
+        Dim oOlecmd As OleDbCommand
         Dim Zhiling As String = "update qnbase set [q121]='" & T121_As_is & "' where [q0]=1"
         oOlecmd = New OleDbCommand(Zhiling, Myconndata)
         oOlecmd.ExecuteNonQuery()
@@ -269,7 +267,7 @@ Partial Public Class Form2
         Myconndata.ConnectionString = DB_CnStr() '连接串
         Myconndata.Open()
 
-        Dim oOlecmd = New OleDbCommand
+        Dim oOlecmd As OleDbCommand
         Dim Zhiling As String = "update qnbase set [q122]=? where [q0]=1"
         oOlecmd = New OleDbCommand(Zhiling, Myconndata)
         oOlecmd.Parameters.AddWithValue("@q122", T122.Text)
@@ -338,7 +336,7 @@ Partial Public Class Form2
         ' The nested call saves "13" before this call saves it too.
         T123.Text = T110_As_is
 
-        Dim oOlecmd = New OleDbCommand
+        Dim oOlecmd As OleDbCommand
         ' An empty box is stored as an empty string.
         Dim Zhiling As String = "update qnbase set [q123]='" & T123.Text & "' where [q0]=1"
         oOlecmd = New OleDbCommand(Zhiling, Myconndata)
@@ -369,7 +367,7 @@ Partial Public Class Form2
 
         T124.Text = T110_As_is
 
-        Dim oOlecmd = New OleDbCommand
+        Dim oOlecmd As OleDbCommand
         Dim Zhiling As String = "update qnbase set [q124]='" & T124.Text & "' where [q0]=1"
         oOlecmd = New OleDbCommand(Zhiling, Myconndata)
         oOlecmd.ExecuteNonQuery()
@@ -399,7 +397,7 @@ Partial Public Class Form2
 
         T125.Text = T110_As_is
 
-        Dim oOlecmd = New OleDbCommand
+        Dim oOlecmd As OleDbCommand
         Dim Zhiling As String = "update qnbase set [q125]='" & T125.Text & "' where [q0]=1"
         oOlecmd = New OleDbCommand(Zhiling, Myconndata)
         oOlecmd.ExecuteNonQuery()
@@ -429,7 +427,7 @@ Partial Public Class Form2
 
         T126.Text = T110_As_is
 
-        Dim oOlecmd = New OleDbCommand
+        Dim oOlecmd As OleDbCommand
         Dim Zhiling As String = "update qnbase set [q126]='" & T126.Text & "' where [q0]=1"
         oOlecmd = New OleDbCommand(Zhiling, Myconndata)
         oOlecmd.ExecuteNonQuery()
@@ -453,7 +451,7 @@ Partial Public Class Form2
         Myconndata.ConnectionString = DB_CnStr() '连接串
         Myconndata.Open()
 
-        Dim oOlecmd = New OleDbCommand
+        Dim oOlecmd As OleDbCommand
         Dim Zhiling As String = "update qnbase set [q127]='" & T127_As_is & "' where [q0]=1"
         oOlecmd = New OleDbCommand(Zhiling, Myconndata)
         oOlecmd.ExecuteNonQuery()
@@ -469,7 +467,7 @@ Partial Public Class Form2
         Myconndata.ConnectionString = DB_CnStr() '连接串
         Myconndata.Open()
 
-        Dim oOlecmd = New OleDbCommand
+        Dim oOlecmd As OleDbCommand
         Dim Zhiling As String = "update qnbase set [q128]=? where [q0]=1"
         oOlecmd = New OleDbCommand(Zhiling, Myconndata)
         oOlecmd.Parameters.AddWithValue("@q128", T128.Text)
@@ -525,7 +523,7 @@ Partial Public Class Form2
 
         T129.Text = T110_As_is
 
-        Dim oOlecmd = New OleDbCommand
+        Dim oOlecmd As OleDbCommand
         Dim Zhiling As String = "update qnbase set [q129]='" & T129.Text & "' where [q0]=1"
         oOlecmd = New OleDbCommand(Zhiling, Myconndata)
         oOlecmd.ExecuteNonQuery()
@@ -555,7 +553,7 @@ Partial Public Class Form2
 
         T130.Text = T110_As_is
 
-        Dim oOlecmd = New OleDbCommand
+        Dim oOlecmd As OleDbCommand
         Dim Zhiling As String = "update qnbase set [q130]='" & T130.Text & "' where [q0]=1"
         oOlecmd = New OleDbCommand(Zhiling, Myconndata)
         oOlecmd.ExecuteNonQuery()
@@ -585,7 +583,7 @@ Partial Public Class Form2
 
         T131.Text = T110_As_is
 
-        Dim oOlecmd = New OleDbCommand
+        Dim oOlecmd As OleDbCommand
         Dim Zhiling As String = "update qnbase set [q131]='" & T131.Text & "' where [q0]=1"
         oOlecmd = New OleDbCommand(Zhiling, Myconndata)
         oOlecmd.ExecuteNonQuery()
@@ -615,7 +613,7 @@ Partial Public Class Form2
 
         T132.Text = T110_As_is
 
-        Dim oOlecmd = New OleDbCommand
+        Dim oOlecmd As OleDbCommand
         Dim Zhiling As String = "update qnbase set [q132]='" & T132.Text & "' where [q0]=1"
         oOlecmd = New OleDbCommand(Zhiling, Myconndata)
         oOlecmd.ExecuteNonQuery()
@@ -639,7 +637,7 @@ Partial Public Class Form2
         Myconndata.ConnectionString = DB_CnStr() '连接串
         Myconndata.Open()
 
-        Dim oOlecmd = New OleDbCommand
+        Dim oOlecmd As OleDbCommand
         Dim Zhiling As String = "update qnbase set [q133]='" & T133_As_is & "' where [q0]=1"
         oOlecmd = New OleDbCommand(Zhiling, Myconndata)
         oOlecmd.ExecuteNonQuery()
@@ -655,7 +653,7 @@ Partial Public Class Form2
         Myconndata.ConnectionString = DB_CnStr() '连接串
         Myconndata.Open()
 
-        Dim oOlecmd = New OleDbCommand
+        Dim oOlecmd As OleDbCommand
         Dim Zhiling As String = "update qnbase set [q134]=? where [q0]=1"
         oOlecmd = New OleDbCommand(Zhiling, Myconndata)
         oOlecmd.Parameters.AddWithValue("@q134", T134.Text)
@@ -711,7 +709,7 @@ Partial Public Class Form2
 
         T135.Text = T110_As_is
 
-        Dim oOlecmd = New OleDbCommand
+        Dim oOlecmd As OleDbCommand
         Dim Zhiling As String = "update qnbase set [q135]='" & T135.Text & "' where [q0]=1"
         oOlecmd = New OleDbCommand(Zhiling, Myconndata)
         oOlecmd.ExecuteNonQuery()
@@ -741,7 +739,7 @@ Partial Public Class Form2
 
         T136.Text = T110_As_is
 
-        Dim oOlecmd = New OleDbCommand
+        Dim oOlecmd As OleDbCommand
         Dim Zhiling As String = "update qnbase set [q136]='" & T136.Text & "' where [q0]=1"
         oOlecmd = New OleDbCommand(Zhiling, Myconndata)
         oOlecmd.ExecuteNonQuery()
@@ -771,7 +769,7 @@ Partial Public Class Form2
 
         T137.Text = T110_As_is
 
-        Dim oOlecmd = New OleDbCommand
+        Dim oOlecmd As OleDbCommand
         Dim Zhiling As String = "update qnbase set [q137]='" & T137.Text & "' where [q0]=1"
         oOlecmd = New OleDbCommand(Zhiling, Myconndata)
         oOlecmd.ExecuteNonQuery()

@@ -30,7 +30,7 @@ Partial Public Class Form2
         Dim CurrentConn As New OleDbConnection
         CurrentConn.ConnectionString = DB_CnStr()
         CurrentConn.Open()
-        Dim lettercmd As New OleDbCommand
+        Dim lettercmd As OleDbCommand
         sqlstr = "update jiangxiang set [q12]='" & sb & "' where [q0]=" & JiangXiangID & ""
         lettercmd = New OleDbCommand(sqlstr, CurrentConn)
         lettercmd.ExecuteNonQuery()
@@ -43,7 +43,7 @@ Partial Public Class Form2
         Dim CurrentConn As New OleDbConnection
         CurrentConn.ConnectionString = DB_CnStr()
         CurrentConn.Open()
-        Dim lettercmd As New OleDbCommand
+        Dim lettercmd As OleDbCommand
         Dim sqlstr As String
         ' Single quotes are doubled so the title stays a valid SQL string literal.
         sqlstr = "update jiangxiang set [q1]='" & Replace(TJ1.Text, "'", "''") & "' where [q0]=" & JiangXiangID & ""
@@ -90,7 +90,6 @@ Partial Public Class Form2
         If FontDialog1.Font.Italic = True Then str = str & ",1" Else str = str & ",0"
         If FontDialog1.Font.Underline = True Then str = str & ",1" Else str = str & ",0"
         If FontDialog1.Font.Strikeout = True Then str = str & ",1" Else str = str & ",0"
-        lettercmd = New OleDbCommand
         sqlstr = "update jiangxiang set [q13]='" & str & "' where [q0]=" & JiangXiangID & ""
         lettercmd = New OleDbCommand(sqlstr, CurrentConn)
         lettercmd.ExecuteNonQuery()
@@ -121,7 +120,7 @@ Partial Public Class Form2
         ' normalized, so it stops there. Typing "7.6" therefore shows "8", and the same UPDATE
         ' runs twice.
         TJ14.Text = TempV
-        Dim lettercmd As New OleDbCommand
+        Dim lettercmd As OleDbCommand
         Dim sqlstr As String
         sqlstr = "update jiangxiang set [q14]='" & TJ14.Text & "' where [q0]=" & JiangXiangID & ""
         lettercmd = New OleDbCommand(sqlstr, CurrentConn)
@@ -147,7 +146,7 @@ Partial Public Class Form2
             End If
         End If
         TJ15.Text = TempV
-        Dim lettercmd As New OleDbCommand
+        Dim lettercmd As OleDbCommand
         Dim sqlstr As String
         sqlstr = "update jiangxiang set [q15]='" & TJ15.Text & "' where [q0]=" & JiangXiangID & ""
         lettercmd = New OleDbCommand(sqlstr, CurrentConn)
@@ -172,7 +171,7 @@ Partial Public Class Form2
             End If
         End If
         TJ16.Text = TempV
-        Dim lettercmd As New OleDbCommand
+        Dim lettercmd As OleDbCommand
         Dim sqlstr As String
         sqlstr = "update jiangxiang set [q16]='" & TJ16.Text & "' where [q0]=" & JiangXiangID & ""
         lettercmd = New OleDbCommand(sqlstr, CurrentConn)
@@ -197,7 +196,7 @@ Partial Public Class Form2
             End If
         End If
         TJ17.Text = TempV
-        Dim lettercmd As New OleDbCommand
+        Dim lettercmd As OleDbCommand
         Dim sqlstr As String
         sqlstr = "update jiangxiang set [q17]='" & TJ17.Text & "' where [q0]=" & JiangXiangID & ""
         lettercmd = New OleDbCommand(sqlstr, CurrentConn)
@@ -219,7 +218,7 @@ Partial Public Class Form2
         Dim CurrentConn As New OleDbConnection
         CurrentConn.ConnectionString = DB_CnStr()
         CurrentConn.Open()
-        Dim lettercmd As New OleDbCommand
+        Dim lettercmd As OleDbCommand
         Dim sqlstr As String
         ' The decimal value is written as text into q18.
         sqlstr = "update jiangxiang set [q18]='" & TJ18.Value & "' where [q0]=" & JiangXiangID & ""
@@ -245,7 +244,7 @@ Partial Public Class Form2
         Dim CurrentConn As New OleDbConnection
         CurrentConn.ConnectionString = DB_CnStr()
         CurrentConn.Open()
-        Dim lettercmd As New OleDbCommand
+        Dim lettercmd As OleDbCommand
         Dim sqlstr As String
         sqlstr = "update jiangxiang set [q19]='" & TJ19.Value & "' where [q0]=" & JiangXiangID & ""
         lettercmd = New OleDbCommand(sqlstr, CurrentConn)
@@ -257,7 +256,7 @@ Partial Public Class Form2
         Dim CurrentConn As New OleDbConnection
         CurrentConn.ConnectionString = DB_CnStr()
         CurrentConn.Open()
-        Dim lettercmd As New OleDbCommand
+        Dim lettercmd As OleDbCommand
         Dim sqlstr As String
         sqlstr = "update jiangxiang set [q20]='" & TJ20.Value & "' where [q0]=" & JiangXiangID & ""
         lettercmd = New OleDbCommand(sqlstr, CurrentConn)
@@ -288,7 +287,6 @@ Partial Public Class Form2
         If FontDialog1.Font.Italic = True Then str = str & ",1" Else str = str & ",0"
         If FontDialog1.Font.Underline = True Then str = str & ",1" Else str = str & ",0"
         If FontDialog1.Font.Strikeout = True Then str = str & ",1" Else str = str & ",0"
-        lettercmd = New OleDbCommand
         sqlstr = "update jiangxiang set [q21]='" & str & "' where [q0]=" & JiangXiangID & ""
         lettercmd = New OleDbCommand(sqlstr, CurrentConn)
         lettercmd.ExecuteNonQuery()
@@ -312,7 +310,7 @@ Partial Public Class Form2
             End If
         End If
         TJ22.Text = TempV
-        Dim lettercmd As New OleDbCommand
+        Dim lettercmd As OleDbCommand
         Dim sqlstr As String
         sqlstr = "update jiangxiang set [q22]='" & TJ22.Text & "' where [q0]=" & JiangXiangID & ""
         lettercmd = New OleDbCommand(sqlstr, CurrentConn)
@@ -337,7 +335,7 @@ Partial Public Class Form2
             End If
         End If
         TJ23.Text = TempV
-        Dim lettercmd As New OleDbCommand
+        Dim lettercmd As OleDbCommand
         Dim sqlstr As String
         sqlstr = "update jiangxiang set [q23]='" & TJ23.Text & "' where [q0]=" & JiangXiangID & ""
         lettercmd = New OleDbCommand(sqlstr, CurrentConn)
@@ -353,7 +351,7 @@ Partial Public Class Form2
         Dim CurrentConn As New OleDbConnection
         CurrentConn.ConnectionString = DB_CnStr()
         CurrentConn.Open()
-        Dim lettercmd As New OleDbCommand
+        Dim lettercmd As OleDbCommand
         sqlstr = "update jiangxiang set [q24]='" & sb & "' where [q0]=" & JiangXiangID & ""
         lettercmd = New OleDbCommand(sqlstr, CurrentConn)
         lettercmd.ExecuteNonQuery()
@@ -366,7 +364,7 @@ Partial Public Class Form2
         Dim CurrentConn As New OleDbConnection
         CurrentConn.ConnectionString = DB_CnStr()
         CurrentConn.Open()
-        Dim lettercmd As New OleDbCommand
+        Dim lettercmd As OleDbCommand
         Dim sqlstr As String
         ' Quotes are doubled as for the title.
         sqlstr = "update jiangxiang set [q25]='" & Replace(TJ25.Text, "'", "''") & "' where [q0]=" & JiangXiangID & ""
@@ -398,7 +396,6 @@ Partial Public Class Form2
         If FontDialog1.Font.Italic = True Then str = str & ",1" Else str = str & ",0"
         If FontDialog1.Font.Underline = True Then str = str & ",1" Else str = str & ",0"
         If FontDialog1.Font.Strikeout = True Then str = str & ",1" Else str = str & ",0"
-        lettercmd = New OleDbCommand
         sqlstr = "update jiangxiang set [q26]='" & str & "' where [q0]=" & JiangXiangID & ""
         lettercmd = New OleDbCommand(sqlstr, CurrentConn)
         lettercmd.ExecuteNonQuery()
@@ -422,7 +419,7 @@ Partial Public Class Form2
             End If
         End If
         TJ27.Text = TempV
-        Dim lettercmd As New OleDbCommand
+        Dim lettercmd As OleDbCommand
         Dim sqlstr As String
         sqlstr = "update jiangxiang set [q27]='" & TJ27.Text & "' where [q0]=" & JiangXiangID & ""
         lettercmd = New OleDbCommand(sqlstr, CurrentConn)
@@ -454,7 +451,7 @@ Partial Public Class Form2
 
         End If
         TJ28.Text = TempV
-        Dim lettercmd As New OleDbCommand
+        Dim lettercmd As OleDbCommand
         Dim sqlstr As String
         sqlstr = "update jiangxiang set [q28]='" & TJ28.Text & "' where [q0]=" & JiangXiangID & ""
         lettercmd = New OleDbCommand(sqlstr, CurrentConn)
@@ -470,7 +467,7 @@ Partial Public Class Form2
         Dim CurrentConn As New OleDbConnection
         CurrentConn.ConnectionString = DB_CnStr()
         CurrentConn.Open()
-        Dim lettercmd As New OleDbCommand
+        Dim lettercmd As OleDbCommand
         sqlstr = "update jiangxiang set [q36]='" & sb & "' where [q0]=" & JiangXiangID & ""
         lettercmd = New OleDbCommand(sqlstr, CurrentConn)
         lettercmd.ExecuteNonQuery()
@@ -481,7 +478,7 @@ Partial Public Class Form2
         Dim CurrentConn As New OleDbConnection
         CurrentConn.ConnectionString = DB_CnStr()
         CurrentConn.Open()
-        Dim lettercmd As New OleDbCommand
+        Dim lettercmd As OleDbCommand
         Dim sqlstr As String
         ' Quotes are doubled so a picture path containing an apostrophe still forms a valid
         ' literal.
@@ -545,7 +542,7 @@ Partial Public Class Form2
             End If
         End If
         TJ38.Text = TempV
-        Dim lettercmd As New OleDbCommand
+        Dim lettercmd As OleDbCommand
         Dim sqlstr As String
         sqlstr = "update jiangxiang set [q38]=? where [q0]=?"
         lettercmd = New OleDbCommand(sqlstr, CurrentConn)
@@ -571,7 +568,7 @@ Partial Public Class Form2
             End If
         End If
         TJ39.Text = TempV
-        Dim lettercmd As New OleDbCommand
+        Dim lettercmd As OleDbCommand
         Dim sqlstr As String
         sqlstr = "update jiangxiang set [q39]=? where [q0]=?"
         lettercmd = New OleDbCommand(sqlstr, CurrentConn)
@@ -597,7 +594,7 @@ Partial Public Class Form2
             End If
         End If
         TJ40.Text = TempV
-        Dim lettercmd As New OleDbCommand
+        Dim lettercmd As OleDbCommand
         Dim sqlstr As String
         sqlstr = "update jiangxiang set [q40]=? where [q0]=?"
         lettercmd = New OleDbCommand(sqlstr, CurrentConn)
@@ -631,7 +628,7 @@ Partial Public Class Form2
 
         End If
         TJ41.Text = TempV
-        Dim lettercmd As New OleDbCommand
+        Dim lettercmd As OleDbCommand
         Dim sqlstr As String
         sqlstr = "update jiangxiang set [q41]=? where [q0]=?"
         lettercmd = New OleDbCommand(sqlstr, CurrentConn)

@@ -73,7 +73,6 @@ Partial Public Class Form2
         Dim comm As OleDb.OleDbCommand
         conn.ConnectionString = DB_CnStr()
         conn.Open()
-        comm = New OleDb.OleDbCommand()
         Dim uiSql = "update jiangxiang set [q8]=" & SXid & " where [q0]=" & id & ""    '排序号
         comm = New OleDb.OleDbCommand(uiSql, conn)
         comm.ExecuteNonQuery()
@@ -449,7 +448,6 @@ Partial Public Class Form2
                 Dim comm As OleDb.OleDbCommand
                 conn.ConnectionString = DB_CnStr()
                 conn.Open()
-                comm = New OleDb.OleDbCommand()
                 ' JiangXiangArr(index) maps the list position to the row's Q0, so the delete
                 ' targets that row only.
                 Dim uiSql = "delete * from jiangxiang where [q0]=" & CInt(Me.JiangXiangArr(index)) & ""
@@ -471,7 +469,6 @@ Partial Public Class Form2
         Dim comm As OleDb.OleDbCommand
         conn.ConnectionString = DB_CnStr()
         conn.Open()
-        comm = New OleDb.OleDbCommand()
         ' Q8 is set to the current item count. After ShowJX the existing rows hold 0 to count-1,
         ' so the new prize sorts last; for example, with 4 prizes the new row gets Q8 = 4. Q12 and
         ' Q42 are '0', so those boxes start checked.

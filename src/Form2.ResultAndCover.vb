@@ -26,7 +26,6 @@ Partial Public Class Form2
         ' TextChanged again. That pass finds a whole number and saves it, and this pass then saves
         ' the same value.
         T65.Text = tv0
-        TestCmd = New OleDb.OleDbCommand
         Dim myCmd As String
         ' The value is written as quoted text, and an empty box stores an empty string.
         ' Screen-wide settings live in the qnbase row with q0 = 1.
@@ -51,7 +50,6 @@ Partial Public Class Form2
             tv0 = CInt(tv0)
         End If
         T66.Text = tv0
-        TestCmd = New OleDb.OleDbCommand
         Dim myCmd As String
         myCmd = "update qnbase set [q66]='" & T66.Text & "' where [q0]=1"
         TestCmd = New OleDb.OleDbCommand(myCmd, TestCn)
@@ -74,7 +72,6 @@ Partial Public Class Form2
             tv0 = CInt(tv0)
         End If
         T53.Text = tv0
-        TestCmd = New OleDb.OleDbCommand
         Dim myCmd As String
         myCmd = "update qnbase set [q53]='" & T53.Text & "' where [q0]=1"
         TestCmd = New OleDb.OleDbCommand(myCmd, TestCn)
@@ -97,7 +94,6 @@ Partial Public Class Form2
             tv0 = CInt(tv0)
         End If
         T54.Text = tv0
-        TestCmd = New OleDb.OleDbCommand
         Dim myCmd As String
         myCmd = "update qnbase set [q54]='" & T54.Text & "' where [q0]=1"
         TestCmd = New OleDb.OleDbCommand(myCmd, TestCn)
@@ -120,7 +116,6 @@ Partial Public Class Form2
             tv0 = CInt(tv0)
         End If
         T55.Text = tv0
-        TestCmd = New OleDb.OleDbCommand
         Dim myCmd As String
         myCmd = "update qnbase set [q55]='" & T55.Text & "' where [q0]=1"
         TestCmd = New OleDb.OleDbCommand(myCmd, TestCn)
@@ -143,7 +138,6 @@ Partial Public Class Form2
             tv0 = CInt(tv0)
         End If
         T56.Text = tv0
-        TestCmd = New OleDb.OleDbCommand
         Dim myCmd As String
         myCmd = "update qnbase set [q56]='" & T56.Text & "' where [q0]=1"
         TestCmd = New OleDb.OleDbCommand(myCmd, TestCn)
@@ -159,7 +153,6 @@ Partial Public Class Form2
         Dim TestCn As New System.Data.OleDb.OleDbConnection
         TestCn.ConnectionString = DB_CnStr()
         TestCn.Open()
-        TestCmd = New OleDb.OleDbCommand
         Dim myCmd As String
         myCmd = "update qnbase set [q52]='" & T52.Value & "' where [q0]=1"
         TestCmd = New OleDb.OleDbCommand(myCmd, TestCn)
@@ -178,7 +171,6 @@ Partial Public Class Form2
         Dim TestCn As New System.Data.OleDb.OleDbConnection
         TestCn.ConnectionString = DB_CnStr()
         TestCn.Open()
-        TestCmd = New OleDb.OleDbCommand
         Dim myCmd As String
         myCmd = "update qnbase set [q91]='-1',[q92]='0' where [q0]=1"
         TestCmd = New OleDb.OleDbCommand(myCmd, TestCn)
@@ -196,7 +188,6 @@ Partial Public Class Form2
         Dim TestCn As New System.Data.OleDb.OleDbConnection
         TestCn.ConnectionString = DB_CnStr()
         TestCn.Open()
-        TestCmd = New OleDb.OleDbCommand
         Dim myCmd As String
         ' OleDb binds "?" placeholders by position, not by name. "@q100" is only a label, so the
         ' order of the parameters must match the order of the question marks.
@@ -261,7 +252,6 @@ Partial Public Class Form2
         Else
             mystr = mystr & ",0"
         End If
-        TestCmd = New OleDb.OleDbCommand
         Dim myCmd As String
         myCmd = "update qnbase set [q103]=? where [q0]=1"
         TestCmd = New OleDb.OleDbCommand(myCmd, TestCn)
@@ -303,7 +293,6 @@ Partial Public Class Form2
         Dim TestCn As New System.Data.OleDb.OleDbConnection
         TestCn.ConnectionString = DB_CnStr()
         TestCn.Open()
-        TestCmd = New OleDb.OleDbCommand
         Dim myCmd As String
         myCmd = "update qnbase set [q104]=? where [q0]=1"
         TestCmd = New OleDb.OleDbCommand(myCmd, TestCn)
@@ -359,7 +348,6 @@ Partial Public Class Form2
         Dim TestCn As New System.Data.OleDb.OleDbConnection
         TestCn.ConnectionString = DB_CnStr()
         TestCn.Open()
-        TestCmd = New OleDb.OleDbCommand
         Dim myCmd As String
         myCmd = "update qnbase set [q119]='" & mystr & "' where [q0]=1"
         TestCmd = New OleDb.OleDbCommand(myCmd, TestCn)
@@ -380,7 +368,6 @@ Partial Public Class Form2
         Dim TestCn As New System.Data.OleDb.OleDbConnection
         TestCn.ConnectionString = DB_CnStr()
         TestCn.Open()
-        TestCmd = New OleDb.OleDbCommand
         Dim myCmd As String
         ' Prize settings go to the jiangxiang row whose q0 equals JiangXiangID. That ID must
         ' already name the selected prize when the control changes, and if no row matches, the
@@ -406,7 +393,6 @@ Partial Public Class Form2
             tv0 = CInt(tv0)
         End If
         TJ43.Text = tv0
-        TestCmd = New OleDb.OleDbCommand
         Dim myCmd As String
         myCmd = "update jiangxiang set [q43]='" & TJ43.Text & "' where [q0]=" & JiangXiangID & ""
         TestCmd = New OleDb.OleDbCommand(myCmd, TestCn)
@@ -429,7 +415,6 @@ Partial Public Class Form2
             tv0 = CInt(tv0)
         End If
         TJ44.Text = tv0
-        TestCmd = New OleDb.OleDbCommand
         Dim myCmd As String
         myCmd = "update jiangxiang set [q44]='" & TJ44.Text & "' where [q0]=" & JiangXiangID & ""
         TestCmd = New OleDb.OleDbCommand(myCmd, TestCn)
@@ -442,7 +427,6 @@ Partial Public Class Form2
         Dim TestCn As New System.Data.OleDb.OleDbConnection
         TestCn.ConnectionString = DB_CnStr()
         TestCn.Open()
-        TestCmd = New OleDb.OleDbCommand
         Dim myCmd As String
         myCmd = "update jiangxiang set [q45]=? where [q0]=" & JiangXiangID & ""
         TestCmd = New OleDb.OleDbCommand(myCmd, TestCn)
@@ -469,7 +453,6 @@ Partial Public Class Form2
         Dim TestCn As New System.Data.OleDb.OleDbConnection
         TestCn.ConnectionString = DB_CnStr()
         TestCn.Open()
-        TestCmd = New OleDb.OleDbCommand
         Dim myCmd As String
         myCmd = "update qnbase set [q105]='" & mystr & "' where [q0]=1"
         TestCmd = New OleDb.OleDbCommand(myCmd, TestCn)
@@ -482,7 +465,6 @@ Partial Public Class Form2
         Dim TestCn As New System.Data.OleDb.OleDbConnection
         TestCn.ConnectionString = DB_CnStr()
         TestCn.Open()
-        TestCmd = New OleDb.OleDbCommand
         Dim myCmd As String
         myCmd = "update qnbase set [q106]=? where [q0]=1"
         TestCmd = New OleDb.OleDbCommand(myCmd, TestCn)
@@ -527,7 +509,6 @@ Partial Public Class Form2
         Dim TestCn As New System.Data.OleDb.OleDbConnection
         TestCn.ConnectionString = DB_CnStr()
         TestCn.Open()
-        TestCmd = New OleDb.OleDbCommand
         Dim myCmd As String
         myCmd = "update qnbase set [q107]=? where [q0]=1"
         TestCmd = New OleDb.OleDbCommand(myCmd, TestCn)
@@ -542,7 +523,6 @@ Partial Public Class Form2
         Dim TestCn As New System.Data.OleDb.OleDbConnection
         TestCn.ConnectionString = DB_CnStr()
         TestCn.Open()
-        TestCmd = New OleDb.OleDbCommand
         Dim myCmd As String
         myCmd = "update qnbase set [q108]=? where [q0]=1"
         TestCmd = New OleDb.OleDbCommand(myCmd, TestCn)
@@ -577,7 +557,6 @@ Partial Public Class Form2
         Dim TestCn As New System.Data.OleDb.OleDbConnection
         TestCn.ConnectionString = DB_CnStr()
         TestCn.Open()
-        TestCmd = New OleDb.OleDbCommand
         Dim myCmd As String
         ' Single quotes are doubled so the text stays inside the SQL literal: it's is written as
         ' 'it''s'.
@@ -593,7 +572,6 @@ Partial Public Class Form2
         Dim TestCn As New System.Data.OleDb.OleDbConnection
         TestCn.ConnectionString = DB_CnStr()
         TestCn.Open()
-        TestCmd = New OleDb.OleDbCommand
         Dim myCmd As String
         ' Quotes are doubled as for q109.
         myCmd = "update qnbase set [q113]='" & Replace(T113.Text, "'", "''") & "' where [q0]=1"
@@ -618,7 +596,6 @@ Partial Public Class Form2
             tv0 = CInt(tv0)
         End If
         T111.Text = tv0
-        TestCmd = New OleDb.OleDbCommand
         Dim myCmd As String
         myCmd = "update qnbase set [q111]='" & T111.Text & "' where [q0]=1"
         TestCmd = New OleDb.OleDbCommand(myCmd, TestCn)
@@ -641,7 +618,6 @@ Partial Public Class Form2
             tv0 = CInt(tv0)
         End If
         T112.Text = tv0
-        TestCmd = New OleDb.OleDbCommand
         Dim myCmd As String
         myCmd = "update qnbase set [q112]='" & T112.Text & "' where [q0]=1"
         TestCmd = New OleDb.OleDbCommand(myCmd, TestCn)
@@ -664,7 +640,6 @@ Partial Public Class Form2
             tv0 = CInt(tv0)
         End If
         T115.Text = tv0
-        TestCmd = New OleDb.OleDbCommand
         Dim myCmd As String
         myCmd = "update qnbase set [q115]='" & T115.Text & "' where [q0]=1"
         TestCmd = New OleDb.OleDbCommand(myCmd, TestCn)
@@ -687,7 +662,6 @@ Partial Public Class Form2
             tv0 = CInt(tv0)
         End If
         T116.Text = tv0
-        TestCmd = New OleDb.OleDbCommand
         Dim myCmd As String
         myCmd = "update qnbase set [q116]='" & T116.Text & "' where [q0]=1"
         TestCmd = New OleDb.OleDbCommand(myCmd, TestCn)

@@ -25,7 +25,7 @@ Partial Public Class Form2
         ' text already normalised, and a TextBox does not raise the event when its text is set to
         ' the same value, so one edit causes at most two UPDATEs.
         Me.T48.Text = X
-        Dim cm As New OleDb.OleDbCommand
+        Dim cm As OleDb.OleDbCommand
         ' Only an empty string or the digits of an Integer, with an optional leading minus, reach
         ' this literal, so no quotes are doubled.
         cm = New OleDb.OleDbCommand("update qnbase set [q48]='" & Me.T48.Text & "' where [q0]=1", cnstr)
@@ -38,7 +38,7 @@ Partial Public Class Form2
         Dim cnstr As New OleDb.OleDbConnection
         cnstr.ConnectionString = DB_CnStr()
         cnstr.Open()
-        Dim cm As New OleDb.OleDbCommand
+        Dim cm As OleDb.OleDbCommand
         cm = New OleDb.OleDbCommand("update qnbase set [q49]=? where [q0]=1", cnstr)
         cm.Parameters.AddWithValue("@q49", Me.T49.Text)
         cm.ExecuteNonQuery()
@@ -92,7 +92,7 @@ Partial Public Class Form2
         Dim cnstr As New OleDb.OleDbConnection
         cnstr.ConnectionString = DB_CnStr()
         cnstr.Open()
-        Dim cm As New OleDb.OleDbCommand
+        Dim cm As OleDb.OleDbCommand
         cm = New OleDb.OleDbCommand("update qnbase set [q98]=? where [q0]=1", cnstr)
         cm.Parameters.AddWithValue("@q98", Me.T98.Text)
         cm.ExecuteNonQuery()
@@ -108,7 +108,7 @@ Partial Public Class Form2
         Dim cnstr As New OleDb.OleDbConnection
         cnstr.ConnectionString = DB_CnStr()
         cnstr.Open()
-        Dim cm As New OleDb.OleDbCommand
+        Dim cm As OleDb.OleDbCommand
         cm = New OleDb.OleDbCommand("update qnbase set [q45]='" & Replace(Me.T45.Text, "'", "''") & "' where [q0]=1", cnstr)
         cm.ExecuteNonQuery()
         cnstr.Close()
@@ -169,7 +169,6 @@ Partial Public Class Form2
         Else
             bilibili = bilibili & ",0"
         End If
-        cm = New OleDb.OleDbCommand
         cm = New OleDb.OleDbCommand("update qnbase set [q32]='" & bilibili & "' where [q0]=1", cnstr)
         cm.ExecuteNonQuery()
         cnstr.Close()
@@ -193,7 +192,7 @@ Partial Public Class Form2
             X = CInt(X)
         End If
         Me.T33.Text = X
-        Dim cm As New OleDb.OleDbCommand
+        Dim cm As OleDb.OleDbCommand
         cm = New OleDb.OleDbCommand("update qnbase set [q33]='" & Me.T33.Text & "' where [q0]=1", cnstr)
         cm.ExecuteNonQuery()
         cnstr.Close()
@@ -217,7 +216,7 @@ Partial Public Class Form2
             X = CInt(X)
         End If
         Me.T27.Text = X
-        Dim cm As New OleDb.OleDbCommand
+        Dim cm As OleDb.OleDbCommand
         cm = New OleDb.OleDbCommand("update qnbase set [q27]='" & Me.T27.Text & "' where [q0]=1", cnstr)
         cm.ExecuteNonQuery()
         cnstr.Close()
@@ -231,7 +230,7 @@ Partial Public Class Form2
         Dim cnstr As New OleDb.OleDbConnection
         cnstr.ConnectionString = DB_CnStr()
         cnstr.Open()
-        Dim cm As New OleDb.OleDbCommand
+        Dim cm As OleDb.OleDbCommand
         cm = New OleDb.OleDbCommand("update qnbase set [q50]='" & Replace(Me.T50.Text, "'", "''") & "' where [q0]=1", cnstr)
         cm.ExecuteNonQuery()
         cnstr.Close()
@@ -282,7 +281,6 @@ Partial Public Class Form2
         Else
             bilibili = bilibili & ",0"
         End If
-        cm = New OleDb.OleDbCommand
         cm = New OleDb.OleDbCommand("update qnbase set [q51]='" & bilibili & "' where [q0]=1", cnstr)
         cm.ExecuteNonQuery()
         cnstr.Close()
@@ -306,7 +304,7 @@ Partial Public Class Form2
             X = CInt(X)
         End If
         Me.T70.Text = X
-        Dim cm As New OleDb.OleDbCommand
+        Dim cm As OleDb.OleDbCommand
         cm = New OleDb.OleDbCommand("update qnbase set [q70]='" & Me.T70.Text & "' where [q0]=1", cnstr)
         cm.ExecuteNonQuery()
         cnstr.Close()
@@ -330,7 +328,7 @@ Partial Public Class Form2
             X = CInt(X)
         End If
         Me.T71.Text = X
-        Dim cm As New OleDb.OleDbCommand
+        Dim cm As OleDb.OleDbCommand
         cm = New OleDb.OleDbCommand("update qnbase set [q71]='" & Me.T71.Text & "' where [q0]=1", cnstr)
         cm.ExecuteNonQuery()
         cnstr.Close()
@@ -344,7 +342,7 @@ Partial Public Class Form2
         Dim cnstr As New OleDb.OleDbConnection
         cnstr.ConnectionString = DB_CnStr()
         cnstr.Open()
-        Dim cm As New OleDb.OleDbCommand
+        Dim cm As OleDb.OleDbCommand
         cm = New OleDb.OleDbCommand("update qnbase set [q67]='" & Replace(Me.T67.Text, "'", "''") & "' where [q0]=1", cnstr)
         cm.ExecuteNonQuery()
         cnstr.Close()
@@ -394,7 +392,6 @@ Partial Public Class Form2
         Else
             bilibili = bilibili & ",0"
         End If
-        cm = New OleDb.OleDbCommand
         cm = New OleDb.OleDbCommand("update qnbase set [q72]='" & bilibili & "' where [q0]=1", cnstr)
         cm.ExecuteNonQuery()
         cnstr.Close()
@@ -418,7 +415,7 @@ Partial Public Class Form2
             X = CInt(X)
         End If
         Me.T68.Text = X
-        Dim cm As New OleDb.OleDbCommand
+        Dim cm As OleDb.OleDbCommand
         cm = New OleDb.OleDbCommand("update qnbase set [q68]='" & Me.T68.Text & "' where [q0]=1", cnstr)
         cm.ExecuteNonQuery()
         cnstr.Close()
@@ -442,7 +439,7 @@ Partial Public Class Form2
             X = CInt(X)
         End If
         Me.T69.Text = X
-        Dim cm As New OleDb.OleDbCommand
+        Dim cm As OleDb.OleDbCommand
         cm = New OleDb.OleDbCommand("update qnbase set [q69]='" & Me.T69.Text & "' where [q0]=1", cnstr)
         cm.ExecuteNonQuery()
         cnstr.Close()
@@ -456,7 +453,7 @@ Partial Public Class Form2
         Dim cnstr As New OleDb.OleDbConnection
         cnstr.ConnectionString = DB_CnStr()
         cnstr.Open()
-        Dim cm As New OleDb.OleDbCommand
+        Dim cm As OleDb.OleDbCommand
         cm = New OleDb.OleDbCommand("update qnbase set [q9]='" & Replace(Me.T9.Text, "'", "''") & "' where [q0]=1", cnstr)
         cm.ExecuteNonQuery()
         cnstr.Close()
@@ -506,7 +503,6 @@ Partial Public Class Form2
         Else
             bilibili = bilibili & ",0"
         End If
-        cm = New OleDb.OleDbCommand
         cm = New OleDb.OleDbCommand("update qnbase set [q10]='" & bilibili & "' where [q0]=1", cnstr)
         cm.ExecuteNonQuery()
         cnstr.Close()
@@ -530,7 +526,7 @@ Partial Public Class Form2
             X = CInt(X)
         End If
         Me.T11.Text = X
-        Dim cm As New OleDb.OleDbCommand
+        Dim cm As OleDb.OleDbCommand
         cm = New OleDb.OleDbCommand("update qnbase set [q11]='" & Me.T11.Text & "' where [q0]=1", cnstr)
         cm.ExecuteNonQuery()
         cnstr.Close()
@@ -554,7 +550,7 @@ Partial Public Class Form2
             X = CInt(X)
         End If
         Me.T12.Text = X
-        Dim cm As New OleDb.OleDbCommand
+        Dim cm As OleDb.OleDbCommand
         cm = New OleDb.OleDbCommand("update qnbase set [q12]='" & Me.T12.Text & "' where [q0]=1", cnstr)
         cm.ExecuteNonQuery()
         cnstr.Close()
@@ -575,7 +571,7 @@ Partial Public Class Form2
         Dim cnstr As New OleDb.OleDbConnection
         cnstr.ConnectionString = DB_CnStr()
         cnstr.Open()
-        Dim cm As New OleDb.OleDbCommand
+        Dim cm As OleDb.OleDbCommand
         cm = New OleDb.OleDbCommand("update qnbase set [q63]='" & YFQ & "' where [q0]=1", cnstr)
         cm.ExecuteNonQuery()
         cnstr.Close()
@@ -625,7 +621,6 @@ Partial Public Class Form2
         Else
             bilibili = bilibili & ",0"
         End If
-        cm = New OleDb.OleDbCommand
         cm = New OleDb.OleDbCommand("update qnbase set [q64]='" & bilibili & "' where [q0]=1", cnstr)
         cm.ExecuteNonQuery()
         cnstr.Close()
@@ -649,7 +644,7 @@ Partial Public Class Form2
             X = CInt(X)
         End If
         Me.T43.Text = X
-        Dim cm As New OleDb.OleDbCommand
+        Dim cm As OleDb.OleDbCommand
         cm = New OleDb.OleDbCommand("update qnbase set [q43]=? where [q0]=1", cnstr)
         cm.Parameters.AddWithValue("@q43", Me.T43.Text)
         cm.ExecuteNonQuery()
@@ -661,7 +656,7 @@ Partial Public Class Form2
         Dim cnstr As New OleDb.OleDbConnection
         cnstr.ConnectionString = DB_CnStr()
         cnstr.Open()
-        Dim cm As New OleDb.OleDbCommand
+        Dim cm As OleDb.OleDbCommand
         cm = New OleDb.OleDbCommand("update qnbase set [q1]=? where [q0]=1", cnstr)
         cm.Parameters.AddWithValue("@q1", Me.TextBox1.Text)
         cm.ExecuteNonQuery()
@@ -704,7 +699,7 @@ Partial Public Class Form2
         Dim cnstr As New OleDb.OleDbConnection
         cnstr.ConnectionString = DB_CnStr()
         cnstr.Open()
-        Dim cm As New OleDb.OleDbCommand
+        Dim cm As OleDb.OleDbCommand
         cm = New OleDb.OleDbCommand("update qnbase set [q2]=? where [q0]=1", cnstr)
         cm.Parameters.AddWithValue("@q2", Me.T2.Text)
         cm.ExecuteNonQuery()
@@ -719,7 +714,7 @@ Partial Public Class Form2
         Dim cnstr As New OleDb.OleDbConnection
         cnstr.ConnectionString = DB_CnStr()
         cnstr.Open()
-        Dim cm As New OleDb.OleDbCommand
+        Dim cm As OleDb.OleDbCommand
         cm = New OleDb.OleDbCommand("update qnbase set [q16]=? where [q0]=1", cnstr)
         cm.Parameters.AddWithValue("@q16", Me.T16.Text)
         cm.ExecuteNonQuery()
@@ -734,7 +729,7 @@ Partial Public Class Form2
         Dim cnstr As New OleDb.OleDbConnection
         cnstr.ConnectionString = DB_CnStr()
         cnstr.Open()
-        Dim cm As New OleDb.OleDbCommand
+        Dim cm As OleDb.OleDbCommand
         cm = New OleDb.OleDbCommand("update qnbase set [q20]=? where [q0]=1", cnstr)
         cm.Parameters.AddWithValue("@q20", Me.T20.Text)
         cm.ExecuteNonQuery()
@@ -785,7 +780,6 @@ Partial Public Class Form2
         Else
             bilibili = bilibili & ",0"
         End If
-        cm = New OleDb.OleDbCommand
         cm = New OleDb.OleDbCommand("update qnbase set [q21]=? where [q0]=1", cnstr)
         cm.Parameters.AddWithValue("@q21", bilibili)
         cm.ExecuteNonQuery()
@@ -810,7 +804,7 @@ Partial Public Class Form2
             X = CInt(X)
         End If
         Me.T23.Text = X
-        Dim cm As New OleDb.OleDbCommand
+        Dim cm As OleDb.OleDbCommand
         cm = New OleDb.OleDbCommand("update qnbase set [q23]=? where [q0]=1", cnstr)
         cm.Parameters.AddWithValue("@q23", Me.T23.Text)
         cm.ExecuteNonQuery()
@@ -835,7 +829,7 @@ Partial Public Class Form2
             X = CInt(X)
         End If
         Me.T24.Text = X
-        Dim cm As New OleDb.OleDbCommand
+        Dim cm As OleDb.OleDbCommand
         cm = New OleDb.OleDbCommand("update qnbase set [q24]=? where [q0]=1", cnstr)
         cm.Parameters.AddWithValue("@q24", Me.T24.Text)
         cm.ExecuteNonQuery()
@@ -850,7 +844,7 @@ Partial Public Class Form2
         Dim cnstr As New OleDb.OleDbConnection
         cnstr.ConnectionString = DB_CnStr()
         cnstr.Open()
-        Dim cm As New OleDb.OleDbCommand
+        Dim cm As OleDb.OleDbCommand
         cm = New OleDb.OleDbCommand("update qnbase set [q25]=? where [q0]=1", cnstr)
         cm.Parameters.AddWithValue("@q25", Me.T25.Text)
         cm.ExecuteNonQuery()
@@ -901,7 +895,6 @@ Partial Public Class Form2
         Else
             bilibili = bilibili & ",0"
         End If
-        cm = New OleDb.OleDbCommand
         cm = New OleDb.OleDbCommand("update qnbase set [q26]=? where [q0]=1", cnstr)
         cm.Parameters.AddWithValue("@q26", bilibili)
         cm.ExecuteNonQuery()
@@ -926,7 +919,7 @@ Partial Public Class Form2
             X = CInt(X)
         End If
         Me.T28.Text = X
-        Dim cm As New OleDb.OleDbCommand
+        Dim cm As OleDb.OleDbCommand
         cm = New OleDb.OleDbCommand("update qnbase set [q28]=? where [q0]=1", cnstr)
         cm.Parameters.AddWithValue("@q28", Me.T28.Text)
         cm.ExecuteNonQuery()
@@ -951,7 +944,7 @@ Partial Public Class Form2
             X = CInt(X)
         End If
         Me.T29.Text = X
-        Dim cm As New OleDb.OleDbCommand
+        Dim cm As OleDb.OleDbCommand
         cm = New OleDb.OleDbCommand("update qnbase set [q29]=? where [q0]=1", cnstr)
         cm.Parameters.AddWithValue("@q29", Me.T29.Text)
         cm.ExecuteNonQuery()
@@ -967,7 +960,7 @@ Partial Public Class Form2
         Dim cnstr As New OleDb.OleDbConnection
         cnstr.ConnectionString = DB_CnStr()
         cnstr.Open()
-        Dim cm As New OleDb.OleDbCommand
+        Dim cm As OleDb.OleDbCommand
         cm = New OleDb.OleDbCommand("update qnbase set [q3]=? where [q0]=1", cnstr)
         cm.Parameters.AddWithValue("@q3", Me.T3.Text)
         cm.ExecuteNonQuery()
