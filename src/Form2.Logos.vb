@@ -320,21 +320,21 @@ Partial Public Class Form2
         Myconndata.ConnectionString = DB_CnStr() '连接串
         Myconndata.Open()
 
-        Dim T110_As_is As String
+        Dim T123_As_is As String
 
-        T110_As_is = T123.Text
+        T123_As_is = T123.Text
 
-        If IsDBNull(T110_As_is) Then
-            T110_As_is = ""
-        ElseIf Not FitsInteger(T110_As_is) Then
-            T110_As_is = ""
+        If IsDBNull(T123_As_is) Then
+            T123_As_is = ""
+        ElseIf Not FitsInteger(T123_As_is) Then
+            T123_As_is = ""
         Else
-            T110_As_is = CInt(T110_As_is)
+            T123_As_is = CInt(T123_As_is)
         End If
 
         ' When this changes the text, for example from "12.7" to "13", TextChanged fires again.
         ' The nested call saves "13" before this call saves it too.
-        T123.Text = T110_As_is
+        T123.Text = T123_As_is
 
         Dim oOlecmd As OleDbCommand
         ' An empty box is stored as an empty string.
@@ -353,19 +353,19 @@ Partial Public Class Form2
         Myconndata.ConnectionString = DB_CnStr() '连接串
         Myconndata.Open()
 
-        Dim T110_As_is As String
+        Dim T124_As_is As String
 
-        T110_As_is = T124.Text
+        T124_As_is = T124.Text
 
-        If IsDBNull(T110_As_is) Then
-            T110_As_is = ""
-        ElseIf Not FitsInteger(T110_As_is) Then
-            T110_As_is = ""
+        If IsDBNull(T124_As_is) Then
+            T124_As_is = ""
+        ElseIf Not FitsInteger(T124_As_is) Then
+            T124_As_is = ""
         Else
-            T110_As_is = CInt(T110_As_is)
+            T124_As_is = CInt(T124_As_is)
         End If
 
-        T124.Text = T110_As_is
+        T124.Text = T124_As_is
 
         Dim oOlecmd As OleDbCommand
         Dim Zhiling As String = "update qnbase set [q124]='" & T124.Text & "' where [q0]=1"
@@ -383,19 +383,19 @@ Partial Public Class Form2
         Myconndata.ConnectionString = DB_CnStr() '连接串
         Myconndata.Open()
 
-        Dim T110_As_is As String
+        Dim T125_As_is As String
 
-        T110_As_is = T125.Text
+        T125_As_is = T125.Text
 
-        If IsDBNull(T110_As_is) Then
-            T110_As_is = ""
-        ElseIf Not FitsInteger(T110_As_is) Then
-            T110_As_is = ""
+        If IsDBNull(T125_As_is) Then
+            T125_As_is = ""
+        ElseIf Not FitsInteger(T125_As_is) Then
+            T125_As_is = ""
         Else
-            T110_As_is = CInt(T110_As_is)
+            T125_As_is = CInt(T125_As_is)
         End If
 
-        T125.Text = T110_As_is
+        T125.Text = T125_As_is
 
         Dim oOlecmd As OleDbCommand
         Dim Zhiling As String = "update qnbase set [q125]='" & T125.Text & "' where [q0]=1"
@@ -413,19 +413,19 @@ Partial Public Class Form2
         Myconndata.ConnectionString = DB_CnStr() '连接串
         Myconndata.Open()
 
-        Dim T110_As_is As String
+        Dim T126_As_is As String
 
-        T110_As_is = T126.Text
+        T126_As_is = T126.Text
 
-        If IsDBNull(T110_As_is) Then
-            T110_As_is = ""
-        ElseIf Not FitsInteger(T110_As_is) Then
-            T110_As_is = ""
+        If IsDBNull(T126_As_is) Then
+            T126_As_is = ""
+        ElseIf Not FitsInteger(T126_As_is) Then
+            T126_As_is = ""
         Else
-            T110_As_is = CInt(T110_As_is)
+            T126_As_is = CInt(T126_As_is)
         End If
 
-        T126.Text = T110_As_is
+        T126.Text = T126_As_is
 
         Dim oOlecmd As OleDbCommand
         Dim Zhiling As String = "update qnbase set [q126]='" & T126.Text & "' where [q0]=1"
@@ -509,19 +509,19 @@ Partial Public Class Form2
         Myconndata.ConnectionString = DB_CnStr() '连接串
         Myconndata.Open()
 
-        Dim T110_As_is As String
+        Dim T129_As_is As String
 
-        T110_As_is = T129.Text
+        T129_As_is = T129.Text
 
-        If IsDBNull(T110_As_is) Then
-            T110_As_is = ""
-        ElseIf Not FitsInteger(T110_As_is) Then
-            T110_As_is = ""
+        If IsDBNull(T129_As_is) Then
+            T129_As_is = ""
+        ElseIf Not FitsInteger(T129_As_is) Then
+            T129_As_is = ""
         Else
-            T110_As_is = CInt(T110_As_is)
+            T129_As_is = CInt(T129_As_is)
         End If
 
-        T129.Text = T110_As_is
+        T129.Text = T129_As_is
 
         Dim oOlecmd As OleDbCommand
         Dim Zhiling As String = "update qnbase set [q129]='" & T129.Text & "' where [q0]=1"
@@ -539,19 +539,19 @@ Partial Public Class Form2
         Myconndata.ConnectionString = DB_CnStr() '连接串
         Myconndata.Open()
 
-        Dim T110_As_is As String
+        Dim T130_As_is As String
 
-        T110_As_is = T130.Text
+        T130_As_is = T130.Text
 
-        If IsDBNull(T110_As_is) Then
-            T110_As_is = ""
-        ElseIf Not FitsInteger(T110_As_is) Then
-            T110_As_is = ""
+        If IsDBNull(T130_As_is) Then
+            T130_As_is = ""
+        ElseIf Not FitsInteger(T130_As_is) Then
+            T130_As_is = ""
         Else
-            T110_As_is = CInt(T110_As_is)
+            T130_As_is = CInt(T130_As_is)
         End If
 
-        T130.Text = T110_As_is
+        T130.Text = T130_As_is
 
         Dim oOlecmd As OleDbCommand
         Dim Zhiling As String = "update qnbase set [q130]='" & T130.Text & "' where [q0]=1"
@@ -569,19 +569,19 @@ Partial Public Class Form2
         Myconndata.ConnectionString = DB_CnStr() '连接串
         Myconndata.Open()
 
-        Dim T110_As_is As String
+        Dim T131_As_is As String
 
-        T110_As_is = T131.Text
+        T131_As_is = T131.Text
 
-        If IsDBNull(T110_As_is) Then
-            T110_As_is = ""
-        ElseIf Not FitsInteger(T110_As_is) Then
-            T110_As_is = ""
+        If IsDBNull(T131_As_is) Then
+            T131_As_is = ""
+        ElseIf Not FitsInteger(T131_As_is) Then
+            T131_As_is = ""
         Else
-            T110_As_is = CInt(T110_As_is)
+            T131_As_is = CInt(T131_As_is)
         End If
 
-        T131.Text = T110_As_is
+        T131.Text = T131_As_is
 
         Dim oOlecmd As OleDbCommand
         Dim Zhiling As String = "update qnbase set [q131]='" & T131.Text & "' where [q0]=1"
@@ -599,19 +599,19 @@ Partial Public Class Form2
         Myconndata.ConnectionString = DB_CnStr() '连接串
         Myconndata.Open()
 
-        Dim T110_As_is As String
+        Dim T132_As_is As String
 
-        T110_As_is = T132.Text
+        T132_As_is = T132.Text
 
-        If IsDBNull(T110_As_is) Then
-            T110_As_is = ""
-        ElseIf Not FitsInteger(T110_As_is) Then
-            T110_As_is = ""
+        If IsDBNull(T132_As_is) Then
+            T132_As_is = ""
+        ElseIf Not FitsInteger(T132_As_is) Then
+            T132_As_is = ""
         Else
-            T110_As_is = CInt(T110_As_is)
+            T132_As_is = CInt(T132_As_is)
         End If
 
-        T132.Text = T110_As_is
+        T132.Text = T132_As_is
 
         Dim oOlecmd As OleDbCommand
         Dim Zhiling As String = "update qnbase set [q132]='" & T132.Text & "' where [q0]=1"
@@ -695,19 +695,19 @@ Partial Public Class Form2
         Myconndata.ConnectionString = DB_CnStr() '连接串
         Myconndata.Open()
 
-        Dim T110_As_is As String
+        Dim T135_As_is As String
 
-        T110_As_is = T135.Text
+        T135_As_is = T135.Text
 
-        If IsDBNull(T110_As_is) Then
-            T110_As_is = ""
-        ElseIf Not FitsInteger(T110_As_is) Then
-            T110_As_is = ""
+        If IsDBNull(T135_As_is) Then
+            T135_As_is = ""
+        ElseIf Not FitsInteger(T135_As_is) Then
+            T135_As_is = ""
         Else
-            T110_As_is = CInt(T110_As_is)
+            T135_As_is = CInt(T135_As_is)
         End If
 
-        T135.Text = T110_As_is
+        T135.Text = T135_As_is
 
         Dim oOlecmd As OleDbCommand
         Dim Zhiling As String = "update qnbase set [q135]='" & T135.Text & "' where [q0]=1"
@@ -725,19 +725,19 @@ Partial Public Class Form2
         Myconndata.ConnectionString = DB_CnStr() '连接串
         Myconndata.Open()
 
-        Dim T110_As_is As String
+        Dim T136_As_is As String
 
-        T110_As_is = T136.Text
+        T136_As_is = T136.Text
 
-        If IsDBNull(T110_As_is) Then
-            T110_As_is = ""
-        ElseIf Not FitsInteger(T110_As_is) Then
-            T110_As_is = ""
+        If IsDBNull(T136_As_is) Then
+            T136_As_is = ""
+        ElseIf Not FitsInteger(T136_As_is) Then
+            T136_As_is = ""
         Else
-            T110_As_is = CInt(T110_As_is)
+            T136_As_is = CInt(T136_As_is)
         End If
 
-        T136.Text = T110_As_is
+        T136.Text = T136_As_is
 
         Dim oOlecmd As OleDbCommand
         Dim Zhiling As String = "update qnbase set [q136]='" & T136.Text & "' where [q0]=1"
@@ -755,19 +755,19 @@ Partial Public Class Form2
         Myconndata.ConnectionString = DB_CnStr() '连接串
         Myconndata.Open()
 
-        Dim T110_As_is As String
+        Dim T137_As_is As String
 
-        T110_As_is = T137.Text
+        T137_As_is = T137.Text
 
-        If IsDBNull(T110_As_is) Then
-            T110_As_is = ""
-        ElseIf Not FitsInteger(T110_As_is) Then
-            T110_As_is = ""
+        If IsDBNull(T137_As_is) Then
+            T137_As_is = ""
+        ElseIf Not FitsInteger(T137_As_is) Then
+            T137_As_is = ""
         Else
-            T110_As_is = CInt(T110_As_is)
+            T137_As_is = CInt(T137_As_is)
         End If
 
-        T137.Text = T110_As_is
+        T137.Text = T137_As_is
 
         Dim oOlecmd As OleDbCommand
         Dim Zhiling As String = "update qnbase set [q137]='" & T137.Text & "' where [q0]=1"
