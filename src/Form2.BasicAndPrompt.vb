@@ -366,9 +366,9 @@ Partial Public Class Form2
         T77.Font = FontDialog1.Font
         T77.ForeColor = FontDialog1.Color
 
-        Dim i As String
+        Dim str As String
         ' "Color [Red]" becomes "Red".
-        i = Replace(Replace(FontDialog1.Color.ToString, "Color [", ""), "]", "")
+        str = Replace(Replace(FontDialog1.Color.ToString, "Color [", ""), "]", "")
 
         Dim a() As Object
         ' Strips the outer brackets from Font.ToString and splits on commas. Example: "[Font:
@@ -380,17 +380,17 @@ Partial Public Class Form2
             ' Only the part after "=" is kept, so the leading space of each split item does not
             ' reach the stored text.
             b = Split(a(j), "=")
-            i = i & "," & Replace(Replace(b(1), "True", "1"), "False", "0")
+            str = str & "," & Replace(Replace(b(1), "True", "1"), "False", "0")
         Next
         ' Four flags follow, in a fixed order: bold, italic, underline, strikeout, each 1 or 0.
-        If FontDialog1.Font.Bold Then i = i & ",1" Else i = i & ",0"
-        If FontDialog1.Font.Italic Then i = i & ",1" Else i = i & ",0"
-        If FontDialog1.Font.Underline Then i = i & ",1" Else i = i & ",0"
-        If FontDialog1.Font.Strikeout Then i = i & ",1" Else i = i & ",0"
+        If FontDialog1.Font.Bold Then str = str & ",1" Else str = str & ",0"
+        If FontDialog1.Font.Italic Then str = str & ",1" Else str = str & ",0"
+        If FontDialog1.Font.Underline Then str = str & ",1" Else str = str & ",0"
+        If FontDialog1.Font.Strikeout Then str = str & ",1" Else str = str & ",0"
 
         ' Stored layout: colour, name, size, units, charset, vertical flag, bold, italic,
         ' underline, strikeout. Example: "Red,Arial,9,3,1,0,1,0,0,0".
-        SqlStr = "update qnbase set [q77]='" & i & "' where [q0]=1"
+        SqlStr = "update qnbase set [q77]='" & str & "' where [q0]=1"
         myCmd = New OleDbCommand(SqlStr, Myconn)
         myCmd.ExecuteNonQuery()
 
@@ -567,23 +567,23 @@ Partial Public Class Form2
         T83.Font = FontDialog1.Font
         T83.ForeColor = FontDialog1.Color
 
-        Dim i As String
-        i = Replace(Replace(FontDialog1.Color.ToString, "Color [", ""), "]", "")
+        Dim str As String
+        str = Replace(Replace(FontDialog1.Color.ToString, "Color [", ""), "]", "")
 
         Dim a() As Object
         a = Split(Mid(FontDialog1.Font.ToString, 2, Len(FontDialog1.Font.ToString) - 2), ",")
         Dim b() As Object
         For j As Object = LBound(a) To UBound(a)
             b = Split(a(j), "=")
-            i = i & "," & Replace(Replace(b(1), "True", "1"), "False", "0")
+            str = str & "," & Replace(Replace(b(1), "True", "1"), "False", "0")
         Next
-        If FontDialog1.Font.Bold Then i = i & ",1" Else i = i & ",0"
-        If FontDialog1.Font.Italic Then i = i & ",1" Else i = i & ",0"
-        If FontDialog1.Font.Underline Then i = i & ",1" Else i = i & ",0"
-        If FontDialog1.Font.Strikeout Then i = i & ",1" Else i = i & ",0"
+        If FontDialog1.Font.Bold Then str = str & ",1" Else str = str & ",0"
+        If FontDialog1.Font.Italic Then str = str & ",1" Else str = str & ",0"
+        If FontDialog1.Font.Underline Then str = str & ",1" Else str = str & ",0"
+        If FontDialog1.Font.Strikeout Then str = str & ",1" Else str = str & ",0"
 
         ' Same field layout as q77.
-        SqlStr = "update qnbase set [q83]='" & i & "' where [q0]=1"
+        SqlStr = "update qnbase set [q83]='" & str & "' where [q0]=1"
         myCmd = New OleDbCommand(SqlStr, Myconn)
         myCmd.ExecuteNonQuery()
 
