@@ -26,11 +26,11 @@ Partial Public Class Form2
         ' TextChanged again. That pass finds a whole number and saves it, and this pass then saves
         ' the same value.
         T65.Text = tv0
-        Dim myCmd As String
+        Dim sqlstr As String
         ' The value is written as quoted text, and an empty box stores an empty string.
         ' Screen-wide settings live in the qnbase row with q0 = 1.
-        myCmd = "update qnbase set [q65]='" & T65.Text & "' where [q0]=1"
-        TestCmd = New OleDb.OleDbCommand(myCmd, TestCn)
+        sqlstr = "update qnbase set [q65]='" & T65.Text & "' where [q0]=1"
+        TestCmd = New OleDb.OleDbCommand(sqlstr, TestCn)
         TestCmd.ExecuteNonQuery()
         TestCn.Close()
         TestCn = Nothing
@@ -50,9 +50,9 @@ Partial Public Class Form2
             tv0 = CInt(tv0)
         End If
         T66.Text = tv0
-        Dim myCmd As String
-        myCmd = "update qnbase set [q66]='" & T66.Text & "' where [q0]=1"
-        TestCmd = New OleDb.OleDbCommand(myCmd, TestCn)
+        Dim sqlstr As String
+        sqlstr = "update qnbase set [q66]='" & T66.Text & "' where [q0]=1"
+        TestCmd = New OleDb.OleDbCommand(sqlstr, TestCn)
         TestCmd.ExecuteNonQuery()
         TestCn.Close()
         TestCn = Nothing
@@ -72,9 +72,9 @@ Partial Public Class Form2
             tv0 = CInt(tv0)
         End If
         T53.Text = tv0
-        Dim myCmd As String
-        myCmd = "update qnbase set [q53]='" & T53.Text & "' where [q0]=1"
-        TestCmd = New OleDb.OleDbCommand(myCmd, TestCn)
+        Dim sqlstr As String
+        sqlstr = "update qnbase set [q53]='" & T53.Text & "' where [q0]=1"
+        TestCmd = New OleDb.OleDbCommand(sqlstr, TestCn)
         TestCmd.ExecuteNonQuery()
         TestCn.Close()
         TestCn = Nothing
@@ -94,9 +94,9 @@ Partial Public Class Form2
             tv0 = CInt(tv0)
         End If
         T54.Text = tv0
-        Dim myCmd As String
-        myCmd = "update qnbase set [q54]='" & T54.Text & "' where [q0]=1"
-        TestCmd = New OleDb.OleDbCommand(myCmd, TestCn)
+        Dim sqlstr As String
+        sqlstr = "update qnbase set [q54]='" & T54.Text & "' where [q0]=1"
+        TestCmd = New OleDb.OleDbCommand(sqlstr, TestCn)
         TestCmd.ExecuteNonQuery()
         TestCn.Close()
         TestCn = Nothing
@@ -116,9 +116,9 @@ Partial Public Class Form2
             tv0 = CInt(tv0)
         End If
         T55.Text = tv0
-        Dim myCmd As String
-        myCmd = "update qnbase set [q55]='" & T55.Text & "' where [q0]=1"
-        TestCmd = New OleDb.OleDbCommand(myCmd, TestCn)
+        Dim sqlstr As String
+        sqlstr = "update qnbase set [q55]='" & T55.Text & "' where [q0]=1"
+        TestCmd = New OleDb.OleDbCommand(sqlstr, TestCn)
         TestCmd.ExecuteNonQuery()
         TestCn.Close()
         TestCn = Nothing
@@ -138,9 +138,9 @@ Partial Public Class Form2
             tv0 = CInt(tv0)
         End If
         T56.Text = tv0
-        Dim myCmd As String
-        myCmd = "update qnbase set [q56]='" & T56.Text & "' where [q0]=1"
-        TestCmd = New OleDb.OleDbCommand(myCmd, TestCn)
+        Dim sqlstr As String
+        sqlstr = "update qnbase set [q56]='" & T56.Text & "' where [q0]=1"
+        TestCmd = New OleDb.OleDbCommand(sqlstr, TestCn)
         TestCmd.ExecuteNonQuery()
         TestCn.Close()
         TestCn = Nothing
@@ -153,9 +153,9 @@ Partial Public Class Form2
         Dim TestCn As New System.Data.OleDb.OleDbConnection
         TestCn.ConnectionString = DB_CnStr()
         TestCn.Open()
-        Dim myCmd As String
-        myCmd = "update qnbase set [q52]='" & T52.Value & "' where [q0]=1"
-        TestCmd = New OleDb.OleDbCommand(myCmd, TestCn)
+        Dim sqlstr As String
+        sqlstr = "update qnbase set [q52]='" & T52.Value & "' where [q0]=1"
+        TestCmd = New OleDb.OleDbCommand(sqlstr, TestCn)
         TestCmd.ExecuteNonQuery()
         TestCn.Close()
         TestCn = Nothing
@@ -171,9 +171,9 @@ Partial Public Class Form2
         Dim TestCn As New System.Data.OleDb.OleDbConnection
         TestCn.ConnectionString = DB_CnStr()
         TestCn.Open()
-        Dim myCmd As String
-        myCmd = "update qnbase set [q91]='-1',[q92]='0' where [q0]=1"
-        TestCmd = New OleDb.OleDbCommand(myCmd, TestCn)
+        Dim sqlstr As String
+        sqlstr = "update qnbase set [q91]='-1',[q92]='0' where [q0]=1"
+        TestCmd = New OleDb.OleDbCommand(sqlstr, TestCn)
         TestCmd.ExecuteNonQuery()
         TestCn.Close()
         TestCn = Nothing
@@ -188,11 +188,11 @@ Partial Public Class Form2
         Dim TestCn As New System.Data.OleDb.OleDbConnection
         TestCn.ConnectionString = DB_CnStr()
         TestCn.Open()
-        Dim myCmd As String
+        Dim sqlstr As String
         ' OleDb binds "?" placeholders by position, not by name. "@q100" is only a label, so the
         ' order of the parameters must match the order of the question marks.
-        myCmd = "update qnbase set [q100]=? where [q0]=1"
-        TestCmd = New OleDb.OleDbCommand(myCmd, TestCn)
+        sqlstr = "update qnbase set [q100]=? where [q0]=1"
+        TestCmd = New OleDb.OleDbCommand(sqlstr, TestCn)
         TestCmd.Parameters.AddWithValue("@q100", T100.Text)
         TestCmd.ExecuteNonQuery()
         TestCn.Close()
@@ -252,9 +252,9 @@ Partial Public Class Form2
         Else
             mystr = mystr & ",0"
         End If
-        Dim myCmd As String
-        myCmd = "update qnbase set [q103]=? where [q0]=1"
-        TestCmd = New OleDb.OleDbCommand(myCmd, TestCn)
+        Dim sqlstr As String
+        sqlstr = "update qnbase set [q103]=? where [q0]=1"
+        TestCmd = New OleDb.OleDbCommand(sqlstr, TestCn)
         TestCmd.Parameters.AddWithValue("@q103", mystr)
         TestCmd.ExecuteNonQuery()
         TestCn.Close()
@@ -293,9 +293,9 @@ Partial Public Class Form2
         Dim TestCn As New System.Data.OleDb.OleDbConnection
         TestCn.ConnectionString = DB_CnStr()
         TestCn.Open()
-        Dim myCmd As String
-        myCmd = "update qnbase set [q104]=? where [q0]=1"
-        TestCmd = New OleDb.OleDbCommand(myCmd, TestCn)
+        Dim sqlstr As String
+        sqlstr = "update qnbase set [q104]=? where [q0]=1"
+        TestCmd = New OleDb.OleDbCommand(sqlstr, TestCn)
         TestCmd.Parameters.AddWithValue("@q104", T104.Text)
         TestCmd.ExecuteNonQuery()
         TestCn.Close()
@@ -348,9 +348,9 @@ Partial Public Class Form2
         Dim TestCn As New System.Data.OleDb.OleDbConnection
         TestCn.ConnectionString = DB_CnStr()
         TestCn.Open()
-        Dim myCmd As String
-        myCmd = "update qnbase set [q119]='" & mystr & "' where [q0]=1"
-        TestCmd = New OleDb.OleDbCommand(myCmd, TestCn)
+        Dim sqlstr As String
+        sqlstr = "update qnbase set [q119]='" & mystr & "' where [q0]=1"
+        TestCmd = New OleDb.OleDbCommand(sqlstr, TestCn)
         TestCmd.ExecuteNonQuery()
         TestCn.Close()
         TestCn = Nothing
@@ -368,12 +368,12 @@ Partial Public Class Form2
         Dim TestCn As New System.Data.OleDb.OleDbConnection
         TestCn.ConnectionString = DB_CnStr()
         TestCn.Open()
-        Dim myCmd As String
+        Dim sqlstr As String
         ' Prize settings go to the jiangxiang row whose q0 equals JiangXiangID. That ID must
         ' already name the selected prize when the control changes, and if no row matches, the
         ' update changes nothing.
-        myCmd = "update jiangxiang set [q42]='" & mystr & "' where [q0]=" & JiangXiangID & ""
-        TestCmd = New OleDb.OleDbCommand(myCmd, TestCn)
+        sqlstr = "update jiangxiang set [q42]='" & mystr & "' where [q0]=" & JiangXiangID & ""
+        TestCmd = New OleDb.OleDbCommand(sqlstr, TestCn)
         TestCmd.ExecuteNonQuery()
         TestCn.Close()
         TestCn = Nothing
@@ -393,9 +393,9 @@ Partial Public Class Form2
             tv0 = CInt(tv0)
         End If
         TJ43.Text = tv0
-        Dim myCmd As String
-        myCmd = "update jiangxiang set [q43]='" & TJ43.Text & "' where [q0]=" & JiangXiangID & ""
-        TestCmd = New OleDb.OleDbCommand(myCmd, TestCn)
+        Dim sqlstr As String
+        sqlstr = "update jiangxiang set [q43]='" & TJ43.Text & "' where [q0]=" & JiangXiangID & ""
+        TestCmd = New OleDb.OleDbCommand(sqlstr, TestCn)
         TestCmd.ExecuteNonQuery()
         TestCn.Close()
         TestCn = Nothing
@@ -415,9 +415,9 @@ Partial Public Class Form2
             tv0 = CInt(tv0)
         End If
         TJ44.Text = tv0
-        Dim myCmd As String
-        myCmd = "update jiangxiang set [q44]='" & TJ44.Text & "' where [q0]=" & JiangXiangID & ""
-        TestCmd = New OleDb.OleDbCommand(myCmd, TestCn)
+        Dim sqlstr As String
+        sqlstr = "update jiangxiang set [q44]='" & TJ44.Text & "' where [q0]=" & JiangXiangID & ""
+        TestCmd = New OleDb.OleDbCommand(sqlstr, TestCn)
         TestCmd.ExecuteNonQuery()
         TestCn.Close()
         TestCn = Nothing
@@ -427,9 +427,9 @@ Partial Public Class Form2
         Dim TestCn As New System.Data.OleDb.OleDbConnection
         TestCn.ConnectionString = DB_CnStr()
         TestCn.Open()
-        Dim myCmd As String
-        myCmd = "update jiangxiang set [q45]=? where [q0]=" & JiangXiangID & ""
-        TestCmd = New OleDb.OleDbCommand(myCmd, TestCn)
+        Dim sqlstr As String
+        sqlstr = "update jiangxiang set [q45]=? where [q0]=" & JiangXiangID & ""
+        TestCmd = New OleDb.OleDbCommand(sqlstr, TestCn)
         TestCmd.Parameters.AddWithValue("@q45", TJ45.Text)
         TestCmd.ExecuteNonQuery()
         TestCn.Close()
@@ -453,9 +453,9 @@ Partial Public Class Form2
         Dim TestCn As New System.Data.OleDb.OleDbConnection
         TestCn.ConnectionString = DB_CnStr()
         TestCn.Open()
-        Dim myCmd As String
-        myCmd = "update qnbase set [q105]='" & mystr & "' where [q0]=1"
-        TestCmd = New OleDb.OleDbCommand(myCmd, TestCn)
+        Dim sqlstr As String
+        sqlstr = "update qnbase set [q105]='" & mystr & "' where [q0]=1"
+        TestCmd = New OleDb.OleDbCommand(sqlstr, TestCn)
         TestCmd.ExecuteNonQuery()
         TestCn.Close()
         TestCn = Nothing
@@ -465,9 +465,9 @@ Partial Public Class Form2
         Dim TestCn As New System.Data.OleDb.OleDbConnection
         TestCn.ConnectionString = DB_CnStr()
         TestCn.Open()
-        Dim myCmd As String
-        myCmd = "update qnbase set [q106]=? where [q0]=1"
-        TestCmd = New OleDb.OleDbCommand(myCmd, TestCn)
+        Dim sqlstr As String
+        sqlstr = "update qnbase set [q106]=? where [q0]=1"
+        TestCmd = New OleDb.OleDbCommand(sqlstr, TestCn)
         TestCmd.Parameters.AddWithValue("@q106", T106.Text)
         TestCmd.ExecuteNonQuery()
         TestCn.Close()
@@ -509,9 +509,9 @@ Partial Public Class Form2
         Dim TestCn As New System.Data.OleDb.OleDbConnection
         TestCn.ConnectionString = DB_CnStr()
         TestCn.Open()
-        Dim myCmd As String
-        myCmd = "update qnbase set [q107]=? where [q0]=1"
-        TestCmd = New OleDb.OleDbCommand(myCmd, TestCn)
+        Dim sqlstr As String
+        sqlstr = "update qnbase set [q107]=? where [q0]=1"
+        TestCmd = New OleDb.OleDbCommand(sqlstr, TestCn)
         TestCmd.Parameters.AddWithValue("@q107", T107.Text)
         TestCmd.ExecuteNonQuery()
         TestCn.Close()
@@ -523,9 +523,9 @@ Partial Public Class Form2
         Dim TestCn As New System.Data.OleDb.OleDbConnection
         TestCn.ConnectionString = DB_CnStr()
         TestCn.Open()
-        Dim myCmd As String
-        myCmd = "update qnbase set [q108]=? where [q0]=1"
-        TestCmd = New OleDb.OleDbCommand(myCmd, TestCn)
+        Dim sqlstr As String
+        sqlstr = "update qnbase set [q108]=? where [q0]=1"
+        TestCmd = New OleDb.OleDbCommand(sqlstr, TestCn)
         TestCmd.Parameters.AddWithValue("@q108", T108.Text)
         TestCmd.ExecuteNonQuery()
         TestCn.Close()
@@ -557,11 +557,11 @@ Partial Public Class Form2
         Dim TestCn As New System.Data.OleDb.OleDbConnection
         TestCn.ConnectionString = DB_CnStr()
         TestCn.Open()
-        Dim myCmd As String
+        Dim sqlstr As String
         ' Single quotes are doubled so the text stays inside the SQL literal: it's is written as
         ' 'it''s'.
-        myCmd = "update qnbase set [q109]='" & Replace(T109.Text, "'", "''") & "' where [q0]=1"
-        TestCmd = New OleDb.OleDbCommand(myCmd, TestCn)
+        sqlstr = "update qnbase set [q109]='" & Replace(T109.Text, "'", "''") & "' where [q0]=1"
+        TestCmd = New OleDb.OleDbCommand(sqlstr, TestCn)
         TestCmd.ExecuteNonQuery()
         TestCn.Close()
         TestCn = Nothing
@@ -572,10 +572,10 @@ Partial Public Class Form2
         Dim TestCn As New System.Data.OleDb.OleDbConnection
         TestCn.ConnectionString = DB_CnStr()
         TestCn.Open()
-        Dim myCmd As String
+        Dim sqlstr As String
         ' Quotes are doubled as for q109.
-        myCmd = "update qnbase set [q113]='" & Replace(T113.Text, "'", "''") & "' where [q0]=1"
-        TestCmd = New OleDb.OleDbCommand(myCmd, TestCn)
+        sqlstr = "update qnbase set [q113]='" & Replace(T113.Text, "'", "''") & "' where [q0]=1"
+        TestCmd = New OleDb.OleDbCommand(sqlstr, TestCn)
         TestCmd.ExecuteNonQuery()
         TestCn.Close()
         TestCn = Nothing
@@ -596,9 +596,9 @@ Partial Public Class Form2
             tv0 = CInt(tv0)
         End If
         T111.Text = tv0
-        Dim myCmd As String
-        myCmd = "update qnbase set [q111]='" & T111.Text & "' where [q0]=1"
-        TestCmd = New OleDb.OleDbCommand(myCmd, TestCn)
+        Dim sqlstr As String
+        sqlstr = "update qnbase set [q111]='" & T111.Text & "' where [q0]=1"
+        TestCmd = New OleDb.OleDbCommand(sqlstr, TestCn)
         TestCmd.ExecuteNonQuery()
         TestCn.Close()
         TestCn = Nothing
@@ -618,9 +618,9 @@ Partial Public Class Form2
             tv0 = CInt(tv0)
         End If
         T112.Text = tv0
-        Dim myCmd As String
-        myCmd = "update qnbase set [q112]='" & T112.Text & "' where [q0]=1"
-        TestCmd = New OleDb.OleDbCommand(myCmd, TestCn)
+        Dim sqlstr As String
+        sqlstr = "update qnbase set [q112]='" & T112.Text & "' where [q0]=1"
+        TestCmd = New OleDb.OleDbCommand(sqlstr, TestCn)
         TestCmd.ExecuteNonQuery()
         TestCn.Close()
         TestCn = Nothing
@@ -640,9 +640,9 @@ Partial Public Class Form2
             tv0 = CInt(tv0)
         End If
         T115.Text = tv0
-        Dim myCmd As String
-        myCmd = "update qnbase set [q115]='" & T115.Text & "' where [q0]=1"
-        TestCmd = New OleDb.OleDbCommand(myCmd, TestCn)
+        Dim sqlstr As String
+        sqlstr = "update qnbase set [q115]='" & T115.Text & "' where [q0]=1"
+        TestCmd = New OleDb.OleDbCommand(sqlstr, TestCn)
         TestCmd.ExecuteNonQuery()
         TestCn.Close()
         TestCn = Nothing
@@ -662,9 +662,9 @@ Partial Public Class Form2
             tv0 = CInt(tv0)
         End If
         T116.Text = tv0
-        Dim myCmd As String
-        myCmd = "update qnbase set [q116]='" & T116.Text & "' where [q0]=1"
-        TestCmd = New OleDb.OleDbCommand(myCmd, TestCn)
+        Dim sqlstr As String
+        sqlstr = "update qnbase set [q116]='" & T116.Text & "' where [q0]=1"
+        TestCmd = New OleDb.OleDbCommand(sqlstr, TestCn)
         TestCmd.ExecuteNonQuery()
         TestCn.Close()
         TestCn = Nothing
