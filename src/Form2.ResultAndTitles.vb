@@ -131,45 +131,45 @@ Partial Public Class Form2
         cnstr.Open()
         Me.T32.Font = Me.FontDialog1.Font
         Me.T32.ForeColor = Me.FontDialog1.Color
-        Dim bilibili As String
+        Dim str As String
         Dim g
         ' Color.ToString gives "Color [Red]" for a named colour, which leaves "Red". An unnamed
         ' colour gives "Color [A=255, R=10, G=20, B=30]", which leaves "A=255, R=10, G=20, B=30"
         ' and adds three more comma-separated fields.
-        bilibili = Replace(Replace(Me.FontDialog1.Color.ToString, "Color [", ""), "]", "")
+        str = Replace(Replace(Me.FontDialog1.Color.ToString, "Color [", ""), "]", "")
         ' Font.ToString looks like "[Font: Name=Arial, Size=9, Units=3, GdiCharSet=1,
         ' GdiVerticalFont=False]". Mid drops the brackets, and each comma-separated part keeps
         ' only the text after "=", with True and False turned into 1 and 0.
         a = Split(Mid(Me.FontDialog1.Font.ToString, 2, Len(Me.FontDialog1.Font.ToString) - 2), ",")
         For g = LBound(a) To UBound(a)
             b = Split(a(g), "=")
-            bilibili = bilibili & "," & Replace(Replace(b(1), "True", "1"), "False", "0")
+            str = str & "," & Replace(Replace(b(1), "True", "1"), "False", "0")
         Next
         ' The style flags follow in a fixed order: bold, italic, underline, strikeout. For
         ' example, red bold Arial 9 gives "Red,Arial,9,3,1,0,1,0,0,0". Readers of the column
         ' depend on this field order.
         If Me.FontDialog1.Font.Bold = True Then
-            bilibili = bilibili & ",1"
+            str = str & ",1"
         Else
-            bilibili = bilibili & ",0"
+            str = str & ",0"
         End If
         If Me.FontDialog1.Font.Italic = True Then
-            bilibili = bilibili & ",1"
+            str = str & ",1"
         Else
-            bilibili = bilibili & ",0"
+            str = str & ",0"
         End If
 
         If Me.FontDialog1.Font.Underline = True Then
-            bilibili = bilibili & ",1"
+            str = str & ",1"
         Else
-            bilibili = bilibili & ",0"
+            str = str & ",0"
         End If
         If Me.FontDialog1.Font.Strikeout = True Then
-            bilibili = bilibili & ",1"
+            str = str & ",1"
         Else
-            bilibili = bilibili & ",0"
+            str = str & ",0"
         End If
-        cm = New OleDb.OleDbCommand("update qnbase set [q32]='" & bilibili & "' where [q0]=1", cnstr)
+        cm = New OleDb.OleDbCommand("update qnbase set [q32]='" & str & "' where [q0]=1", cnstr)
         cm.ExecuteNonQuery()
         cnstr.Close()
         cnstr = Nothing
@@ -252,36 +252,36 @@ Partial Public Class Form2
         cnstr.Open()
         Me.T51.Font = Me.FontDialog1.Font
         Me.T51.ForeColor = Me.FontDialog1.Color
-        Dim bilibili As String
+        Dim str As String
         Dim g
-        bilibili = Replace(Replace(Me.FontDialog1.Color.ToString, "Color [", ""), "]", "")
+        str = Replace(Replace(Me.FontDialog1.Color.ToString, "Color [", ""), "]", "")
         a = Split(Mid(Me.FontDialog1.Font.ToString, 2, Len(Me.FontDialog1.Font.ToString) - 2), ",")
         For g = LBound(a) To UBound(a)
             b = Split(a(g), "=")
-            bilibili = bilibili & "," & Replace(Replace(b(1), "True", "1"), "False", "0")
+            str = str & "," & Replace(Replace(b(1), "True", "1"), "False", "0")
         Next
         If Me.FontDialog1.Font.Bold = True Then
-            bilibili = bilibili & ",1"
+            str = str & ",1"
         Else
-            bilibili = bilibili & ",0"
+            str = str & ",0"
         End If
         If Me.FontDialog1.Font.Italic = True Then
-            bilibili = bilibili & ",1"
+            str = str & ",1"
         Else
-            bilibili = bilibili & ",0"
+            str = str & ",0"
         End If
 
         If Me.FontDialog1.Font.Underline = True Then
-            bilibili = bilibili & ",1"
+            str = str & ",1"
         Else
-            bilibili = bilibili & ",0"
+            str = str & ",0"
         End If
         If Me.FontDialog1.Font.Strikeout = True Then
-            bilibili = bilibili & ",1"
+            str = str & ",1"
         Else
-            bilibili = bilibili & ",0"
+            str = str & ",0"
         End If
-        cm = New OleDb.OleDbCommand("update qnbase set [q51]='" & bilibili & "' where [q0]=1", cnstr)
+        cm = New OleDb.OleDbCommand("update qnbase set [q51]='" & str & "' where [q0]=1", cnstr)
         cm.ExecuteNonQuery()
         cnstr.Close()
         cnstr = Nothing
@@ -363,36 +363,36 @@ Partial Public Class Form2
         cnstr.Open()
         Me.T72.Font = Me.FontDialog1.Font
         Me.T72.ForeColor = Me.FontDialog1.Color
-        Dim bilibili As String
+        Dim str As String
         Dim g
-        bilibili = Replace(Replace(Me.FontDialog1.Color.ToString, "Color [", ""), "]", "")
+        str = Replace(Replace(Me.FontDialog1.Color.ToString, "Color [", ""), "]", "")
         a = Split(Mid(Me.FontDialog1.Font.ToString, 2, Len(Me.FontDialog1.Font.ToString) - 2), ",")
         For g = LBound(a) To UBound(a)
             b = Split(a(g), "=")
-            bilibili = bilibili & "," & Replace(Replace(b(1), "True", "1"), "False", "0")
+            str = str & "," & Replace(Replace(b(1), "True", "1"), "False", "0")
         Next
         If Me.FontDialog1.Font.Bold = True Then
-            bilibili = bilibili & ",1"
+            str = str & ",1"
         Else
-            bilibili = bilibili & ",0"
+            str = str & ",0"
         End If
         If Me.FontDialog1.Font.Italic = True Then
-            bilibili = bilibili & ",1"
+            str = str & ",1"
         Else
-            bilibili = bilibili & ",0"
+            str = str & ",0"
         End If
 
         If Me.FontDialog1.Font.Underline = True Then
-            bilibili = bilibili & ",1"
+            str = str & ",1"
         Else
-            bilibili = bilibili & ",0"
+            str = str & ",0"
         End If
         If Me.FontDialog1.Font.Strikeout = True Then
-            bilibili = bilibili & ",1"
+            str = str & ",1"
         Else
-            bilibili = bilibili & ",0"
+            str = str & ",0"
         End If
-        cm = New OleDb.OleDbCommand("update qnbase set [q72]='" & bilibili & "' where [q0]=1", cnstr)
+        cm = New OleDb.OleDbCommand("update qnbase set [q72]='" & str & "' where [q0]=1", cnstr)
         cm.ExecuteNonQuery()
         cnstr.Close()
         cnstr = Nothing
@@ -474,36 +474,36 @@ Partial Public Class Form2
         cnstr.Open()
         Me.T10.Font = Me.FontDialog1.Font
         Me.T10.ForeColor = Me.FontDialog1.Color
-        Dim bilibili As String
+        Dim str As String
         Dim g
-        bilibili = Replace(Replace(Me.FontDialog1.Color.ToString, "Color [", ""), "]", "")
+        str = Replace(Replace(Me.FontDialog1.Color.ToString, "Color [", ""), "]", "")
         a = Split(Mid(Me.FontDialog1.Font.ToString, 2, Len(Me.FontDialog1.Font.ToString) - 2), ",")
         For g = LBound(a) To UBound(a)
             b = Split(a(g), "=")
-            bilibili = bilibili & "," & Replace(Replace(b(1), "True", "1"), "False", "0")
+            str = str & "," & Replace(Replace(b(1), "True", "1"), "False", "0")
         Next
         If Me.FontDialog1.Font.Bold = True Then
-            bilibili = bilibili & ",1"
+            str = str & ",1"
         Else
-            bilibili = bilibili & ",0"
+            str = str & ",0"
         End If
         If Me.FontDialog1.Font.Italic = True Then
-            bilibili = bilibili & ",1"
+            str = str & ",1"
         Else
-            bilibili = bilibili & ",0"
+            str = str & ",0"
         End If
 
         If Me.FontDialog1.Font.Underline = True Then
-            bilibili = bilibili & ",1"
+            str = str & ",1"
         Else
-            bilibili = bilibili & ",0"
+            str = str & ",0"
         End If
         If Me.FontDialog1.Font.Strikeout = True Then
-            bilibili = bilibili & ",1"
+            str = str & ",1"
         Else
-            bilibili = bilibili & ",0"
+            str = str & ",0"
         End If
-        cm = New OleDb.OleDbCommand("update qnbase set [q10]='" & bilibili & "' where [q0]=1", cnstr)
+        cm = New OleDb.OleDbCommand("update qnbase set [q10]='" & str & "' where [q0]=1", cnstr)
         cm.ExecuteNonQuery()
         cnstr.Close()
         cnstr = Nothing
@@ -592,36 +592,36 @@ Partial Public Class Form2
         cnstr.Open()
         Me.T64.Font = Me.FontDialog1.Font
         Me.T64.ForeColor = Me.FontDialog1.Color
-        Dim bilibili As String
+        Dim str As String
         Dim g
-        bilibili = Replace(Replace(Me.FontDialog1.Color.ToString, "Color [", ""), "]", "")
+        str = Replace(Replace(Me.FontDialog1.Color.ToString, "Color [", ""), "]", "")
         a = Split(Mid(Me.FontDialog1.Font.ToString, 2, Len(Me.FontDialog1.Font.ToString) - 2), ",")
         For g = LBound(a) To UBound(a)
             b = Split(a(g), "=")
-            bilibili = bilibili & "," & Replace(Replace(b(1), "True", "1"), "False", "0")
+            str = str & "," & Replace(Replace(b(1), "True", "1"), "False", "0")
         Next
         If Me.FontDialog1.Font.Bold = True Then
-            bilibili = bilibili & ",1"
+            str = str & ",1"
         Else
-            bilibili = bilibili & ",0"
+            str = str & ",0"
         End If
         If Me.FontDialog1.Font.Italic = True Then
-            bilibili = bilibili & ",1"
+            str = str & ",1"
         Else
-            bilibili = bilibili & ",0"
+            str = str & ",0"
         End If
 
         If Me.FontDialog1.Font.Underline = True Then
-            bilibili = bilibili & ",1"
+            str = str & ",1"
         Else
-            bilibili = bilibili & ",0"
+            str = str & ",0"
         End If
         If Me.FontDialog1.Font.Strikeout = True Then
-            bilibili = bilibili & ",1"
+            str = str & ",1"
         Else
-            bilibili = bilibili & ",0"
+            str = str & ",0"
         End If
-        cm = New OleDb.OleDbCommand("update qnbase set [q64]='" & bilibili & "' where [q0]=1", cnstr)
+        cm = New OleDb.OleDbCommand("update qnbase set [q64]='" & str & "' where [q0]=1", cnstr)
         cm.ExecuteNonQuery()
         cnstr.Close()
         cnstr = Nothing
@@ -751,37 +751,37 @@ Partial Public Class Form2
         cnstr.Open()
         Me.B21.Font = Me.FontDialog1.Font
         Me.B21.ForeColor = Me.FontDialog1.Color
-        Dim bilibili As String
+        Dim str As String
         Dim g
-        bilibili = Replace(Replace(Me.FontDialog1.Color.ToString, "Color [", ""), "]", "")
+        str = Replace(Replace(Me.FontDialog1.Color.ToString, "Color [", ""), "]", "")
         a = Split(Mid(Me.FontDialog1.Font.ToString, 2, Len(Me.FontDialog1.Font.ToString) - 2), ",")
         For g = LBound(a) To UBound(a)
             b = Split(a(g), "=")
-            bilibili = bilibili & "," & Replace(Replace(b(1), "True", "1"), "False", "0")
+            str = str & "," & Replace(Replace(b(1), "True", "1"), "False", "0")
         Next
         If Me.FontDialog1.Font.Bold = True Then
-            bilibili = bilibili & ",1"
+            str = str & ",1"
         Else
-            bilibili = bilibili & ",0"
+            str = str & ",0"
         End If
         If Me.FontDialog1.Font.Italic = True Then
-            bilibili = bilibili & ",1"
+            str = str & ",1"
         Else
-            bilibili = bilibili & ",0"
+            str = str & ",0"
         End If
 
         If Me.FontDialog1.Font.Underline = True Then
-            bilibili = bilibili & ",1"
+            str = str & ",1"
         Else
-            bilibili = bilibili & ",0"
+            str = str & ",0"
         End If
         If Me.FontDialog1.Font.Strikeout = True Then
-            bilibili = bilibili & ",1"
+            str = str & ",1"
         Else
-            bilibili = bilibili & ",0"
+            str = str & ",0"
         End If
         cm = New OleDb.OleDbCommand("update qnbase set [q21]=? where [q0]=1", cnstr)
-        cm.Parameters.AddWithValue("@q21", bilibili)
+        cm.Parameters.AddWithValue("@q21", str)
         cm.ExecuteNonQuery()
         cnstr.Close()
         cnstr = Nothing
@@ -866,37 +866,37 @@ Partial Public Class Form2
         cnstr.Open()
         Me.B26.Font = Me.FontDialog1.Font
         Me.B26.ForeColor = Me.FontDialog1.Color
-        Dim bilibili As String
+        Dim str As String
         Dim g
-        bilibili = Replace(Replace(Me.FontDialog1.Color.ToString, "Color [", ""), "]", "")
+        str = Replace(Replace(Me.FontDialog1.Color.ToString, "Color [", ""), "]", "")
         a = Split(Mid(Me.FontDialog1.Font.ToString, 2, Len(Me.FontDialog1.Font.ToString) - 2), ",")
         For g = LBound(a) To UBound(a)
             b = Split(a(g), "=")
-            bilibili = bilibili & "," & Replace(Replace(b(1), "True", "1"), "False", "0")
+            str = str & "," & Replace(Replace(b(1), "True", "1"), "False", "0")
         Next
         If Me.FontDialog1.Font.Bold = True Then
-            bilibili = bilibili & ",1"
+            str = str & ",1"
         Else
-            bilibili = bilibili & ",0"
+            str = str & ",0"
         End If
         If Me.FontDialog1.Font.Italic = True Then
-            bilibili = bilibili & ",1"
+            str = str & ",1"
         Else
-            bilibili = bilibili & ",0"
+            str = str & ",0"
         End If
 
         If Me.FontDialog1.Font.Underline = True Then
-            bilibili = bilibili & ",1"
+            str = str & ",1"
         Else
-            bilibili = bilibili & ",0"
+            str = str & ",0"
         End If
         If Me.FontDialog1.Font.Strikeout = True Then
-            bilibili = bilibili & ",1"
+            str = str & ",1"
         Else
-            bilibili = bilibili & ",0"
+            str = str & ",0"
         End If
         cm = New OleDb.OleDbCommand("update qnbase set [q26]=? where [q0]=1", cnstr)
-        cm.Parameters.AddWithValue("@q26", bilibili)
+        cm.Parameters.AddWithValue("@q26", str)
         cm.ExecuteNonQuery()
         cnstr.Close()
         cnstr = Nothing
