@@ -25,7 +25,7 @@ Partial Public Class Form2
         ' text already normalised, and a TextBox does not raise the event when its text is set to
         ' the same value, so one edit causes at most two UPDATEs.
         Me.T48.Text = X
-        Dim cm As New OleDb.OleDbCommand
+        Dim cm As OleDb.OleDbCommand
         ' Only an empty string or the digits of an Integer, with an optional leading minus, reach
         ' this literal, so no quotes are doubled.
         cm = New OleDb.OleDbCommand("update qnbase set [q48]='" & Me.T48.Text & "' where [q0]=1", cnstr)
@@ -38,7 +38,7 @@ Partial Public Class Form2
         Dim cnstr As New OleDb.OleDbConnection
         cnstr.ConnectionString = DB_CnStr()
         cnstr.Open()
-        Dim cm As New OleDb.OleDbCommand
+        Dim cm As OleDb.OleDbCommand
         cm = New OleDb.OleDbCommand("update qnbase set [q49]=? where [q0]=1", cnstr)
         cm.Parameters.AddWithValue("@q49", Me.T49.Text)
         cm.ExecuteNonQuery()
@@ -92,7 +92,7 @@ Partial Public Class Form2
         Dim cnstr As New OleDb.OleDbConnection
         cnstr.ConnectionString = DB_CnStr()
         cnstr.Open()
-        Dim cm As New OleDb.OleDbCommand
+        Dim cm As OleDb.OleDbCommand
         cm = New OleDb.OleDbCommand("update qnbase set [q98]=? where [q0]=1", cnstr)
         cm.Parameters.AddWithValue("@q98", Me.T98.Text)
         cm.ExecuteNonQuery()
@@ -108,7 +108,7 @@ Partial Public Class Form2
         Dim cnstr As New OleDb.OleDbConnection
         cnstr.ConnectionString = DB_CnStr()
         cnstr.Open()
-        Dim cm As New OleDb.OleDbCommand
+        Dim cm As OleDb.OleDbCommand
         cm = New OleDb.OleDbCommand("update qnbase set [q45]='" & Replace(Me.T45.Text, "'", "''") & "' where [q0]=1", cnstr)
         cm.ExecuteNonQuery()
         cnstr.Close()
@@ -131,46 +131,45 @@ Partial Public Class Form2
         cnstr.Open()
         Me.T32.Font = Me.FontDialog1.Font
         Me.T32.ForeColor = Me.FontDialog1.Color
-        Dim bilibili As String
+        Dim str As String
         Dim g
         ' Color.ToString gives "Color [Red]" for a named colour, which leaves "Red". An unnamed
         ' colour gives "Color [A=255, R=10, G=20, B=30]", which leaves "A=255, R=10, G=20, B=30"
         ' and adds three more comma-separated fields.
-        bilibili = Replace(Replace(Me.FontDialog1.Color.ToString, "Color [", ""), "]", "")
+        str = Replace(Replace(Me.FontDialog1.Color.ToString, "Color [", ""), "]", "")
         ' Font.ToString looks like "[Font: Name=Arial, Size=9, Units=3, GdiCharSet=1,
         ' GdiVerticalFont=False]". Mid drops the brackets, and each comma-separated part keeps
         ' only the text after "=", with True and False turned into 1 and 0.
         a = Split(Mid(Me.FontDialog1.Font.ToString, 2, Len(Me.FontDialog1.Font.ToString) - 2), ",")
         For g = LBound(a) To UBound(a)
             b = Split(a(g), "=")
-            bilibili = bilibili & "," & Replace(Replace(b(1), "True", "1"), "False", "0")
+            str = str & "," & Replace(Replace(b(1), "True", "1"), "False", "0")
         Next
         ' The style flags follow in a fixed order: bold, italic, underline, strikeout. For
         ' example, red bold Arial 9 gives "Red,Arial,9,3,1,0,1,0,0,0". Readers of the column
         ' depend on this field order.
         If Me.FontDialog1.Font.Bold = True Then
-            bilibili = bilibili & ",1"
+            str = str & ",1"
         Else
-            bilibili = bilibili & ",0"
+            str = str & ",0"
         End If
         If Me.FontDialog1.Font.Italic = True Then
-            bilibili = bilibili & ",1"
+            str = str & ",1"
         Else
-            bilibili = bilibili & ",0"
+            str = str & ",0"
         End If
 
         If Me.FontDialog1.Font.Underline = True Then
-            bilibili = bilibili & ",1"
+            str = str & ",1"
         Else
-            bilibili = bilibili & ",0"
+            str = str & ",0"
         End If
         If Me.FontDialog1.Font.Strikeout = True Then
-            bilibili = bilibili & ",1"
+            str = str & ",1"
         Else
-            bilibili = bilibili & ",0"
+            str = str & ",0"
         End If
-        cm = New OleDb.OleDbCommand
-        cm = New OleDb.OleDbCommand("update qnbase set [q32]='" & bilibili & "' where [q0]=1", cnstr)
+        cm = New OleDb.OleDbCommand("update qnbase set [q32]='" & str & "' where [q0]=1", cnstr)
         cm.ExecuteNonQuery()
         cnstr.Close()
         cnstr = Nothing
@@ -193,7 +192,7 @@ Partial Public Class Form2
             X = CInt(X)
         End If
         Me.T33.Text = X
-        Dim cm As New OleDb.OleDbCommand
+        Dim cm As OleDb.OleDbCommand
         cm = New OleDb.OleDbCommand("update qnbase set [q33]='" & Me.T33.Text & "' where [q0]=1", cnstr)
         cm.ExecuteNonQuery()
         cnstr.Close()
@@ -217,7 +216,7 @@ Partial Public Class Form2
             X = CInt(X)
         End If
         Me.T27.Text = X
-        Dim cm As New OleDb.OleDbCommand
+        Dim cm As OleDb.OleDbCommand
         cm = New OleDb.OleDbCommand("update qnbase set [q27]='" & Me.T27.Text & "' where [q0]=1", cnstr)
         cm.ExecuteNonQuery()
         cnstr.Close()
@@ -231,7 +230,7 @@ Partial Public Class Form2
         Dim cnstr As New OleDb.OleDbConnection
         cnstr.ConnectionString = DB_CnStr()
         cnstr.Open()
-        Dim cm As New OleDb.OleDbCommand
+        Dim cm As OleDb.OleDbCommand
         cm = New OleDb.OleDbCommand("update qnbase set [q50]='" & Replace(Me.T50.Text, "'", "''") & "' where [q0]=1", cnstr)
         cm.ExecuteNonQuery()
         cnstr.Close()
@@ -253,37 +252,36 @@ Partial Public Class Form2
         cnstr.Open()
         Me.T51.Font = Me.FontDialog1.Font
         Me.T51.ForeColor = Me.FontDialog1.Color
-        Dim bilibili As String
+        Dim str As String
         Dim g
-        bilibili = Replace(Replace(Me.FontDialog1.Color.ToString, "Color [", ""), "]", "")
+        str = Replace(Replace(Me.FontDialog1.Color.ToString, "Color [", ""), "]", "")
         a = Split(Mid(Me.FontDialog1.Font.ToString, 2, Len(Me.FontDialog1.Font.ToString) - 2), ",")
         For g = LBound(a) To UBound(a)
             b = Split(a(g), "=")
-            bilibili = bilibili & "," & Replace(Replace(b(1), "True", "1"), "False", "0")
+            str = str & "," & Replace(Replace(b(1), "True", "1"), "False", "0")
         Next
         If Me.FontDialog1.Font.Bold = True Then
-            bilibili = bilibili & ",1"
+            str = str & ",1"
         Else
-            bilibili = bilibili & ",0"
+            str = str & ",0"
         End If
         If Me.FontDialog1.Font.Italic = True Then
-            bilibili = bilibili & ",1"
+            str = str & ",1"
         Else
-            bilibili = bilibili & ",0"
+            str = str & ",0"
         End If
 
         If Me.FontDialog1.Font.Underline = True Then
-            bilibili = bilibili & ",1"
+            str = str & ",1"
         Else
-            bilibili = bilibili & ",0"
+            str = str & ",0"
         End If
         If Me.FontDialog1.Font.Strikeout = True Then
-            bilibili = bilibili & ",1"
+            str = str & ",1"
         Else
-            bilibili = bilibili & ",0"
+            str = str & ",0"
         End If
-        cm = New OleDb.OleDbCommand
-        cm = New OleDb.OleDbCommand("update qnbase set [q51]='" & bilibili & "' where [q0]=1", cnstr)
+        cm = New OleDb.OleDbCommand("update qnbase set [q51]='" & str & "' where [q0]=1", cnstr)
         cm.ExecuteNonQuery()
         cnstr.Close()
         cnstr = Nothing
@@ -306,7 +304,7 @@ Partial Public Class Form2
             X = CInt(X)
         End If
         Me.T70.Text = X
-        Dim cm As New OleDb.OleDbCommand
+        Dim cm As OleDb.OleDbCommand
         cm = New OleDb.OleDbCommand("update qnbase set [q70]='" & Me.T70.Text & "' where [q0]=1", cnstr)
         cm.ExecuteNonQuery()
         cnstr.Close()
@@ -330,7 +328,7 @@ Partial Public Class Form2
             X = CInt(X)
         End If
         Me.T71.Text = X
-        Dim cm As New OleDb.OleDbCommand
+        Dim cm As OleDb.OleDbCommand
         cm = New OleDb.OleDbCommand("update qnbase set [q71]='" & Me.T71.Text & "' where [q0]=1", cnstr)
         cm.ExecuteNonQuery()
         cnstr.Close()
@@ -344,7 +342,7 @@ Partial Public Class Form2
         Dim cnstr As New OleDb.OleDbConnection
         cnstr.ConnectionString = DB_CnStr()
         cnstr.Open()
-        Dim cm As New OleDb.OleDbCommand
+        Dim cm As OleDb.OleDbCommand
         cm = New OleDb.OleDbCommand("update qnbase set [q67]='" & Replace(Me.T67.Text, "'", "''") & "' where [q0]=1", cnstr)
         cm.ExecuteNonQuery()
         cnstr.Close()
@@ -365,37 +363,36 @@ Partial Public Class Form2
         cnstr.Open()
         Me.T72.Font = Me.FontDialog1.Font
         Me.T72.ForeColor = Me.FontDialog1.Color
-        Dim bilibili As String
+        Dim str As String
         Dim g
-        bilibili = Replace(Replace(Me.FontDialog1.Color.ToString, "Color [", ""), "]", "")
+        str = Replace(Replace(Me.FontDialog1.Color.ToString, "Color [", ""), "]", "")
         a = Split(Mid(Me.FontDialog1.Font.ToString, 2, Len(Me.FontDialog1.Font.ToString) - 2), ",")
         For g = LBound(a) To UBound(a)
             b = Split(a(g), "=")
-            bilibili = bilibili & "," & Replace(Replace(b(1), "True", "1"), "False", "0")
+            str = str & "," & Replace(Replace(b(1), "True", "1"), "False", "0")
         Next
         If Me.FontDialog1.Font.Bold = True Then
-            bilibili = bilibili & ",1"
+            str = str & ",1"
         Else
-            bilibili = bilibili & ",0"
+            str = str & ",0"
         End If
         If Me.FontDialog1.Font.Italic = True Then
-            bilibili = bilibili & ",1"
+            str = str & ",1"
         Else
-            bilibili = bilibili & ",0"
+            str = str & ",0"
         End If
 
         If Me.FontDialog1.Font.Underline = True Then
-            bilibili = bilibili & ",1"
+            str = str & ",1"
         Else
-            bilibili = bilibili & ",0"
+            str = str & ",0"
         End If
         If Me.FontDialog1.Font.Strikeout = True Then
-            bilibili = bilibili & ",1"
+            str = str & ",1"
         Else
-            bilibili = bilibili & ",0"
+            str = str & ",0"
         End If
-        cm = New OleDb.OleDbCommand
-        cm = New OleDb.OleDbCommand("update qnbase set [q72]='" & bilibili & "' where [q0]=1", cnstr)
+        cm = New OleDb.OleDbCommand("update qnbase set [q72]='" & str & "' where [q0]=1", cnstr)
         cm.ExecuteNonQuery()
         cnstr.Close()
         cnstr = Nothing
@@ -418,7 +415,7 @@ Partial Public Class Form2
             X = CInt(X)
         End If
         Me.T68.Text = X
-        Dim cm As New OleDb.OleDbCommand
+        Dim cm As OleDb.OleDbCommand
         cm = New OleDb.OleDbCommand("update qnbase set [q68]='" & Me.T68.Text & "' where [q0]=1", cnstr)
         cm.ExecuteNonQuery()
         cnstr.Close()
@@ -442,7 +439,7 @@ Partial Public Class Form2
             X = CInt(X)
         End If
         Me.T69.Text = X
-        Dim cm As New OleDb.OleDbCommand
+        Dim cm As OleDb.OleDbCommand
         cm = New OleDb.OleDbCommand("update qnbase set [q69]='" & Me.T69.Text & "' where [q0]=1", cnstr)
         cm.ExecuteNonQuery()
         cnstr.Close()
@@ -456,7 +453,7 @@ Partial Public Class Form2
         Dim cnstr As New OleDb.OleDbConnection
         cnstr.ConnectionString = DB_CnStr()
         cnstr.Open()
-        Dim cm As New OleDb.OleDbCommand
+        Dim cm As OleDb.OleDbCommand
         cm = New OleDb.OleDbCommand("update qnbase set [q9]='" & Replace(Me.T9.Text, "'", "''") & "' where [q0]=1", cnstr)
         cm.ExecuteNonQuery()
         cnstr.Close()
@@ -477,37 +474,36 @@ Partial Public Class Form2
         cnstr.Open()
         Me.T10.Font = Me.FontDialog1.Font
         Me.T10.ForeColor = Me.FontDialog1.Color
-        Dim bilibili As String
+        Dim str As String
         Dim g
-        bilibili = Replace(Replace(Me.FontDialog1.Color.ToString, "Color [", ""), "]", "")
+        str = Replace(Replace(Me.FontDialog1.Color.ToString, "Color [", ""), "]", "")
         a = Split(Mid(Me.FontDialog1.Font.ToString, 2, Len(Me.FontDialog1.Font.ToString) - 2), ",")
         For g = LBound(a) To UBound(a)
             b = Split(a(g), "=")
-            bilibili = bilibili & "," & Replace(Replace(b(1), "True", "1"), "False", "0")
+            str = str & "," & Replace(Replace(b(1), "True", "1"), "False", "0")
         Next
         If Me.FontDialog1.Font.Bold = True Then
-            bilibili = bilibili & ",1"
+            str = str & ",1"
         Else
-            bilibili = bilibili & ",0"
+            str = str & ",0"
         End If
         If Me.FontDialog1.Font.Italic = True Then
-            bilibili = bilibili & ",1"
+            str = str & ",1"
         Else
-            bilibili = bilibili & ",0"
+            str = str & ",0"
         End If
 
         If Me.FontDialog1.Font.Underline = True Then
-            bilibili = bilibili & ",1"
+            str = str & ",1"
         Else
-            bilibili = bilibili & ",0"
+            str = str & ",0"
         End If
         If Me.FontDialog1.Font.Strikeout = True Then
-            bilibili = bilibili & ",1"
+            str = str & ",1"
         Else
-            bilibili = bilibili & ",0"
+            str = str & ",0"
         End If
-        cm = New OleDb.OleDbCommand
-        cm = New OleDb.OleDbCommand("update qnbase set [q10]='" & bilibili & "' where [q0]=1", cnstr)
+        cm = New OleDb.OleDbCommand("update qnbase set [q10]='" & str & "' where [q0]=1", cnstr)
         cm.ExecuteNonQuery()
         cnstr.Close()
         cnstr = Nothing
@@ -530,7 +526,7 @@ Partial Public Class Form2
             X = CInt(X)
         End If
         Me.T11.Text = X
-        Dim cm As New OleDb.OleDbCommand
+        Dim cm As OleDb.OleDbCommand
         cm = New OleDb.OleDbCommand("update qnbase set [q11]='" & Me.T11.Text & "' where [q0]=1", cnstr)
         cm.ExecuteNonQuery()
         cnstr.Close()
@@ -554,7 +550,7 @@ Partial Public Class Form2
             X = CInt(X)
         End If
         Me.T12.Text = X
-        Dim cm As New OleDb.OleDbCommand
+        Dim cm As OleDb.OleDbCommand
         cm = New OleDb.OleDbCommand("update qnbase set [q12]='" & Me.T12.Text & "' where [q0]=1", cnstr)
         cm.ExecuteNonQuery()
         cnstr.Close()
@@ -575,7 +571,7 @@ Partial Public Class Form2
         Dim cnstr As New OleDb.OleDbConnection
         cnstr.ConnectionString = DB_CnStr()
         cnstr.Open()
-        Dim cm As New OleDb.OleDbCommand
+        Dim cm As OleDb.OleDbCommand
         cm = New OleDb.OleDbCommand("update qnbase set [q63]='" & YFQ & "' where [q0]=1", cnstr)
         cm.ExecuteNonQuery()
         cnstr.Close()
@@ -596,37 +592,36 @@ Partial Public Class Form2
         cnstr.Open()
         Me.T64.Font = Me.FontDialog1.Font
         Me.T64.ForeColor = Me.FontDialog1.Color
-        Dim bilibili As String
+        Dim str As String
         Dim g
-        bilibili = Replace(Replace(Me.FontDialog1.Color.ToString, "Color [", ""), "]", "")
+        str = Replace(Replace(Me.FontDialog1.Color.ToString, "Color [", ""), "]", "")
         a = Split(Mid(Me.FontDialog1.Font.ToString, 2, Len(Me.FontDialog1.Font.ToString) - 2), ",")
         For g = LBound(a) To UBound(a)
             b = Split(a(g), "=")
-            bilibili = bilibili & "," & Replace(Replace(b(1), "True", "1"), "False", "0")
+            str = str & "," & Replace(Replace(b(1), "True", "1"), "False", "0")
         Next
         If Me.FontDialog1.Font.Bold = True Then
-            bilibili = bilibili & ",1"
+            str = str & ",1"
         Else
-            bilibili = bilibili & ",0"
+            str = str & ",0"
         End If
         If Me.FontDialog1.Font.Italic = True Then
-            bilibili = bilibili & ",1"
+            str = str & ",1"
         Else
-            bilibili = bilibili & ",0"
+            str = str & ",0"
         End If
 
         If Me.FontDialog1.Font.Underline = True Then
-            bilibili = bilibili & ",1"
+            str = str & ",1"
         Else
-            bilibili = bilibili & ",0"
+            str = str & ",0"
         End If
         If Me.FontDialog1.Font.Strikeout = True Then
-            bilibili = bilibili & ",1"
+            str = str & ",1"
         Else
-            bilibili = bilibili & ",0"
+            str = str & ",0"
         End If
-        cm = New OleDb.OleDbCommand
-        cm = New OleDb.OleDbCommand("update qnbase set [q64]='" & bilibili & "' where [q0]=1", cnstr)
+        cm = New OleDb.OleDbCommand("update qnbase set [q64]='" & str & "' where [q0]=1", cnstr)
         cm.ExecuteNonQuery()
         cnstr.Close()
         cnstr = Nothing
@@ -649,7 +644,7 @@ Partial Public Class Form2
             X = CInt(X)
         End If
         Me.T43.Text = X
-        Dim cm As New OleDb.OleDbCommand
+        Dim cm As OleDb.OleDbCommand
         cm = New OleDb.OleDbCommand("update qnbase set [q43]=? where [q0]=1", cnstr)
         cm.Parameters.AddWithValue("@q43", Me.T43.Text)
         cm.ExecuteNonQuery()
@@ -661,7 +656,7 @@ Partial Public Class Form2
         Dim cnstr As New OleDb.OleDbConnection
         cnstr.ConnectionString = DB_CnStr()
         cnstr.Open()
-        Dim cm As New OleDb.OleDbCommand
+        Dim cm As OleDb.OleDbCommand
         cm = New OleDb.OleDbCommand("update qnbase set [q1]=? where [q0]=1", cnstr)
         cm.Parameters.AddWithValue("@q1", Me.TextBox1.Text)
         cm.ExecuteNonQuery()
@@ -704,7 +699,7 @@ Partial Public Class Form2
         Dim cnstr As New OleDb.OleDbConnection
         cnstr.ConnectionString = DB_CnStr()
         cnstr.Open()
-        Dim cm As New OleDb.OleDbCommand
+        Dim cm As OleDb.OleDbCommand
         cm = New OleDb.OleDbCommand("update qnbase set [q2]=? where [q0]=1", cnstr)
         cm.Parameters.AddWithValue("@q2", Me.T2.Text)
         cm.ExecuteNonQuery()
@@ -719,7 +714,7 @@ Partial Public Class Form2
         Dim cnstr As New OleDb.OleDbConnection
         cnstr.ConnectionString = DB_CnStr()
         cnstr.Open()
-        Dim cm As New OleDb.OleDbCommand
+        Dim cm As OleDb.OleDbCommand
         cm = New OleDb.OleDbCommand("update qnbase set [q16]=? where [q0]=1", cnstr)
         cm.Parameters.AddWithValue("@q16", Me.T16.Text)
         cm.ExecuteNonQuery()
@@ -734,7 +729,7 @@ Partial Public Class Form2
         Dim cnstr As New OleDb.OleDbConnection
         cnstr.ConnectionString = DB_CnStr()
         cnstr.Open()
-        Dim cm As New OleDb.OleDbCommand
+        Dim cm As OleDb.OleDbCommand
         cm = New OleDb.OleDbCommand("update qnbase set [q20]=? where [q0]=1", cnstr)
         cm.Parameters.AddWithValue("@q20", Me.T20.Text)
         cm.ExecuteNonQuery()
@@ -756,38 +751,37 @@ Partial Public Class Form2
         cnstr.Open()
         Me.B21.Font = Me.FontDialog1.Font
         Me.B21.ForeColor = Me.FontDialog1.Color
-        Dim bilibili As String
+        Dim str As String
         Dim g
-        bilibili = Replace(Replace(Me.FontDialog1.Color.ToString, "Color [", ""), "]", "")
+        str = Replace(Replace(Me.FontDialog1.Color.ToString, "Color [", ""), "]", "")
         a = Split(Mid(Me.FontDialog1.Font.ToString, 2, Len(Me.FontDialog1.Font.ToString) - 2), ",")
         For g = LBound(a) To UBound(a)
             b = Split(a(g), "=")
-            bilibili = bilibili & "," & Replace(Replace(b(1), "True", "1"), "False", "0")
+            str = str & "," & Replace(Replace(b(1), "True", "1"), "False", "0")
         Next
         If Me.FontDialog1.Font.Bold = True Then
-            bilibili = bilibili & ",1"
+            str = str & ",1"
         Else
-            bilibili = bilibili & ",0"
+            str = str & ",0"
         End If
         If Me.FontDialog1.Font.Italic = True Then
-            bilibili = bilibili & ",1"
+            str = str & ",1"
         Else
-            bilibili = bilibili & ",0"
+            str = str & ",0"
         End If
 
         If Me.FontDialog1.Font.Underline = True Then
-            bilibili = bilibili & ",1"
+            str = str & ",1"
         Else
-            bilibili = bilibili & ",0"
+            str = str & ",0"
         End If
         If Me.FontDialog1.Font.Strikeout = True Then
-            bilibili = bilibili & ",1"
+            str = str & ",1"
         Else
-            bilibili = bilibili & ",0"
+            str = str & ",0"
         End If
-        cm = New OleDb.OleDbCommand
         cm = New OleDb.OleDbCommand("update qnbase set [q21]=? where [q0]=1", cnstr)
-        cm.Parameters.AddWithValue("@q21", bilibili)
+        cm.Parameters.AddWithValue("@q21", str)
         cm.ExecuteNonQuery()
         cnstr.Close()
         cnstr = Nothing
@@ -810,7 +804,7 @@ Partial Public Class Form2
             X = CInt(X)
         End If
         Me.T23.Text = X
-        Dim cm As New OleDb.OleDbCommand
+        Dim cm As OleDb.OleDbCommand
         cm = New OleDb.OleDbCommand("update qnbase set [q23]=? where [q0]=1", cnstr)
         cm.Parameters.AddWithValue("@q23", Me.T23.Text)
         cm.ExecuteNonQuery()
@@ -835,7 +829,7 @@ Partial Public Class Form2
             X = CInt(X)
         End If
         Me.T24.Text = X
-        Dim cm As New OleDb.OleDbCommand
+        Dim cm As OleDb.OleDbCommand
         cm = New OleDb.OleDbCommand("update qnbase set [q24]=? where [q0]=1", cnstr)
         cm.Parameters.AddWithValue("@q24", Me.T24.Text)
         cm.ExecuteNonQuery()
@@ -850,7 +844,7 @@ Partial Public Class Form2
         Dim cnstr As New OleDb.OleDbConnection
         cnstr.ConnectionString = DB_CnStr()
         cnstr.Open()
-        Dim cm As New OleDb.OleDbCommand
+        Dim cm As OleDb.OleDbCommand
         cm = New OleDb.OleDbCommand("update qnbase set [q25]=? where [q0]=1", cnstr)
         cm.Parameters.AddWithValue("@q25", Me.T25.Text)
         cm.ExecuteNonQuery()
@@ -872,38 +866,37 @@ Partial Public Class Form2
         cnstr.Open()
         Me.B26.Font = Me.FontDialog1.Font
         Me.B26.ForeColor = Me.FontDialog1.Color
-        Dim bilibili As String
+        Dim str As String
         Dim g
-        bilibili = Replace(Replace(Me.FontDialog1.Color.ToString, "Color [", ""), "]", "")
+        str = Replace(Replace(Me.FontDialog1.Color.ToString, "Color [", ""), "]", "")
         a = Split(Mid(Me.FontDialog1.Font.ToString, 2, Len(Me.FontDialog1.Font.ToString) - 2), ",")
         For g = LBound(a) To UBound(a)
             b = Split(a(g), "=")
-            bilibili = bilibili & "," & Replace(Replace(b(1), "True", "1"), "False", "0")
+            str = str & "," & Replace(Replace(b(1), "True", "1"), "False", "0")
         Next
         If Me.FontDialog1.Font.Bold = True Then
-            bilibili = bilibili & ",1"
+            str = str & ",1"
         Else
-            bilibili = bilibili & ",0"
+            str = str & ",0"
         End If
         If Me.FontDialog1.Font.Italic = True Then
-            bilibili = bilibili & ",1"
+            str = str & ",1"
         Else
-            bilibili = bilibili & ",0"
+            str = str & ",0"
         End If
 
         If Me.FontDialog1.Font.Underline = True Then
-            bilibili = bilibili & ",1"
+            str = str & ",1"
         Else
-            bilibili = bilibili & ",0"
+            str = str & ",0"
         End If
         If Me.FontDialog1.Font.Strikeout = True Then
-            bilibili = bilibili & ",1"
+            str = str & ",1"
         Else
-            bilibili = bilibili & ",0"
+            str = str & ",0"
         End If
-        cm = New OleDb.OleDbCommand
         cm = New OleDb.OleDbCommand("update qnbase set [q26]=? where [q0]=1", cnstr)
-        cm.Parameters.AddWithValue("@q26", bilibili)
+        cm.Parameters.AddWithValue("@q26", str)
         cm.ExecuteNonQuery()
         cnstr.Close()
         cnstr = Nothing
@@ -926,7 +919,7 @@ Partial Public Class Form2
             X = CInt(X)
         End If
         Me.T28.Text = X
-        Dim cm As New OleDb.OleDbCommand
+        Dim cm As OleDb.OleDbCommand
         cm = New OleDb.OleDbCommand("update qnbase set [q28]=? where [q0]=1", cnstr)
         cm.Parameters.AddWithValue("@q28", Me.T28.Text)
         cm.ExecuteNonQuery()
@@ -951,7 +944,7 @@ Partial Public Class Form2
             X = CInt(X)
         End If
         Me.T29.Text = X
-        Dim cm As New OleDb.OleDbCommand
+        Dim cm As OleDb.OleDbCommand
         cm = New OleDb.OleDbCommand("update qnbase set [q29]=? where [q0]=1", cnstr)
         cm.Parameters.AddWithValue("@q29", Me.T29.Text)
         cm.ExecuteNonQuery()
@@ -967,7 +960,7 @@ Partial Public Class Form2
         Dim cnstr As New OleDb.OleDbConnection
         cnstr.ConnectionString = DB_CnStr()
         cnstr.Open()
-        Dim cm As New OleDb.OleDbCommand
+        Dim cm As OleDb.OleDbCommand
         cm = New OleDb.OleDbCommand("update qnbase set [q3]=? where [q0]=1", cnstr)
         cm.Parameters.AddWithValue("@q3", Me.T3.Text)
         cm.ExecuteNonQuery()

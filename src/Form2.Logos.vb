@@ -56,7 +56,6 @@ Partial Public Class Form2
         Else : ss = ss & ",0"
         End If
 
-        oOlecmd = New OleDbCommand
         ' qnbase keeps its settings in the one row with q0 = 1, and every qnbase update here
         ' targets that row.
         Zhiling = "update qnbase set [q110]=? where [q0]=1"
@@ -110,7 +109,6 @@ Partial Public Class Form2
         Else : ss = ss & ",0"
         End If
 
-        oOlecmd = New OleDbCommand
         Zhiling = "update qnbase set [q114]=? where [q0]=1"
         oOlecmd = New OleDbCommand(Zhiling, Myconndata)
         oOlecmd.Parameters.AddWithValue("@q114", ss)
@@ -124,20 +122,20 @@ Partial Public Class Form2
     ''' code also raises this event, so loading a saved state writes it back to the database.
     ''' </summary>
     Private Sub T117_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles T117.CheckedChanged
-        Dim TCasino_As_is As String
+        Dim T117_As_is As String
 
         If T117.Checked = True Then
-            TCasino_As_is = "0"
+            T117_As_is = "0"
         Else
-            TCasino_As_is = "1"
+            T117_As_is = "1"
         End If
 
         Dim Myconndata = New OleDbConnection '定义连接
         Myconndata.ConnectionString = DB_CnStr() '连接串
         Myconndata.Open()
 
-        Dim oOlecmd = New OleDbCommand
-        Dim Zhiling As String = "update qnbase set [q117]='" & TCasino_As_is & "' where [q0]=1"
+        Dim oOlecmd As OleDbCommand
+        Dim Zhiling As String = "update qnbase set [q117]='" & T117_As_is & "' where [q0]=1"
         oOlecmd = New OleDbCommand(Zhiling, Myconndata)
         oOlecmd.ExecuteNonQuery()
         Myconndata.Close()
@@ -160,7 +158,7 @@ Partial Public Class Form2
         Myconndata.ConnectionString = DB_CnStr() '连接串
         Myconndata.Open()
 
-        Dim oOlecmd = New OleDbCommand
+        Dim oOlecmd As OleDbCommand
         Dim Zhiling As String = "update qnbase set [q118]='" & T118_As_is & "' where [q0]=1"
         oOlecmd = New OleDbCommand(Zhiling, Myconndata)
         oOlecmd.ExecuteNonQuery()
@@ -177,7 +175,7 @@ Partial Public Class Form2
         Myconndata.ConnectionString = DB_CnStr() '连接串
         Myconndata.Open()
 
-        Dim oOlecmd = New OleDbCommand
+        Dim oOlecmd As OleDbCommand
         ' If no jiangxiang row has this q0, the update changes nothing and raises no error.
         Dim Zhiling As String = "update jiangxiang set [q35]=? where [q0]=" & JiangXiangID & ""
         oOlecmd = New OleDbCommand(Zhiling, Myconndata)
@@ -203,7 +201,7 @@ Partial Public Class Form2
         Myconndata.ConnectionString = DB_CnStr() '连接串
         Myconndata.Open()
 
-        Dim oOlecmd = New OleDbCommand
+        Dim oOlecmd As OleDbCommand
         Dim Zhiling As String = "update qnbase set [q93]='" & T93_As_is & "' where [q0]=1"
         oOlecmd = New OleDbCommand(Zhiling, Myconndata)
         oOlecmd.ExecuteNonQuery()
@@ -227,7 +225,7 @@ Partial Public Class Form2
         Myconndata.ConnectionString = DB_CnStr() '连接串
         Myconndata.Open()
 
-        Dim oOlecmd = New OleDbCommand
+        Dim oOlecmd As OleDbCommand
         Dim Zhiling As String = "update qnbase set [q94]='" & T94_As_is & "' where [q0]=1"
         oOlecmd = New OleDbCommand(Zhiling, Myconndata)
         oOlecmd.ExecuteNonQuery()
@@ -252,7 +250,7 @@ Partial Public Class Form2
         Myconndata.ConnectionString = DB_CnStr() '连接串
         Myconndata.Open()
 
-        Dim oOlecmd = New OleDbCommand
+        Dim oOlecmd As OleDbCommand
         Dim Zhiling As String = "update qnbase set [q121]='" & T121_As_is & "' where [q0]=1"
         oOlecmd = New OleDbCommand(Zhiling, Myconndata)
         oOlecmd.ExecuteNonQuery()
@@ -269,7 +267,7 @@ Partial Public Class Form2
         Myconndata.ConnectionString = DB_CnStr() '连接串
         Myconndata.Open()
 
-        Dim oOlecmd = New OleDbCommand
+        Dim oOlecmd As OleDbCommand
         Dim Zhiling As String = "update qnbase set [q122]=? where [q0]=1"
         oOlecmd = New OleDbCommand(Zhiling, Myconndata)
         oOlecmd.Parameters.AddWithValue("@q122", T122.Text)
@@ -322,23 +320,23 @@ Partial Public Class Form2
         Myconndata.ConnectionString = DB_CnStr() '连接串
         Myconndata.Open()
 
-        Dim T110_As_is As String
+        Dim T123_As_is As String
 
-        T110_As_is = T123.Text
+        T123_As_is = T123.Text
 
-        If IsDBNull(T110_As_is) Then
-            T110_As_is = ""
-        ElseIf Not FitsInteger(T110_As_is) Then
-            T110_As_is = ""
+        If IsDBNull(T123_As_is) Then
+            T123_As_is = ""
+        ElseIf Not FitsInteger(T123_As_is) Then
+            T123_As_is = ""
         Else
-            T110_As_is = CInt(T110_As_is)
+            T123_As_is = CInt(T123_As_is)
         End If
 
         ' When this changes the text, for example from "12.7" to "13", TextChanged fires again.
         ' The nested call saves "13" before this call saves it too.
-        T123.Text = T110_As_is
+        T123.Text = T123_As_is
 
-        Dim oOlecmd = New OleDbCommand
+        Dim oOlecmd As OleDbCommand
         ' An empty box is stored as an empty string.
         Dim Zhiling As String = "update qnbase set [q123]='" & T123.Text & "' where [q0]=1"
         oOlecmd = New OleDbCommand(Zhiling, Myconndata)
@@ -355,21 +353,21 @@ Partial Public Class Form2
         Myconndata.ConnectionString = DB_CnStr() '连接串
         Myconndata.Open()
 
-        Dim T110_As_is As String
+        Dim T124_As_is As String
 
-        T110_As_is = T124.Text
+        T124_As_is = T124.Text
 
-        If IsDBNull(T110_As_is) Then
-            T110_As_is = ""
-        ElseIf Not FitsInteger(T110_As_is) Then
-            T110_As_is = ""
+        If IsDBNull(T124_As_is) Then
+            T124_As_is = ""
+        ElseIf Not FitsInteger(T124_As_is) Then
+            T124_As_is = ""
         Else
-            T110_As_is = CInt(T110_As_is)
+            T124_As_is = CInt(T124_As_is)
         End If
 
-        T124.Text = T110_As_is
+        T124.Text = T124_As_is
 
-        Dim oOlecmd = New OleDbCommand
+        Dim oOlecmd As OleDbCommand
         Dim Zhiling As String = "update qnbase set [q124]='" & T124.Text & "' where [q0]=1"
         oOlecmd = New OleDbCommand(Zhiling, Myconndata)
         oOlecmd.ExecuteNonQuery()
@@ -385,21 +383,21 @@ Partial Public Class Form2
         Myconndata.ConnectionString = DB_CnStr() '连接串
         Myconndata.Open()
 
-        Dim T110_As_is As String
+        Dim T125_As_is As String
 
-        T110_As_is = T125.Text
+        T125_As_is = T125.Text
 
-        If IsDBNull(T110_As_is) Then
-            T110_As_is = ""
-        ElseIf Not FitsInteger(T110_As_is) Then
-            T110_As_is = ""
+        If IsDBNull(T125_As_is) Then
+            T125_As_is = ""
+        ElseIf Not FitsInteger(T125_As_is) Then
+            T125_As_is = ""
         Else
-            T110_As_is = CInt(T110_As_is)
+            T125_As_is = CInt(T125_As_is)
         End If
 
-        T125.Text = T110_As_is
+        T125.Text = T125_As_is
 
-        Dim oOlecmd = New OleDbCommand
+        Dim oOlecmd As OleDbCommand
         Dim Zhiling As String = "update qnbase set [q125]='" & T125.Text & "' where [q0]=1"
         oOlecmd = New OleDbCommand(Zhiling, Myconndata)
         oOlecmd.ExecuteNonQuery()
@@ -415,21 +413,21 @@ Partial Public Class Form2
         Myconndata.ConnectionString = DB_CnStr() '连接串
         Myconndata.Open()
 
-        Dim T110_As_is As String
+        Dim T126_As_is As String
 
-        T110_As_is = T126.Text
+        T126_As_is = T126.Text
 
-        If IsDBNull(T110_As_is) Then
-            T110_As_is = ""
-        ElseIf Not FitsInteger(T110_As_is) Then
-            T110_As_is = ""
+        If IsDBNull(T126_As_is) Then
+            T126_As_is = ""
+        ElseIf Not FitsInteger(T126_As_is) Then
+            T126_As_is = ""
         Else
-            T110_As_is = CInt(T110_As_is)
+            T126_As_is = CInt(T126_As_is)
         End If
 
-        T126.Text = T110_As_is
+        T126.Text = T126_As_is
 
-        Dim oOlecmd = New OleDbCommand
+        Dim oOlecmd As OleDbCommand
         Dim Zhiling As String = "update qnbase set [q126]='" & T126.Text & "' where [q0]=1"
         oOlecmd = New OleDbCommand(Zhiling, Myconndata)
         oOlecmd.ExecuteNonQuery()
@@ -453,7 +451,7 @@ Partial Public Class Form2
         Myconndata.ConnectionString = DB_CnStr() '连接串
         Myconndata.Open()
 
-        Dim oOlecmd = New OleDbCommand
+        Dim oOlecmd As OleDbCommand
         Dim Zhiling As String = "update qnbase set [q127]='" & T127_As_is & "' where [q0]=1"
         oOlecmd = New OleDbCommand(Zhiling, Myconndata)
         oOlecmd.ExecuteNonQuery()
@@ -469,7 +467,7 @@ Partial Public Class Form2
         Myconndata.ConnectionString = DB_CnStr() '连接串
         Myconndata.Open()
 
-        Dim oOlecmd = New OleDbCommand
+        Dim oOlecmd As OleDbCommand
         Dim Zhiling As String = "update qnbase set [q128]=? where [q0]=1"
         oOlecmd = New OleDbCommand(Zhiling, Myconndata)
         oOlecmd.Parameters.AddWithValue("@q128", T128.Text)
@@ -511,21 +509,21 @@ Partial Public Class Form2
         Myconndata.ConnectionString = DB_CnStr() '连接串
         Myconndata.Open()
 
-        Dim T110_As_is As String
+        Dim T129_As_is As String
 
-        T110_As_is = T129.Text
+        T129_As_is = T129.Text
 
-        If IsDBNull(T110_As_is) Then
-            T110_As_is = ""
-        ElseIf Not FitsInteger(T110_As_is) Then
-            T110_As_is = ""
+        If IsDBNull(T129_As_is) Then
+            T129_As_is = ""
+        ElseIf Not FitsInteger(T129_As_is) Then
+            T129_As_is = ""
         Else
-            T110_As_is = CInt(T110_As_is)
+            T129_As_is = CInt(T129_As_is)
         End If
 
-        T129.Text = T110_As_is
+        T129.Text = T129_As_is
 
-        Dim oOlecmd = New OleDbCommand
+        Dim oOlecmd As OleDbCommand
         Dim Zhiling As String = "update qnbase set [q129]='" & T129.Text & "' where [q0]=1"
         oOlecmd = New OleDbCommand(Zhiling, Myconndata)
         oOlecmd.ExecuteNonQuery()
@@ -541,21 +539,21 @@ Partial Public Class Form2
         Myconndata.ConnectionString = DB_CnStr() '连接串
         Myconndata.Open()
 
-        Dim T110_As_is As String
+        Dim T130_As_is As String
 
-        T110_As_is = T130.Text
+        T130_As_is = T130.Text
 
-        If IsDBNull(T110_As_is) Then
-            T110_As_is = ""
-        ElseIf Not FitsInteger(T110_As_is) Then
-            T110_As_is = ""
+        If IsDBNull(T130_As_is) Then
+            T130_As_is = ""
+        ElseIf Not FitsInteger(T130_As_is) Then
+            T130_As_is = ""
         Else
-            T110_As_is = CInt(T110_As_is)
+            T130_As_is = CInt(T130_As_is)
         End If
 
-        T130.Text = T110_As_is
+        T130.Text = T130_As_is
 
-        Dim oOlecmd = New OleDbCommand
+        Dim oOlecmd As OleDbCommand
         Dim Zhiling As String = "update qnbase set [q130]='" & T130.Text & "' where [q0]=1"
         oOlecmd = New OleDbCommand(Zhiling, Myconndata)
         oOlecmd.ExecuteNonQuery()
@@ -571,21 +569,21 @@ Partial Public Class Form2
         Myconndata.ConnectionString = DB_CnStr() '连接串
         Myconndata.Open()
 
-        Dim T110_As_is As String
+        Dim T131_As_is As String
 
-        T110_As_is = T131.Text
+        T131_As_is = T131.Text
 
-        If IsDBNull(T110_As_is) Then
-            T110_As_is = ""
-        ElseIf Not FitsInteger(T110_As_is) Then
-            T110_As_is = ""
+        If IsDBNull(T131_As_is) Then
+            T131_As_is = ""
+        ElseIf Not FitsInteger(T131_As_is) Then
+            T131_As_is = ""
         Else
-            T110_As_is = CInt(T110_As_is)
+            T131_As_is = CInt(T131_As_is)
         End If
 
-        T131.Text = T110_As_is
+        T131.Text = T131_As_is
 
-        Dim oOlecmd = New OleDbCommand
+        Dim oOlecmd As OleDbCommand
         Dim Zhiling As String = "update qnbase set [q131]='" & T131.Text & "' where [q0]=1"
         oOlecmd = New OleDbCommand(Zhiling, Myconndata)
         oOlecmd.ExecuteNonQuery()
@@ -601,21 +599,21 @@ Partial Public Class Form2
         Myconndata.ConnectionString = DB_CnStr() '连接串
         Myconndata.Open()
 
-        Dim T110_As_is As String
+        Dim T132_As_is As String
 
-        T110_As_is = T132.Text
+        T132_As_is = T132.Text
 
-        If IsDBNull(T110_As_is) Then
-            T110_As_is = ""
-        ElseIf Not FitsInteger(T110_As_is) Then
-            T110_As_is = ""
+        If IsDBNull(T132_As_is) Then
+            T132_As_is = ""
+        ElseIf Not FitsInteger(T132_As_is) Then
+            T132_As_is = ""
         Else
-            T110_As_is = CInt(T110_As_is)
+            T132_As_is = CInt(T132_As_is)
         End If
 
-        T132.Text = T110_As_is
+        T132.Text = T132_As_is
 
-        Dim oOlecmd = New OleDbCommand
+        Dim oOlecmd As OleDbCommand
         Dim Zhiling As String = "update qnbase set [q132]='" & T132.Text & "' where [q0]=1"
         oOlecmd = New OleDbCommand(Zhiling, Myconndata)
         oOlecmd.ExecuteNonQuery()
@@ -639,7 +637,7 @@ Partial Public Class Form2
         Myconndata.ConnectionString = DB_CnStr() '连接串
         Myconndata.Open()
 
-        Dim oOlecmd = New OleDbCommand
+        Dim oOlecmd As OleDbCommand
         Dim Zhiling As String = "update qnbase set [q133]='" & T133_As_is & "' where [q0]=1"
         oOlecmd = New OleDbCommand(Zhiling, Myconndata)
         oOlecmd.ExecuteNonQuery()
@@ -655,7 +653,7 @@ Partial Public Class Form2
         Myconndata.ConnectionString = DB_CnStr() '连接串
         Myconndata.Open()
 
-        Dim oOlecmd = New OleDbCommand
+        Dim oOlecmd As OleDbCommand
         Dim Zhiling As String = "update qnbase set [q134]=? where [q0]=1"
         oOlecmd = New OleDbCommand(Zhiling, Myconndata)
         oOlecmd.Parameters.AddWithValue("@q134", T134.Text)
@@ -697,21 +695,21 @@ Partial Public Class Form2
         Myconndata.ConnectionString = DB_CnStr() '连接串
         Myconndata.Open()
 
-        Dim T110_As_is As String
+        Dim T135_As_is As String
 
-        T110_As_is = T135.Text
+        T135_As_is = T135.Text
 
-        If IsDBNull(T110_As_is) Then
-            T110_As_is = ""
-        ElseIf Not FitsInteger(T110_As_is) Then
-            T110_As_is = ""
+        If IsDBNull(T135_As_is) Then
+            T135_As_is = ""
+        ElseIf Not FitsInteger(T135_As_is) Then
+            T135_As_is = ""
         Else
-            T110_As_is = CInt(T110_As_is)
+            T135_As_is = CInt(T135_As_is)
         End If
 
-        T135.Text = T110_As_is
+        T135.Text = T135_As_is
 
-        Dim oOlecmd = New OleDbCommand
+        Dim oOlecmd As OleDbCommand
         Dim Zhiling As String = "update qnbase set [q135]='" & T135.Text & "' where [q0]=1"
         oOlecmd = New OleDbCommand(Zhiling, Myconndata)
         oOlecmd.ExecuteNonQuery()
@@ -727,21 +725,21 @@ Partial Public Class Form2
         Myconndata.ConnectionString = DB_CnStr() '连接串
         Myconndata.Open()
 
-        Dim T110_As_is As String
+        Dim T136_As_is As String
 
-        T110_As_is = T136.Text
+        T136_As_is = T136.Text
 
-        If IsDBNull(T110_As_is) Then
-            T110_As_is = ""
-        ElseIf Not FitsInteger(T110_As_is) Then
-            T110_As_is = ""
+        If IsDBNull(T136_As_is) Then
+            T136_As_is = ""
+        ElseIf Not FitsInteger(T136_As_is) Then
+            T136_As_is = ""
         Else
-            T110_As_is = CInt(T110_As_is)
+            T136_As_is = CInt(T136_As_is)
         End If
 
-        T136.Text = T110_As_is
+        T136.Text = T136_As_is
 
-        Dim oOlecmd = New OleDbCommand
+        Dim oOlecmd As OleDbCommand
         Dim Zhiling As String = "update qnbase set [q136]='" & T136.Text & "' where [q0]=1"
         oOlecmd = New OleDbCommand(Zhiling, Myconndata)
         oOlecmd.ExecuteNonQuery()
@@ -757,21 +755,21 @@ Partial Public Class Form2
         Myconndata.ConnectionString = DB_CnStr() '连接串
         Myconndata.Open()
 
-        Dim T110_As_is As String
+        Dim T137_As_is As String
 
-        T110_As_is = T137.Text
+        T137_As_is = T137.Text
 
-        If IsDBNull(T110_As_is) Then
-            T110_As_is = ""
-        ElseIf Not FitsInteger(T110_As_is) Then
-            T110_As_is = ""
+        If IsDBNull(T137_As_is) Then
+            T137_As_is = ""
+        ElseIf Not FitsInteger(T137_As_is) Then
+            T137_As_is = ""
         Else
-            T110_As_is = CInt(T110_As_is)
+            T137_As_is = CInt(T137_As_is)
         End If
 
-        T137.Text = T110_As_is
+        T137.Text = T137_As_is
 
-        Dim oOlecmd = New OleDbCommand
+        Dim oOlecmd As OleDbCommand
         Dim Zhiling As String = "update qnbase set [q137]='" & T137.Text & "' where [q0]=1"
         oOlecmd = New OleDbCommand(Zhiling, Myconndata)
         oOlecmd.ExecuteNonQuery()
