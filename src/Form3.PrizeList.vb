@@ -1,4 +1,3 @@
-Imports ADODB
 Imports System.Drawing.Text
 Imports System.Drawing.Drawing2D
 Imports System.Drawing.Imaging

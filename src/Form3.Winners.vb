@@ -3,7 +3,6 @@ Imports System.DateTime
 Imports System.Management
 Imports System.Text
 Imports System.IO
-Imports ADODB
 Partial Public Class Form3
     Inherits System.Windows.Forms.Form
 

@@ -1,7 +1,6 @@
 Imports Microsoft.Win32
 Imports System.Drawing.Image
 Imports Lottery.Module1
-Imports Lottery.Module3
 Imports Lottery.Form1
 Imports System.Threading
 Imports Lottery.Form4
@@ -13,7 +12,6 @@ Imports System.Management
 Imports System.Runtime.InteropServices
 Imports System.Data
 Imports System.Data.OleDb
-Imports DAO
 Imports System
 Imports System.Text
 Partial Public Class Form3
