@@ -327,7 +327,7 @@ Partial Public Class Form3
                 txt = txt & ",0"
             End If
 
-            Dim DB_CMD As New OleDbCommand
+            Dim DB_CMD As OleDbCommand
             ' Screen-wide settings live in the single qnbase row with q0 = 1. The column name is
             ' concatenated, and only the value is passed as the positional "?" parameter.
             Dim DB_CmdStr As String = "update qnbase set [" & Qid & "]=? where [q0]=1"
@@ -381,7 +381,7 @@ Partial Public Class Form3
                 txt = txt & ",0"
             End If
 
-            Dim DB_CMD As New OleDbCommand
+            Dim DB_CMD As OleDbCommand
             ' Prize-specific fonts go to the jiangxiang row of the current prize, YiChouWanJiang.
             Dim DB_CmdStr As String = "update jiangxiang set [" & Qid & "]=? where [q0]=" & YiChouWanJiang & ""
             DB_CMD = New OleDbCommand(DB_CmdStr, DB_CN)
@@ -453,7 +453,7 @@ Partial Public Class Form3
                         Else
                             txt = txt & ",0"
                         End If
-                        Dim DB_CMD As New OleDbCommand
+                        Dim DB_CMD As OleDbCommand
                         ' The prize-item text font is always stored in column q21 of the current
                         ' prize row.
                         Dim DB_CmdStr As String = "update jiangxiang set [q21]=? where [q0]=" & YiChouWanJiang & ""

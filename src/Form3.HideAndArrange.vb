@@ -115,7 +115,7 @@ Partial Public Class Form3
         Dim oleCnc As New OleDbConnection
         oleCnc.ConnectionString = DB_CnStr()
         oleCnc.Open()
-        Dim cmd As New OleDbCommand
+        Dim cmd As OleDbCommand
         Dim s As String = "update qnbase set [" & Qid & "]='1' where [q0]=1"
         cmd = New OleDbCommand(s, oleCnc)
         cmd.ExecuteNonQuery()
@@ -129,7 +129,7 @@ Partial Public Class Form3
         Dim oleCnc As New OleDbConnection
         oleCnc.ConnectionString = DB_CnStr()
         oleCnc.Open()
-        Dim cmd As New OleDbCommand
+        Dim cmd As OleDbCommand
         Dim s As String = "update jiangxiang set [" & Qid & "]='1' where [q0]=" & YiChouWanJiang & ""
         cmd = New OleDbCommand(s, oleCnc)
         cmd.ExecuteNonQuery()
@@ -239,7 +239,7 @@ Partial Public Class Form3
         Dim oleCnc As New OleDbConnection
         oleCnc.ConnectionString = DB_CnStr()
         oleCnc.Open()
-        Dim cmd As New OleDbCommand
+        Dim cmd As OleDbCommand
         Dim s As String = "update jiangxiang set [" & Qid & "]=? where [q0]=" & YiChouWanJiang & ""
         cmd = New OleDbCommand(s, oleCnc)
         cmd.Parameters.AddWithValue("@QVal", If(QVal, ""))

@@ -134,8 +134,7 @@ Partial Public Class Form3
 
                             ' The colour is set before the font is built, so a bad family name
                             ' changes the colour but leaves the old font.
-                            Dim _Color As Color = System.Drawing.ColorTranslator.FromHtml(A1)
-                            LJXName.ForeColor = _Color
+                            LJXName.ForeColor = System.Drawing.ColorTranslator.FromHtml(A1)
 
                             Dim _Name As New FontFamily(A2)
                             Dim _Style As FontStyle = System.Drawing.FontStyle.Regular
@@ -214,8 +213,7 @@ Partial Public Class Form3
                             A10 = strArray(9)
 
 
-                            Dim _Color As Color = System.Drawing.ColorTranslator.FromHtml(A1)
-                            LJPName.ForeColor = _Color
+                            LJPName.ForeColor = System.Drawing.ColorTranslator.FromHtml(A1)
 
                             Dim _Name As New FontFamily(A2)
                             Dim _Style As FontStyle = System.Drawing.FontStyle.Regular

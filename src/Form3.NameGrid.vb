@@ -88,7 +88,7 @@ Partial Public Class Form3
         Dim OleDbConn As New OleDbConnection
         OleDbConn.ConnectionString = DB_CnStr()
         OleDbConn.Open()
-        Dim OleDbCmd As New OleDbCommand
+        Dim OleDbCmd As OleDbCommand
 
         '参数的增删改      
         Dim I As Integer
@@ -217,7 +217,7 @@ Partial Public Class Form3
         Dim OleDbConn As New OleDbConnection
         OleDbConn.ConnectionString = DB_CnStr()
         OleDbConn.Open()
-        Dim OleDbCmd As New OleDbCommand
+        Dim OleDbCmd As OleDbCommand
 
         '参数的增删改      
         Dim sql As String

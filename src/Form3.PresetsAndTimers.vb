@@ -360,7 +360,6 @@ Partial Public Class Form3
         Hjiangxiang = New Data.OleDb.OleDbConnection
         Hjiangxiang.ConnectionString = DB_CnStr()
         Hjiangxiang.Open()
-        HComm = New Data.OleDb.OleDbCommand
         Dim sql As String
 
         ' Copies every row whose Q0 equals the selected value, keeping all columns except Q1, Q8,
@@ -582,7 +581,6 @@ BuildList:
         CnMM.ConnectionString = DB_CnStr()
         CnMM.Open()
         Dim CmdMM As OleDb.OleDbCommand
-        CmdMM = New OleDb.OleDbCommand
         Dim DBstr As String
         ' Column names are pasted into the SQL text and only the values are parameters, bound by
         ' position with Top first, then Left. Only the row with q0 = 1 is changed.

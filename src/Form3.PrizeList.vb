@@ -121,7 +121,7 @@ Partial Public Class Form3
     Public Sub BuJiangShowJX()
         Dim conn As New OleDbConnection()
         Dim cmd As OleDbCommand
-        Dim da As New OleDbDataAdapter() '创建适配器
+        Dim da As OleDbDataAdapter '创建适配器
 
         Dim ds As New DataSet()        '创建数据集
 
@@ -136,7 +136,7 @@ Partial Public Class Form3
         da = New OleDbDataAdapter(cmd)
         ' This table is the only one in ds, so Tables(0) below is it.
         da.Fill(ds, "shuju")         '填充dataset
-        Dim dt As New DataTable()     '创建datatable
+        Dim dt As DataTable     '创建datatable
         dt = ds.Tables(0)
         dr = dt.NewRow()
         ComboBox1.DataSource = dt

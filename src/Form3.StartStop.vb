@@ -161,8 +161,7 @@ Partial Public Class Form3
                             Dim textath As String = arrA(8)
                             Dim textdel As String = arrA(9)
 
-                            Dim MyColor As Color = ColorTranslator.FromHtml(textZQ)
-                            LJXName.ForeColor = MyColor
+                            LJXName.ForeColor = ColorTranslator.FromHtml(textZQ)
                             Dim fontFamily As FontFamily = New FontFamily(textfont)
                             Dim TextStyle As FontStyle = FontStyle.Regular
                             ' The flag string is converted to a number for the comparison. A
@@ -242,8 +241,7 @@ Partial Public Class Form3
                             Dim textath As String = arrA(8)
                             Dim textdel As String = arrA(9)
 
-                            Dim MyColor As Color = ColorTranslator.FromHtml(textZQ)
-                            LJPName.ForeColor = MyColor
+                            LJPName.ForeColor = ColorTranslator.FromHtml(textZQ)
                             Dim fontFamily As FontFamily = New FontFamily(textfont)
                             Dim TextStyle As FontStyle = FontStyle.Regular
                             If textbod = 1 Then
@@ -383,8 +381,7 @@ Partial Public Class Form3
                             Dim textath As String = arrA(8)
                             Dim textdel As String = arrA(9)
 
-                            Dim MyColor As Color = ColorTranslator.FromHtml(textZQ)
-                            JXTxtColor = MyColor
+                            JXTxtColor = ColorTranslator.FromHtml(textZQ)
                             Dim fontFamily As FontFamily = New FontFamily(textfont)
                             Dim TextStyle As FontStyle = FontStyle.Regular
                             If textbod = 1 Then

@@ -270,7 +270,6 @@ Partial Public Class Form3
         DbN.ConnectionString = DB_CnStr()
         DbN.Open()
 
-        SqlCommand1 = New OleDbCommand
         ' The column name is inserted into the SQL text, and only the value is a parameter. OleDb
         ' binds "?" by position, so the parameter name is ignored.
         SqlStr = "update qnbase set [" & Q & "]=? where [q0]=1"

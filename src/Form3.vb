@@ -158,8 +158,7 @@ Partial Public Class Form3
     Public Sub IsJXTextDispose(ByVal objs As Control.ControlCollection)
         For Each var As Control In New ArrayList(objs)
             If TypeOf (var) Is PictureBox Then
-                Dim _pic As PictureBox = CType(var, PictureBox)
-                _pic.Image.Dispose()
+                CType(var, PictureBox).Image.Dispose()
                 var.Dispose()
             End If
         Next
