@@ -355,10 +355,10 @@ Partial Public Class Form3
             If e.KeyCode = Keys.F7 Then
                 Try
                     'StreamWriter 对象用于将文本写入文件或一个文本流。写入文本的创建StreamWriter的实例
-                    Dim prize As New StreamWriter(Application.StartupPath & "/shuju/Config.txt", False, Encoding.UTF8)
-                    prize.Write(ChouJiangQiShu & vbNewLine & WenOrImgStr & vbNewLine & YiChouWanJiang)
-                    prize.Close()
-                    prize.Dispose()
+                    Dim configWriter As New StreamWriter(Application.StartupPath & "/shuju/Config.txt", False, Encoding.UTF8)
+                    configWriter.Write(ChouJiangQiShu & vbNewLine & WenOrImgStr & vbNewLine & YiChouWanJiang)
+                    configWriter.Close()
+                    configWriter.Dispose()
                     Form8.Show()
                 Catch ex As Exception
 
@@ -369,10 +369,10 @@ Partial Public Class Form3
             If e.KeyCode = Keys.F8 Then
                 ' F8 writes the same file with the drawn count reset to 0. It has no Try, so a
                 ' write error is not caught here.
-                Dim prize As New StreamWriter(Application.StartupPath & "/shuju/Config.txt", False, Encoding.UTF8)
-                prize.Write(ChouJiangQiShu & vbNewLine & WenOrImgStr & vbNewLine & "0")
-                prize.Close()
-                prize.Dispose()
+                Dim configWriter As New StreamWriter(Application.StartupPath & "/shuju/Config.txt", False, Encoding.UTF8)
+                configWriter.Write(ChouJiangQiShu & vbNewLine & WenOrImgStr & vbNewLine & "0")
+                configWriter.Close()
+                configWriter.Dispose()
                 Form8.Show()
             End If
 

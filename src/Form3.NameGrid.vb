@@ -33,7 +33,7 @@ Partial Public Class Form3
     ''' Saves one finished round: records winners, updates counts and status, and moves on when the
     ''' prize is full.
     ''' </summary>
-    Public Sub test11()
+    Public Sub SaveRound()
 
         ' Held False while the round is saved; set True again only at the end of this method.
         ChouJiangBaoHuBool = False

@@ -459,9 +459,9 @@ BuildList:
     End Sub
     '------------------------------------------------------------------------------
     Private Sub Timer5_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer5.Tick
-        ' Runs once: clears the flag, calls test11 and disables itself.
+        ' Runs once: clears the flag, calls SaveRound and disables itself.
         ChouJiangBaoHuBool = False
-        test11()
+        SaveRound()
         Timer5.Enabled = False
 
     End Sub

@@ -42,9 +42,9 @@ Partial Public Class Form3
                     ' The picture is copied into a new Bitmap and the loaded one is disposed, so
                     ' Image.FromFile does not keep the file locked. On failure the button keeps
                     ' its previous image.
-                    Dim LoadImage2 As Image = System.Drawing.Image.FromFile(TingZhiTu)
-                    Dim btnImg As New Bitmap(LoadImage2)
-                    LoadImage2.Dispose()
+                    Dim fileImage As Image = System.Drawing.Image.FromFile(TingZhiTu)
+                    Dim btnImg As New Bitmap(fileImage)
+                    fileImage.Dispose()
                     '还原按钮
                     Me.PanelButton.BackgroundImage = btnImg
                 Catch ex As Exception
@@ -66,9 +66,9 @@ Partial Public Class Form3
                         ChouJiangKaiGuan = True
                         '还原按钮
                         Try
-                            Dim LoadImage2 As Image = System.Drawing.Image.FromFile(KaiShiTu)
-                            Dim btnImg As New Bitmap(LoadImage2)
-                            LoadImage2.Dispose()
+                            Dim fileImage As Image = System.Drawing.Image.FromFile(KaiShiTu)
+                            Dim btnImg As New Bitmap(fileImage)
+                            fileImage.Dispose()
                             '还原按钮
                             Me.PanelButton.BackgroundImage = btnImg
                         Catch ex As Exception
@@ -78,23 +78,23 @@ Partial Public Class Form3
                         ' decides whether the user is asked first or the view opens directly.
                         If Q93Bool = True Then
                             If Q94Bool = True Then
-                                Dim rst1 As MsgBoxResult
+                                Dim answer As MsgBoxResult
 
-                                rst1 = MsgBox("Awards have been drawn up, whether to view the results of the lottery?", MsgBoxStyle.YesNo, "Draw software prompts you")
-                                If rst1 = MsgBoxResult.Yes Then
+                                answer = MsgBox("Awards have been drawn up, whether to view the results of the lottery?", MsgBoxStyle.YesNo, "Draw software prompts you")
+                                If answer = MsgBoxResult.Yes Then
                                     ' Config.txt is overwritten as UTF-8 with three lines before
                                     ' Form8 is shown: the period key, WenOrImgStr and "0".
-                                    Dim fs22 As New StreamWriter(System.Windows.Forms.Application.StartupPath & "/shuju/Config.txt", False, System.Text.Encoding.UTF8)
-                                    fs22.Write(ChouJiangQiShu & vbCrLf & WenOrImgStr & vbCrLf & "0")
-                                    fs22.Close()
-                                    fs22.Dispose()
+                                    Dim configWriter As New StreamWriter(Application.StartupPath & "/shuju/Config.txt", False, System.Text.Encoding.UTF8)
+                                    configWriter.Write(ChouJiangQiShu & vbCrLf & WenOrImgStr & vbCrLf & "0")
+                                    configWriter.Close()
+                                    configWriter.Dispose()
                                     Form8.Show()
                                 End If
                             Else
-                                Dim fs22 As New StreamWriter(System.Windows.Forms.Application.StartupPath & "/shuju/Config.txt", False, System.Text.Encoding.UTF8)
-                                fs22.Write(ChouJiangQiShu & vbCrLf & WenOrImgStr & vbCrLf & "0")
-                                fs22.Close()
-                                fs22.Dispose()
+                                Dim configWriter As New StreamWriter(Application.StartupPath & "/shuju/Config.txt", False, System.Text.Encoding.UTF8)
+                                configWriter.Write(ChouJiangQiShu & vbCrLf & WenOrImgStr & vbCrLf & "0")
+                                configWriter.Close()
+                                configWriter.Dispose()
                                 Form8.Show()
                             End If
 
@@ -154,7 +154,7 @@ Partial Public Class Form3
                             Dim textfont As String = arrA(1)
                             Dim textsize As String = arrA(2)
                             Dim textdw As String = arrA(3)
-                            Dim textcolor As String = arrA(4)
+                            Dim textcharset As String = arrA(4)
                             Dim textqdjc As String = arrA(5)
                             Dim textbod As String = arrA(6)
                             Dim textita As String = arrA(7)
@@ -180,7 +180,7 @@ Partial Public Class Form3
                                 TextStyle = TextStyle Or FontStyle.Strikeout
                             End If
                             Dim TextUnit As GraphicsUnit = textdw
-                            LJXName.Font = New Font(fontFamily, textsize, TextStyle, TextUnit, textcolor, CBool(textqdjc))
+                            LJXName.Font = New Font(fontFamily, textsize, TextStyle, TextUnit, textcharset, CBool(textqdjc))
                         End If
                     End If
                 Catch ex As Exception
@@ -234,7 +234,7 @@ Partial Public Class Form3
                             Dim textfont As String = arrA(1)
                             Dim textsize As String = arrA(2)
                             Dim textdw As String = arrA(3)
-                            Dim textcolor As String = arrA(4)
+                            Dim textcharset As String = arrA(4)
                             Dim textqdjc As String = arrA(5)
                             Dim textbod As String = arrA(6)
                             Dim textita As String = arrA(7)
@@ -257,7 +257,7 @@ Partial Public Class Form3
                                 TextStyle = TextStyle Or FontStyle.Strikeout
                             End If
                             Dim TextUnit As GraphicsUnit = textdw
-                            LJPName.Font = New Font(fontFamily, textsize, TextStyle, TextUnit, textcolor, CBool(textqdjc))
+                            LJPName.Font = New Font(fontFamily, textsize, TextStyle, TextUnit, textcharset, CBool(textqdjc))
                         End If
                     End If
                 Catch ex As Exception
@@ -300,10 +300,10 @@ Partial Public Class Form3
                 ' Unlike the button images, a missing or unreadable prize picture clears the
                 ' background instead of keeping the last prize's picture.
                 Try
-                    Dim LoadImage2 As Image = System.Drawing.Image.FromFile(JiangXiangJPImgArr(DangQianJiangXiang))
-                    Dim btnImg As New Bitmap(LoadImage2)
-                    LoadImage2.Dispose()
-                    LJPImg.BackgroundImage = btnImg
+                    Dim fileImage As Image = System.Drawing.Image.FromFile(JiangXiangJPImgArr(DangQianJiangXiang))
+                    Dim prizeImg As New Bitmap(fileImage)
+                    fileImage.Dispose()
+                    LJPImg.BackgroundImage = prizeImg
                 Catch ex As Exception
                     LJPImg.BackgroundImage = Nothing
                 End Try
@@ -374,7 +374,7 @@ Partial Public Class Form3
                             Dim textfont As String = arrA(1)
                             Dim textsize As String = arrA(2)
                             Dim textdw As String = arrA(3)
-                            Dim textcolor As String = arrA(4)
+                            Dim textcharset As String = arrA(4)
                             Dim textqdjc As String = arrA(5)
                             Dim textbod As String = arrA(6)
                             Dim textita As String = arrA(7)
@@ -397,7 +397,7 @@ Partial Public Class Form3
                                 TextStyle = TextStyle Or FontStyle.Strikeout
                             End If
                             Dim TextUnit As GraphicsUnit = textdw
-                            JXTxtFont = New Font(fontFamily, textsize, TextStyle, TextUnit, textcolor, CBool(textqdjc))
+                            JXTxtFont = New Font(fontFamily, textsize, TextStyle, TextUnit, textcharset, CBool(textqdjc))
                         End If
                     End If
                 Catch ex As Exception
@@ -511,9 +511,9 @@ Partial Public Class Form3
                 IsJXText(Panel1.Controls)
                 '还原按钮
                 Try
-                    Dim LoadImage2 As Image = System.Drawing.Image.FromFile(KaiShiTu)
-                    Dim btnImg As New Bitmap(LoadImage2)
-                    LoadImage2.Dispose()
+                    Dim fileImage As Image = System.Drawing.Image.FromFile(KaiShiTu)
+                    Dim btnImg As New Bitmap(fileImage)
+                    fileImage.Dispose()
                     '还原按钮
                     Me.PanelButton.BackgroundImage = btnImg
                 Catch ex As Exception
