@@ -225,39 +225,39 @@ Partial Public Class Form3
                     ' colour, family, size, GraphicsUnit as an integer, GDI charset byte,
                     ' vertical-font flag, and then bold, italic, underline and strikeout as 1 or
                     ' 0. Example: "#FFFF00,宋体,42,3,134,False,1,0,0,0".
-                    Dim Q26Arr
-                    Q26Arr = Split(myReader.Item("Q21"), ",")
+                    Dim Q21Arr
+                    Q21Arr = Split(myReader.Item("Q21"), ",")
                     Dim ForeColorStr As String
-                    ForeColorStr = Q26Arr(0) '颜色
+                    ForeColorStr = Q21Arr(0) '颜色
                     Dim FontFamilyStr As String '字体
-                    FontFamilyStr = Q26Arr(1)
+                    FontFamilyStr = Q21Arr(1)
                     Dim FontSizeSng As String '字号
-                    FontSizeSng = Q26Arr(2)
+                    FontSizeSng = Q21Arr(2)
 
 
-                    Dim Q26Arr3, Q26Arr4, Q26Arr5, Q26Arr6, Q26Arr7, Q26Arr8, Q26Arr9 As String
+                    Dim Q21Arr3, Q21Arr4, Q21Arr5, Q21Arr6, Q21Arr7, Q21Arr8, Q21Arr9 As String
                     ' With fewer than ten fields the index fails before any property is set. The
                     ' Catch then leaves the label's colour and font as they were.
-                    Q26Arr3 = Q26Arr(3)
+                    Q21Arr3 = Q21Arr(3)
 
-                    Q26Arr4 = Q26Arr(4)
-                    Q26Arr5 = Q26Arr(5)
-                    Q26Arr6 = Q26Arr(6)
-                    Q26Arr7 = Q26Arr(7)
-                    Q26Arr8 = Q26Arr(8)
-                    Q26Arr9 = Q26Arr(9)
+                    Q21Arr4 = Q21Arr(4)
+                    Q21Arr5 = Q21Arr(5)
+                    Q21Arr6 = Q21Arr(6)
+                    Q21Arr7 = Q21Arr(7)
+                    Q21Arr8 = Q21Arr(8)
+                    Q21Arr9 = Q21Arr(9)
                     L20.ForeColor = System.Drawing.ColorTranslator.FromHtml(ForeColorStr)
                     Dim fontFamily1 As New FontFamily(FontFamilyStr)
                     Dim aFontStyle As FontStyle
                     aFontStyle = FontStyle.Regular
                     ' Only a field equal to 1 turns a style on. Any other number leaves it off.
-                    If Q26Arr6 = 1 Then aFontStyle = aFontStyle Or FontStyle.Bold
-                    If Q26Arr7 = 1 Then aFontStyle = aFontStyle Or FontStyle.Italic
-                    If Q26Arr8 = 1 Then aFontStyle = aFontStyle Or FontStyle.Underline
-                    If Q26Arr9 = 1 Then aFontStyle = aFontStyle Or FontStyle.Strikeout
+                    If Q21Arr6 = 1 Then aFontStyle = aFontStyle Or FontStyle.Bold
+                    If Q21Arr7 = 1 Then aFontStyle = aFontStyle Or FontStyle.Italic
+                    If Q21Arr8 = 1 Then aFontStyle = aFontStyle Or FontStyle.Underline
+                    If Q21Arr9 = 1 Then aFontStyle = aFontStyle Or FontStyle.Strikeout
                     Dim FontUnit1 As GraphicsUnit
-                    FontUnit1 = CInt(Q26Arr3)
-                    L20.Font = New Font(fontFamily1, CSng(FontSizeSng), aFontStyle, FontUnit1, CByte(Q26Arr4), CBool(Q26Arr5))
+                    FontUnit1 = CInt(Q21Arr3)
+                    L20.Font = New Font(fontFamily1, CSng(FontSizeSng), aFontStyle, FontUnit1, CByte(Q21Arr4), CBool(Q21Arr5))
                 End If
 
             Catch ex As Exception
@@ -296,37 +296,37 @@ Partial Public Class Form3
                     L25.ForeColor = Color.Yellow
                     L25.Font = New Font("宋体", 42, FontStyle.Regular Or FontStyle.Bold, GraphicsUnit.Point, CByte(134), False)
                 Else
-                    Dim Q9Arr
-                    Q9Arr = Split(myReader.Item("Q26"), ",")
+                    Dim Q26Arr
+                    Q26Arr = Split(myReader.Item("Q26"), ",")
                     Dim ForeColorStr As String
-                    ForeColorStr = Q9Arr(0) '颜色
+                    ForeColorStr = Q26Arr(0) '颜色
                     Dim FontFamilyStr As String '字体
-                    FontFamilyStr = Q9Arr(1)
+                    FontFamilyStr = Q26Arr(1)
                     Dim FontSizeSng As String '字号
-                    FontSizeSng = Q9Arr(2)
+                    FontSizeSng = Q26Arr(2)
 
 
-                    Dim Q9Arr3, Q9Arr4, Q9Arr5, Q9Arr6, Q9Arr7, Q9Arr8, Q9Arr9 As String
-                    Q9Arr3 = Q9Arr(3)
+                    Dim Q26Arr3, Q26Arr4, Q26Arr5, Q26Arr6, Q26Arr7, Q26Arr8, Q26Arr9 As String
+                    Q26Arr3 = Q26Arr(3)
 
-                    Q9Arr4 = Q9Arr(4)
-                    Q9Arr5 = Q9Arr(5)
-                    Q9Arr6 = Q9Arr(6)
-                    Q9Arr7 = Q9Arr(7)
-                    Q9Arr8 = Q9Arr(8)
-                    Q9Arr9 = Q9Arr(9)
+                    Q26Arr4 = Q26Arr(4)
+                    Q26Arr5 = Q26Arr(5)
+                    Q26Arr6 = Q26Arr(6)
+                    Q26Arr7 = Q26Arr(7)
+                    Q26Arr8 = Q26Arr(8)
+                    Q26Arr9 = Q26Arr(9)
 
                     L25.ForeColor = System.Drawing.ColorTranslator.FromHtml(ForeColorStr)
                     Dim fontFamily1 As New FontFamily(FontFamilyStr)
                     Dim aFontStyle As FontStyle
                     aFontStyle = FontStyle.Regular
-                    If Q9Arr6 = 1 Then aFontStyle = aFontStyle Or FontStyle.Bold
-                    If Q9Arr7 = 1 Then aFontStyle = aFontStyle Or FontStyle.Italic
-                    If Q9Arr8 = 1 Then aFontStyle = aFontStyle Or FontStyle.Underline
-                    If Q9Arr9 = 1 Then aFontStyle = aFontStyle Or FontStyle.Strikeout
+                    If Q26Arr6 = 1 Then aFontStyle = aFontStyle Or FontStyle.Bold
+                    If Q26Arr7 = 1 Then aFontStyle = aFontStyle Or FontStyle.Italic
+                    If Q26Arr8 = 1 Then aFontStyle = aFontStyle Or FontStyle.Underline
+                    If Q26Arr9 = 1 Then aFontStyle = aFontStyle Or FontStyle.Strikeout
                     Dim FontUnit1 As GraphicsUnit
-                    FontUnit1 = CInt(Q9Arr3)
-                    L25.Font = New Font(fontFamily1, CSng(FontSizeSng), aFontStyle, FontUnit1, CByte(Q9Arr4), CBool(Q9Arr5))
+                    FontUnit1 = CInt(Q26Arr3)
+                    L25.Font = New Font(fontFamily1, CSng(FontSizeSng), aFontStyle, FontUnit1, CByte(Q26Arr4), CBool(Q26Arr5))
                 End If
 
             Catch ex As Exception
@@ -921,34 +921,34 @@ Partial Public Class Form3
                     LZhuangTai.ForeColor = Color.Yellow '文字颜色
                     LZhuangTai.Font = New Font("宋体", 20, FontStyle.Regular Or FontStyle.Bold, GraphicsUnit.Point, CByte(134), False)
                 Else
-                    Dim Q10Arr
-                    Q10Arr = Split(myReader.Item("Q83"), ",")
+                    Dim Q83Arr
+                    Q83Arr = Split(myReader.Item("Q83"), ",")
                     Dim ForeColorStr As String
-                    ForeColorStr = Q10Arr(0) '颜色
+                    ForeColorStr = Q83Arr(0) '颜色
                     Dim FontFamilyStr As String '字体
-                    FontFamilyStr = Q10Arr(1)
+                    FontFamilyStr = Q83Arr(1)
                     Dim FontSizeSng As String '字号
-                    FontSizeSng = Q10Arr(2)
-                    Dim Q10Arr3, Q10Arr4, Q10Arr5, Q10Arr6, Q10Arr7, Q10Arr8, Q10Arr9 As String
-                    Q10Arr3 = Q10Arr(3)
+                    FontSizeSng = Q83Arr(2)
+                    Dim Q83Arr3, Q83Arr4, Q83Arr5, Q83Arr6, Q83Arr7, Q83Arr8, Q83Arr9 As String
+                    Q83Arr3 = Q83Arr(3)
 
-                    Q10Arr4 = Q10Arr(4)
-                    Q10Arr5 = Q10Arr(5)
-                    Q10Arr6 = Q10Arr(6)
-                    Q10Arr7 = Q10Arr(7)
-                    Q10Arr8 = Q10Arr(8)
-                    Q10Arr9 = Q10Arr(9)
+                    Q83Arr4 = Q83Arr(4)
+                    Q83Arr5 = Q83Arr(5)
+                    Q83Arr6 = Q83Arr(6)
+                    Q83Arr7 = Q83Arr(7)
+                    Q83Arr8 = Q83Arr(8)
+                    Q83Arr9 = Q83Arr(9)
                     LZhuangTai.ForeColor = System.Drawing.ColorTranslator.FromHtml(ForeColorStr)
                     Dim fontFamily1 As New FontFamily(FontFamilyStr)
                     Dim aFontStyle As FontStyle
                     aFontStyle = FontStyle.Regular
-                    If Q10Arr6 = 1 Then aFontStyle = aFontStyle Or FontStyle.Bold
-                    If Q10Arr7 = 1 Then aFontStyle = aFontStyle Or FontStyle.Italic
-                    If Q10Arr8 = 1 Then aFontStyle = aFontStyle Or FontStyle.Underline
-                    If Q10Arr9 = 1 Then aFontStyle = aFontStyle Or FontStyle.Strikeout
+                    If Q83Arr6 = 1 Then aFontStyle = aFontStyle Or FontStyle.Bold
+                    If Q83Arr7 = 1 Then aFontStyle = aFontStyle Or FontStyle.Italic
+                    If Q83Arr8 = 1 Then aFontStyle = aFontStyle Or FontStyle.Underline
+                    If Q83Arr9 = 1 Then aFontStyle = aFontStyle Or FontStyle.Strikeout
                     Dim FontUnit1 As GraphicsUnit
-                    FontUnit1 = CInt(Q10Arr3)
-                    LZhuangTai.Font = New Font(fontFamily1, CSng(FontSizeSng), aFontStyle, FontUnit1, CByte(Q10Arr4), CBool(Q10Arr5))
+                    FontUnit1 = CInt(Q83Arr3)
+                    LZhuangTai.Font = New Font(fontFamily1, CSng(FontSizeSng), aFontStyle, FontUnit1, CByte(Q83Arr4), CBool(Q83Arr5))
                 End If
             Catch ex As Exception
 
@@ -1009,33 +1009,33 @@ Partial Public Class Form3
                     LPaoMaDeng.ForeColor = Color.Yellow
                     LPaoMaDeng.Font = New Font("宋体", 20, FontStyle.Regular Or FontStyle.Bold, GraphicsUnit.Point, CByte(134), False)
                 Else
-                    Dim Q13Arr
-                    Q13Arr = Split(myReader.Item("Q77"), ",")
+                    Dim Q77Arr
+                    Q77Arr = Split(myReader.Item("Q77"), ",")
                     Dim ForeColorStr As String
-                    ForeColorStr = Q13Arr(0) '颜色
+                    ForeColorStr = Q77Arr(0) '颜色
                     Dim FontFamilyStr As String '字体
-                    FontFamilyStr = Q13Arr(1)
+                    FontFamilyStr = Q77Arr(1)
                     Dim FontSizeSng As String '字号
-                    FontSizeSng = Q13Arr(2)
-                    Dim Q13Arr3, Q13Arr4, Q13Arr5, Q13Arr6, Q13Arr7, Q13Arr8, Q13Arr9 As String
-                    Q13Arr3 = Q13Arr(3)
-                    Q13Arr4 = Q13Arr(4)
-                    Q13Arr5 = Q13Arr(5)
-                    Q13Arr6 = Q13Arr(6)
-                    Q13Arr7 = Q13Arr(7)
-                    Q13Arr8 = Q13Arr(8)
-                    Q13Arr9 = Q13Arr(9)
+                    FontSizeSng = Q77Arr(2)
+                    Dim Q77Arr3, Q77Arr4, Q77Arr5, Q77Arr6, Q77Arr7, Q77Arr8, Q77Arr9 As String
+                    Q77Arr3 = Q77Arr(3)
+                    Q77Arr4 = Q77Arr(4)
+                    Q77Arr5 = Q77Arr(5)
+                    Q77Arr6 = Q77Arr(6)
+                    Q77Arr7 = Q77Arr(7)
+                    Q77Arr8 = Q77Arr(8)
+                    Q77Arr9 = Q77Arr(9)
                     LPaoMaDeng.ForeColor = System.Drawing.ColorTranslator.FromHtml(ForeColorStr)
                     Dim fontFamily1 As New FontFamily(FontFamilyStr)
                     Dim aFontStyle As FontStyle
                     aFontStyle = FontStyle.Regular
-                    If Q13Arr6 = 1 Then aFontStyle = aFontStyle Or FontStyle.Bold
-                    If Q13Arr7 = 1 Then aFontStyle = aFontStyle Or FontStyle.Italic
-                    If Q13Arr8 = 1 Then aFontStyle = aFontStyle Or FontStyle.Underline
-                    If Q13Arr9 = 1 Then aFontStyle = aFontStyle Or FontStyle.Strikeout
+                    If Q77Arr6 = 1 Then aFontStyle = aFontStyle Or FontStyle.Bold
+                    If Q77Arr7 = 1 Then aFontStyle = aFontStyle Or FontStyle.Italic
+                    If Q77Arr8 = 1 Then aFontStyle = aFontStyle Or FontStyle.Underline
+                    If Q77Arr9 = 1 Then aFontStyle = aFontStyle Or FontStyle.Strikeout
                     Dim FontUnit1 As GraphicsUnit
-                    FontUnit1 = CInt(Q13Arr3)
-                    LPaoMaDeng.Font = New Font(fontFamily1, CSng(FontSizeSng), aFontStyle, FontUnit1, CByte(Q13Arr4), CBool(Q13Arr5))
+                    FontUnit1 = CInt(Q77Arr3)
+                    LPaoMaDeng.Font = New Font(fontFamily1, CSng(FontSizeSng), aFontStyle, FontUnit1, CByte(Q77Arr4), CBool(Q77Arr5))
                 End If
             Catch ex As Exception
 
