@@ -42,7 +42,7 @@ Partial Public Class Form3
         Panel3.Visible = False
         Panel7.Visible = False '开始按钮隐藏
         Panel10.Visible = False '背景图片
-        ShowJX() '奖项动态展示 Form1 freeDrawItems    
+        ShowJX() '奖项动态展示
 
         Dim myConn1 As New OleDbConnection
         Dim myCmd As OleDbCommand
