@@ -11,16 +11,16 @@ Partial Public Class Form3
 
     Sub NeiDingJiangZongBuZhong()
         Try
-            Dim ZS01 As Boolean
-            Dim ZS02 As Boolean
-            Dim ZS03 As Integer
-            Dim ZS04 As Integer
-            Dim ZS05 As Integer
-            ZS03 = 0
-            ZS04 = 0
-            ZS05 = 0
-            ZS01 = False
-            ZS02 = False
+            Dim inBuZhong As Boolean
+            Dim inZhong As Boolean
+            Dim i As Integer
+            Dim buZhongCount As Integer
+            Dim zhongCount As Integer
+            i = 0
+            buZhongCount = 0
+            zhongCount = 0
+            inBuZhong = False
+            inZhong = False
             ' Both arrays start as large as the source and lose one slot for every line not
             ' copied, so they end holding exactly the copied lines. For "[if][1]", "A",
             ' "[else][1]", "B", "[end][1]", NeiDingZhongAllArr shrinks from upper bound 4 to 0 and
@@ -28,36 +28,36 @@ Partial Public Class Form3
             ReDim Preserve NeiDingBuZhongZongArr(UBound(NeiDingMingDanArr))
             ReDim Preserve NeiDingZhongAllArr(UBound(NeiDingMingDanArr))
 
-            For ZS03 = 0 To UBound(NeiDingMingDanArr)
+            For i = 0 To UBound(NeiDingMingDanArr)
                 ' The end test runs before the copy and the else test runs after it, so neither
                 ' marker line is copied. Only the lines strictly between "[else][bingo]" and
                 ' "[end][bingo]" are kept.
-                If Microsoft.VisualBasic.Left(NeiDingMingDanArr(ZS03), 12) = "[end][bingo]" Then ZS01 = False
+                If Microsoft.VisualBasic.Left(NeiDingMingDanArr(i), 12) = "[end][bingo]" Then inBuZhong = False
 
-                If ZS01 Then
-                    NeiDingBuZhongZongArr(ZS04) = NeiDingMingDanArr(ZS03)
+                If inBuZhong Then
+                    NeiDingBuZhongZongArr(buZhongCount) = NeiDingMingDanArr(i)
                     ' Excluded names get a caret on both sides; winners only get a trailing caret.
-                    NeiDingYiChouZhongStr = NeiDingYiChouZhongStr & "^" & NeiDingMingDanArr(ZS03) & "^"
-                    ZS04 = ZS04 + 1
+                    NeiDingYiChouZhongStr = NeiDingYiChouZhongStr & "^" & NeiDingMingDanArr(i) & "^"
+                    buZhongCount = buZhongCount + 1
                 Else
                     ReDim Preserve NeiDingBuZhongZongArr(UBound(NeiDingBuZhongZongArr) - 1)
                 End If
-                If Microsoft.VisualBasic.Left(NeiDingMingDanArr(ZS03), 13) = "[else][bingo]" Then ZS01 = True
+                If Microsoft.VisualBasic.Left(NeiDingMingDanArr(i), 13) = "[else][bingo]" Then inBuZhong = True
 
                 ' The winners block uses the same ordering. Any line starting "[if][" opens it and
                 ' any line starting "[else][" closes it, whatever the id in the brackets, so the
                 ' blocks of all prizes are merged.
-                If Microsoft.VisualBasic.Left(NeiDingMingDanArr(ZS03), 7) = "[else][" Then ZS02 = False
+                If Microsoft.VisualBasic.Left(NeiDingMingDanArr(i), 7) = "[else][" Then inZhong = False
 
-                If ZS02 Then
-                    NeiDingZhongAllArr(ZS05) = NeiDingMingDanArr(ZS03)
-                    NeiDingZhongAllStr = NeiDingZhongAllStr & NeiDingZhongAllArr(ZS05) & "^"
-                    ZS05 = ZS05 + 1
+                If inZhong Then
+                    NeiDingZhongAllArr(zhongCount) = NeiDingMingDanArr(i)
+                    NeiDingZhongAllStr = NeiDingZhongAllStr & NeiDingZhongAllArr(zhongCount) & "^"
+                    zhongCount = zhongCount + 1
                 Else
                     ReDim Preserve NeiDingZhongAllArr(UBound(NeiDingZhongAllArr) - 1)
                 End If
-                If Microsoft.VisualBasic.Left(NeiDingMingDanArr(ZS03), 5) = "[if][" Then ZS02 = True
-            Next ZS03
+                If Microsoft.VisualBasic.Left(NeiDingMingDanArr(i), 5) = "[if][" Then inZhong = True
+            Next i
 
         Catch ex As Exception
 
