@@ -1,7 +1,6 @@
 Imports Microsoft.Win32
 Imports System.Drawing.Image
 Imports Lottery.Module1
-Imports Lottery.Module3
 Imports Lottery.Form1
 Imports System.Threading
 Imports Lottery.Form4
@@ -13,7 +12,6 @@ Imports System.Management
 Imports System.Runtime.InteropServices
 Imports System.Data
 Imports System.Data.OleDb
-Imports DAO
 Imports System
 Imports System.Text
 Partial Public Class Form3
@@ -160,8 +158,7 @@ Partial Public Class Form3
     Public Sub IsJXTextDispose(ByVal objs As Control.ControlCollection)
         For Each var As Control In New ArrayList(objs)
             If TypeOf (var) Is PictureBox Then
-                Dim _pic As PictureBox = CType(var, PictureBox)
-                _pic.Image.Dispose()
+                CType(var, PictureBox).Image.Dispose()
                 var.Dispose()
             End If
         Next

@@ -33,7 +33,7 @@ Partial Public Class Form3
     ''' Saves one finished round: records winners, updates counts and status, and moves on when the
     ''' prize is full.
     ''' </summary>
-    Public Sub test11()
+    Public Sub SaveRound()
 
         ' Held False while the round is saved; set True again only at the end of this method.
         ChouJiangBaoHuBool = False
@@ -88,7 +88,7 @@ Partial Public Class Form3
         Dim OleDbConn As New OleDbConnection
         OleDbConn.ConnectionString = DB_CnStr()
         OleDbConn.Open()
-        Dim OleDbCmd As New OleDbCommand
+        Dim OleDbCmd As OleDbCommand
 
         '参数的增删改      
         Dim I As Integer
@@ -217,7 +217,7 @@ Partial Public Class Form3
         Dim OleDbConn As New OleDbConnection
         OleDbConn.ConnectionString = DB_CnStr()
         OleDbConn.Open()
-        Dim OleDbCmd As New OleDbCommand
+        Dim OleDbCmd As OleDbCommand
 
         '参数的增删改      
         Dim sql As String
