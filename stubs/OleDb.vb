@@ -139,9 +139,6 @@ Namespace Global.System.Data.OleDb
     Public Class OleDbDataAdapter
         Public Property SelectCommand As OleDbCommand
 
-        Public Sub New()
-        End Sub
-
         Public Sub New(ByVal selectCommand As OleDbCommand)
             Me.SelectCommand = selectCommand
         End Sub
